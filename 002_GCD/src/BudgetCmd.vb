@@ -11,12 +11,9 @@ Imports System.Diagnostics
 
 
 ''' <summary>
-''' The Guid attribute repeats ClassId; the two must stay identical or registration and ComClass
-''' disagree about this class's identity.
+''' ComClass gives the class its Guid from ClassId, which registration builds the key from.
 ''' </summary>
 <ComClass(BudgetCmd.ClassId, BudgetCmd.InterfaceId, BudgetCmd.EventsId), _
- Guid("bcf149f8-f94c-4bdd-b9a6-0fcafccc8429"), _
- ClassInterface(ClassInterfaceType.None), _
  ProgId("GCD.BudgetCmd")> _
 Public NotInheritable Class BudgetCmd
     Inherits BaseCommand

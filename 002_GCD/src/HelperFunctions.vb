@@ -112,13 +112,13 @@ Module HelperFunctions
         ' Uses the same rules as GetDefaultRasterExtension so the type and extension agree.
         Dim sSetting As String = My.Settings.DefaultRasterFormat.ToLower
         If String.IsNullOrEmpty(sSetting) Then
-            Return OBSARIA.GIS.Raster.Raster.RasterTypes.GeoTiff
+            Return OBSARIA.GIS.Raster.Raster.RasterTypes.TIFF
         End If
 
         If sSetting.ToLower.Contains("image") Then
-            Return OBSARIA.GIS.Raster.Raster.RasterTypes.ERDASImagine
+            Return OBSARIA.GIS.Raster.Raster.RasterTypes.Image
         ElseIf sSetting.ToLower.Contains("tif") Then
-            Return OBSARIA.GIS.Raster.Raster.RasterTypes.GeoTiff
+            Return OBSARIA.GIS.Raster.Raster.RasterTypes.TIFF
         Else
             ' Nothing converts to the enum's zero value, not to a separate "none" value.
             Return Nothing

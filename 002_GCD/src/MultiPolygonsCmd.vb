@@ -6,11 +6,9 @@ Imports ESRI.ArcGIS.ArcMapUI
 Imports System.Drawing
 
 ''' <summary>
-''' Must stay equal to ClassId below, because registration builds the registry key from this Guid.
+''' ComClass gives the class its Guid from ClassId below, which registration builds the registry key from.
 ''' </summary>
-<Guid("bf60e168-0119-42d7-a247-ed935b6cda40"), _
-ClassInterface(ClassInterfaceType.None), _
-ComClass(MultiPolygonsCmd.ClassId, MultiPolygonsCmd.InterfaceId, MultiPolygonsCmd.EventsId), _
+<ComClass(MultiPolygonsCmd.ClassId, MultiPolygonsCmd.InterfaceId, MultiPolygonsCmd.EventsId), _
 ProgId("GCD.MultiPolygonsCmd")> _
 Public NotInheritable Class MultiPolygonsCmd
     Inherits BaseCommand

@@ -6,9 +6,9 @@ Imports ESRI.ArcGIS.ArcMapUI
 Imports System.Drawing
 
 ''' <summary>
-''' The Guid must stay equal to ClassId below, because registration builds the registry key from it.
+''' ComClass gives the class its Guid from ClassId below, which registration builds the registry key from.
 ''' </summary>
-<Guid("f3ff01fc-b84e-490a-ae8f-5df70d668258"), ClassInterface(ClassInterfaceType.None), ComClass(PCtoDEMCmd.ClassId, PCtoDEMCmd.InterfaceId, PCtoDEMCmd.EventsId), ProgId("GCD.PCtoDEMCmd")> _
+<ComClass(PCtoDEMCmd.ClassId, PCtoDEMCmd.InterfaceId, PCtoDEMCmd.EventsId), ProgId("GCD.PCtoDEMCmd")> _
 Public NotInheritable Class PCtoDEMCmd
     Inherits BaseCommand
 
