@@ -70,8 +70,28 @@ Public NotInheritable Class GCDExtension
         Return Not String.IsNullOrEmpty(m_sCurrentProjectName)
     End Function
 
+    ''' <summary>
+    ''' Makes the project held in ProjectManager.ds, saved in sXMLFile, the current project and
+    ''' shows its name in the project box.
+    ''' </summary>
+    Public Sub SetCurrentProject(ByVal sXMLFile As String)
+        My.Settings.XMLFile = sXMLFile
+        m_sCurrentProjectName = ProjectManager.ds.Project(0).Name
+        If CurrentProjectUserControlCmd IsNot Nothing Then
+            CurrentProjectUserControlCmd.SetCurrentProject(m_sCurrentProjectName)
+        Else
+            My.Settings.Save()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Leaves no current project: the project data, its file and the project box are cleared.
+    ''' </summary>
     Public Sub CloseCurrentProject()
+        ProjectManager.ds.Clear()
         m_sCurrentProjectName = String.Empty
+        My.Settings.XMLFile = String.Empty
+        My.Settings.Save()
         If CurrentProjectUserControl IsNot Nothing Then CurrentProjectUserControl.CurrentProjectName = String.Empty
     End Sub
 
