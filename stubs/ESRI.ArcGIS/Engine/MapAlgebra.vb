@@ -55,8 +55,8 @@ Namespace ESRI.ArcGIS.StandIn
             Dim result = RasterGrid.CreateLike(first)
             result.NoDataValue = RasterGrid.DefaultNoDataValue
             For i = 0 To values.Length - 1
-                Dim v = values(i)
-                result.Values(i) = If(Double.IsNaN(v) OrElse Double.IsInfinity(v), Single.NaN, CSng(v))
+                Dim v = CSng(values(i))
+                result.Values(i) = If(Single.IsInfinity(v), Single.NaN, v)
             Next
             Return result
         End Function

@@ -356,6 +356,7 @@ Namespace ESRI.ArcGIS.StandIn
                 tif.WriteDirectory()
             End Using
 
+            HasNoData = True
             Dim prj = System.IO.Path.ChangeExtension(p, ".prj")
             If String.IsNullOrEmpty(Projection) Then
                 If File.Exists(prj) Then File.Delete(prj)
