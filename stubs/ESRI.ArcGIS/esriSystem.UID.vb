@@ -1,0 +1,41 @@
+' Stand-in for the ArcObjects namespace ESRI.ArcGIS.esriSystem, the part about class identifiers (UID, UIDClass, IUID)
+' and extensions (IExtension): only the members this project calls. The rest of the namespace is in esriSystem.vb.
+Namespace ESRI.ArcGIS.esriSystem
+
+    ''' <summary>A class identifier: a braced GUID string such as "{075cc730-...}" or a ProgID.</summary>
+    Public Interface IUID
+        Property Value As Object
+    End Interface
+
+    ''' <summary>A class identifier object. The code creates it both as New UID and as New UIDClass.</summary>
+    Public Class UID
+        Implements IUID
+
+        Private m_value As Object
+
+        Public Property Value As Object Implements IUID.Value
+            Get
+                Return m_value
+            End Get
+            Set(value As Object)
+                m_value = value
+            End Set
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return If(m_value Is Nothing, "", m_value.ToString())
+        End Function
+    End Class
+
+    Public Class UIDClass
+        Inherits UID
+    End Class
+
+    ''' <summary>An application extension: created and started by the host when it starts, shut down when it ends.</summary>
+    Public Interface IExtension
+        ReadOnly Property Name As String
+        Sub Startup(ByRef initializationData As Object)
+        Sub Shutdown()
+    End Interface
+
+End Namespace
