@@ -704,29 +704,15 @@ Namespace ESRI.ArcGIS.StandIn
                 If Double.IsNaN(c.Z) Then needs = True : Exit For
             Next
             If Not needs Then Return g
-            Dim copy As NtsGeometry = FeatureStore.Factory.CreateGeometry(g)
-            copy.Apply(New ZeroZFilter())
-            Return copy
+            Dim editor As New NetTopologySuite.Geometries.Utilities.GeometryEditor(FeatureStore.Factory)
+            Return editor.Edit(g, New ZeroZOperation())
         End Function
 
-        Private Class ZeroZFilter
-            Implements NetTopologySuite.Geometries.IEntireCoordinateSequenceFilter
-            Public ReadOnly Property Done As Boolean Implements NetTopologySuite.Geometries.IEntireCoordinateSequenceFilter.Done
-                Get
-                    Return False
-                End Get
-            End Property
-            Public ReadOnly Property GeometryChanged As Boolean Implements NetTopologySuite.Geometries.IEntireCoordinateSequenceFilter.GeometryChanged
-                Get
-                    Return True
-                End Get
-            End Property
-            Public Sub Filter(seq As NetTopologySuite.Geometries.CoordinateSequence) Implements NetTopologySuite.Geometries.IEntireCoordinateSequenceFilter.Filter
-                If Not seq.HasZ Then Return
-                For i As Integer = 0 To seq.Count - 1
-                    If Double.IsNaN(seq.GetZ(i)) Then seq.SetZ(i, 0.0)
-                Next
-            End Sub
+        Private Class ZeroZOperation
+            Inherits NetTopologySuite.Geometries.Utilities.GeometryEditor.CoordinateOperation
+            Public Overrides Function Edit(coordinates As NtsCoordinate(), geometry As NtsGeometry) As NtsCoordinate()
+                Return coordinates.Select(Function(c) CType(New NtsCoordinateZ(c.X, c.Y, If(Double.IsNaN(c.Z), 0.0, c.Z)), NtsCoordinate)).ToArray()
+            End Function
         End Class
     End Class
 
