@@ -697,7 +697,15 @@ Namespace ESRI.ArcGIS.StandIn
 
         ''' <summary>In a Z class a coordinate without Z is written with Z = 0.</summary>
         Private Function ShapeForWriting(g As NtsGeometry) As NtsGeometry
-            If g Is Nothing OrElse g.IsEmpty Then Return Nothing
+            If g Is Nothing OrElse g.IsEmpty Then
+                ' A row without a shape is written as an empty geometry of the class's type (a null shape record).
+                Select Case ShapeType
+                    Case FeatureShapeType.Point : Return FeatureStore.Factory.CreatePoint()
+                    Case FeatureShapeType.Multipoint : Return FeatureStore.Factory.CreateMultiPoint()
+                    Case FeatureShapeType.Polyline : Return FeatureStore.Factory.CreateMultiLineString()
+                    Case Else : Return FeatureStore.Factory.CreateMultiPolygon()
+                End Select
+            End If
             If Not HasZ Then Return g
             Dim needs As Boolean = False
             For Each c As NtsCoordinate In g.Coordinates
@@ -1054,7 +1062,7 @@ Namespace ESRI.ArcGIS.StandIn
         End Function
 
         ''' <summary>The engine's field for a dBASE field: C → String; D → Date; N without decimals → SmallInteger
-        ''' (up to 5 digits), Integer (up to 10), else Double; N with decimals → Double; F → Single (up to 13) or Double.</summary>
+        ''' (up to 5 digits), Integer (up to 11), else Double; N with decimals → Double; F → Single (up to 13) or Double.</summary>
         Friend Function FieldFromDbf(df As DbfField) As FeatureField
             Select Case df.FieldType
                 Case DbfType.Character
@@ -1064,7 +1072,7 @@ Namespace ESRI.ArcGIS.StandIn
                 Case DbfType.Numeric
                     If df.NumericScale = 0 Then
                         If df.Length <= 5 Then Return New FeatureField(df.Name, FeatureFieldType.SmallInteger, 0, df.Length)
-                        If df.Length <= 10 Then Return New FeatureField(df.Name, FeatureFieldType.Integer, 0, df.Length)
+                        If df.Length <= 11 Then Return New FeatureField(df.Name, FeatureFieldType.Integer, 0, df.Length)
                     End If
                     Return New FeatureField(df.Name, FeatureFieldType.Double, 0, df.Length, df.NumericScale)
                 Case DbfType.Float
@@ -1085,7 +1093,7 @@ Namespace ESRI.ArcGIS.StandIn
                 Case FeatureFieldType.SmallInteger
                     Return New DbfNumericInt32Field(f.Name, If(f.Precision > 0 AndAlso f.Precision <= 5, f.Precision, 5))
                 Case FeatureFieldType.Integer
-                    Return New DbfNumericInt32Field(f.Name, If(f.Precision > 5 AndAlso f.Precision <= 10, f.Precision, 10))
+                    Return New DbfNumericInt32Field(f.Name, If(f.Precision > 5 AndAlso f.Precision <= 11, f.Precision, 11))
                 Case FeatureFieldType.Single
                     Return New DbfFloatField(f.Name, 13, 6)
                 Case FeatureFieldType.Double
