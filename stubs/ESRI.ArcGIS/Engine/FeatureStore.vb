@@ -257,7 +257,8 @@ Namespace ESRI.ArcGIS.StandIn
         Public ReadOnly Property FilePath As String
             Get
                 If Kind = FeatureWorkspaceKind.InMemory Then Return Nothing
-                Return System.IO.Path.Combine(Workspace.Path, Name & If(IsFeatureClass, ".shp", ".dbf"))
+                Dim p As String = System.IO.Path.Combine(Workspace.Path, Name & If(IsFeatureClass, ".shp", ".dbf"))
+                Return If(FeatureStore.FindFileIgnoreCase(p), p)
             End Get
         End Property
 
@@ -652,7 +653,7 @@ Namespace ESRI.ArcGIS.StandIn
             Dim options As New ShapefileWriterOptions(EsriShapeTypeFor(), dbfFields)
             options.Encoding = Encoding.UTF8
             If Not String.IsNullOrEmpty(m_wkt) Then options.Projection = m_wkt
-            FeatureStore.DeleteDatasetFiles(Workspace.Path, Name, True)
+            FeatureStore.DeleteDatasetFiles(Workspace.Path, Name)
             Using writer As ShapefileWriter = EsriShapefile.OpenWrite(shpPath, options)
                 For Each r In m_rows
                     writer.Geometry = ShapeForWriting(r.Shape)
@@ -669,7 +670,7 @@ Namespace ESRI.ArcGIS.StandIn
             Directory.CreateDirectory(Workspace.Path)
             Dim attrs As List(Of FeatureField) = AttributeFields()
             Dim dbfFields As DbfField() = attrs.Select(Function(f) FeatureStore.DbfFieldFor(f)).ToArray()
-            FeatureStore.DeleteDatasetFiles(Workspace.Path, Name, False)
+            FeatureStore.DeleteDatasetFiles(Workspace.Path, Name)
             Using writer As New DbfWriter(dbfPath, dbfFields, Encoding.UTF8)
                 For Each r In m_rows
                     For i As Integer = 0 To attrs.Count - 1
@@ -908,7 +909,7 @@ Namespace ESRI.ArcGIS.StandIn
                 Return
             End If
             FeatureStore.ForgetCached(Path, n)
-            FeatureStore.DeleteDatasetFiles(Path, n, False)
+            FeatureStore.DeleteDatasetFiles(Path, n)
         End Sub
     End Class
 
@@ -940,8 +941,8 @@ Namespace ESRI.ArcGIS.StandIn
             Return n
         End Function
 
-        ''' <summary>Removes every file of the dataset folder\name (any case). keepNothing: all sidecars.</summary>
-        Public Sub DeleteDatasetFiles(folder As String, name As String, Optional keepNothing As Boolean = False)
+        ''' <summary>Removes every file of the dataset folder\name (any case): .shp .shx .dbf .prj .cpg .sbn .sbx .shp.xml ...</summary>
+        Public Sub DeleteDatasetFiles(folder As String, name As String)
             If Not Directory.Exists(folder) Then Return
             For Each f In Directory.GetFiles(folder)
                 Dim fn As String = System.IO.Path.GetFileName(f)
