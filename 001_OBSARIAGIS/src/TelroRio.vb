@@ -18,6 +18,11 @@ Partial Public Class ShapefileProcessor
     Public Class NearTool
         Inherits ToolClass
 
+        Public in_points As IO.FileInfo
+        Public in_curve As IO.FileInfo
+        Public out_points As IO.FileInfo
+        Public pCurve As ICurve
+
         Public Sub New()
 
         End Sub

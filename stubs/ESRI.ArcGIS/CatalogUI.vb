@@ -1,0 +1,57 @@
+' Stand-in for the ArcObjects namespace ESRI.ArcGIS.CatalogUI: only the members this project calls.
+' (IGxDialog and IGxObjectFilterCollection are declared in Catalog.vb, where every caller sees them.)
+' The catalog browse dialog is a Windows Forms open-file (or folder) dialog showing the filters' patterns.
+
+Imports ESRI.ArcGIS.Catalog
+
+Namespace ESRI.ArcGIS.CatalogUI
+
+    Public Class GxDialog
+        Implements IGxDialog, IGxObjectFilterCollection
+        Public Property RememberLocation As Boolean Implements IGxDialog.RememberLocation
+        Public Property AllowMultiSelect As Boolean Implements IGxDialog.AllowMultiSelect
+        Public Property Title As String = "" Implements IGxDialog.Title
+        Private ReadOnly _filters As New List(Of GxFilterBase)
+        Private _default As Integer
+        Private Shared s_lastFolder As String
+
+        Public Sub AddFilter(filter As IGxObjectFilter, isDefault As Boolean) Implements IGxObjectFilterCollection.AddFilter
+            Dim f = TryCast(filter, GxFilterBase)
+            If f Is Nothing Then Throw New NotSupportedException("IGxObjectFilterCollection.AddFilter(" & filter.GetType().Name & ")")
+            If isDefault Then _default = _filters.Count
+            _filters.Add(f)
+        End Sub
+
+        Public Function DoModalOpen(parentWindow As Integer, ByRef selection As IEnumGxObject) As Boolean Implements IGxDialog.DoModalOpen
+            Dim picked As New List(Of String)
+            If _filters.Count > 0 AndAlso _filters(_default).PicksFolder Then
+                Using d As New Windows.Forms.FolderBrowserDialog()
+                    d.Description = Title
+                    If RememberLocation AndAlso s_lastFolder IsNot Nothing Then d.SelectedPath = s_lastFolder
+                    If d.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
+                    picked.Add(d.SelectedPath)
+                End Using
+            Else
+                Using d As New Windows.Forms.OpenFileDialog()
+                    d.Title = Title
+                    d.Multiselect = AllowMultiSelect
+                    d.Filter = String.Join("|", _filters.Select(Function(f) f.Description & " (" & f.Patterns & ")|" & f.Patterns)) &
+                               If(_filters.Count > 0, "|", "") & "All files (*.*)|*.*"
+                    d.FilterIndex = _default + 1
+                    If RememberLocation AndAlso s_lastFolder IsNot Nothing Then d.InitialDirectory = s_lastFolder
+                    If d.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
+                    picked.AddRange(d.FileNames)
+                End Using
+            End If
+            If picked.Count = 0 Then Return False
+            s_lastFolder = IO.Path.GetDirectoryName(picked(0))
+            selection = New EnumGxObject(picked.Select(Function(p) CType(New GxFileObject(p), IGxObject)))
+            Return True
+        End Function
+    End Class
+
+    Public Class GxDialogClass
+        Inherits GxDialog
+    End Class
+
+End Namespace
