@@ -242,12 +242,14 @@ Namespace ESRI.ArcGIS.Carto
 
         Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent
             Get
-                Return CType(_fc, IGeoDataset).Extent
+                Dim gd = TryCast(_fc, IGeoDataset)
+                Return If(gd Is Nothing, Nothing, gd.Extent)
             End Get
         End Property
         Public ReadOnly Property SpatialReference As ISpatialReference Implements IGeoDataset.SpatialReference
             Get
-                Return CType(_fc, IGeoDataset).SpatialReference
+                Dim gd = TryCast(_fc, IGeoDataset)
+                Return If(gd Is Nothing, Nothing, gd.SpatialReference)
             End Get
         End Property
 
@@ -339,12 +341,14 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
         Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent
             Get
-                Return CType(_raster, IGeoDataset).Extent
+                Dim gd = TryCast(_raster, IGeoDataset)
+                Return If(gd Is Nothing, Nothing, gd.Extent)
             End Get
         End Property
         Public ReadOnly Property SpatialReference As ISpatialReference Implements IGeoDataset.SpatialReference
             Get
-                Return CType(_raster, IGeoDataset).SpatialReference
+                Dim gd = TryCast(_raster, IGeoDataset)
+                Return If(gd Is Nothing, Nothing, gd.SpatialReference)
             End Get
         End Property
         Public Function Identify(geometry As IGeometry) As IArray Implements IIdentify.Identify
