@@ -278,10 +278,9 @@ Namespace ESRI.ArcGIS.Geometry
     Public Class Point
         Inherits GeometryBase
         Implements IPoint, IProximityOperator
-        Public Property X As Double Implements IPoint.X
-        Public Property Y As Double Implements IPoint.Y
+        Public Property X As Double = Double.NaN Implements IPoint.X
+        Public Property Y As Double = Double.NaN Implements IPoint.Y
         Public Property Z As Double Implements IPoint.Z
-        Private _empty As Boolean = True
         Public Sub New()
         End Sub
         Friend Sub New(x As Double, y As Double, Optional z As Double = 0)
@@ -674,11 +673,14 @@ Namespace ESRI.ArcGIS.Geometry
             m.ZAware = ZAware
             Return m
         End Function
+        ''' <summary>The polygon within the distance of this geometry (NetTopologySuite's buffer).</summary>
         Public Function Buffer(distance As Double) As IGeometry Implements ITopologicalOperator.Buffer
-            Throw New NotSupportedException("ITopologicalOperator.Buffer")
+            Dim g = NtsConvert.FromNts(NtsConvert.ToNts(Me).Buffer(distance), False)
+            g.SpatialReference = SpatialReference
+            Return g
         End Function
         Public Overridable Function Contains(other As IGeometry) As Boolean Implements IRelationalOperator.Contains
-            Throw New NotSupportedException("IRelationalOperator.Contains")
+            Return NtsConvert.ToNts(Me).Contains(NtsConvert.ToNts(other))
         End Function
     End Class
 
@@ -729,7 +731,7 @@ Namespace ESRI.ArcGIS.Geometry
         ''' <summary>True when the point lies strictly inside the polygon (on the boundary counts as outside).</summary>
         Public Overrides Function Contains(other As IGeometry) As Boolean
             Dim p = TryCast(other, IPoint)
-            If p Is Nothing Then Throw New NotSupportedException("IRelationalOperator.Contains(" & other.GetType().Name & ")")
+            If p Is Nothing Then Return MyBase.Contains(other)
             If GeometryMath.DistanceToParts(AllParts(), p.X, p.Y) = 0 Then Return False
             Dim inside As Boolean = False
             For Each r In Parts
@@ -738,6 +740,101 @@ Namespace ESRI.ArcGIS.Geometry
             Return inside
         End Function
     End Class
+
+    ''' <summary>
+    ''' Conversion between these geometries and NetTopologySuite's, which does the topological work
+    ''' (and which the feature engine stores).
+    ''' </summary>
+    Friend Module NtsConvert
+        Private ReadOnly Factory As New Global.NetTopologySuite.Geometries.GeometryFactory()
+
+        Private Function Coords(pts As IEnumerable(Of Point), hasZ As Boolean) As Global.NetTopologySuite.Geometries.Coordinate()
+            Return pts.Select(Function(p) If(hasZ, New Global.NetTopologySuite.Geometries.CoordinateZ(p.X, p.Y, p.Z),
+                                              New Global.NetTopologySuite.Geometries.Coordinate(p.X, p.Y))).ToArray()
+        End Function
+
+        Private Function Closed(pts As List(Of Point)) As List(Of Point)
+            Dim l = pts.ToList()
+            If l.Count > 0 AndAlso (l(0).X <> l(l.Count - 1).X OrElse l(0).Y <> l(l.Count - 1).Y) Then l.Add(l(0))
+            Return l
+        End Function
+
+        Function ToNts(g As IGeometry) As Global.NetTopologySuite.Geometries.Geometry
+            Dim hasZ As Boolean = TypeOf g Is GeometryBase AndAlso CType(g, GeometryBase).ZAware
+            If TypeOf g Is Point Then
+                Dim p = CType(g, Point)
+                If p.IsEmpty Then Return Factory.CreatePoint()
+                Return Factory.CreatePoint(Coords({p}, hasZ)(0))
+            ElseIf TypeOf g Is Envelope Then
+                Dim e = CType(g, Envelope)
+                Return Factory.ToGeometry(New Global.NetTopologySuite.Geometries.Envelope(e.XMin, e.XMax, e.YMin, e.YMax))
+            ElseIf TypeOf g Is Polygon Then
+                Dim rings = CType(g, Polygon).Parts.OfType(Of Ring).Where(Function(r) r.Pts.Count >= 3).ToList()
+                Dim shells = rings.Where(Function(r) r.SignedArea >= 0).ToList()
+                Dim holes = rings.Where(Function(r) r.SignedArea < 0).ToList()
+                If shells.Count = 0 Then shells = holes : holes = New List(Of Ring)
+                Dim polys As New List(Of Global.NetTopologySuite.Geometries.Polygon)
+                For Each sh In shells
+                    Dim shellPts = sh.Pts
+                    Dim own = holes.Where(Function(h) GeometryMath.PointInRing(shellPts, h.Pts(0).X, h.Pts(0).Y)).ToList()
+                    holes = holes.Except(own).ToList()
+                    polys.Add(Factory.CreatePolygon(Factory.CreateLinearRing(Coords(Closed(sh.Pts), hasZ)),
+                                                    own.Select(Function(h) Factory.CreateLinearRing(Coords(Closed(h.Pts), hasZ))).ToArray()))
+                Next
+                If polys.Count = 1 Then Return polys(0)
+                Return Factory.CreateMultiPolygon(polys.ToArray())
+            ElseIf TypeOf g Is MultipartBase Then
+                Dim lines = CType(g, MultipartBase).Parts.Where(Function(p) p.Pts.Count >= 2).
+                            Select(Function(p) Factory.CreateLineString(Coords(p.Pts, hasZ))).ToArray()
+                If lines.Length = 1 Then Return lines(0)
+                Return Factory.CreateMultiLineString(lines)
+            ElseIf TypeOf g Is CurveBase Then
+                Return Factory.CreateLineString(Coords(CType(g, CurveBase).Pts, hasZ))
+            End If
+            Throw New NotSupportedException("Geometry conversion of " & g.GetType().Name)
+        End Function
+
+        Private Function PointsOf(seq As Global.NetTopologySuite.Geometries.Coordinate(), hasZ As Boolean) As List(Of Point)
+            Return seq.Select(Function(c) New Point(c.X, c.Y, If(hasZ AndAlso Not Double.IsNaN(c.Z), c.Z, 0))).ToList()
+        End Function
+
+        Function FromNts(n As Global.NetTopologySuite.Geometries.Geometry, hasZ As Boolean) As GeometryBase
+            Dim result As GeometryBase
+            If TypeOf n Is Global.NetTopologySuite.Geometries.Point Then
+                Dim p = CType(n, Global.NetTopologySuite.Geometries.Point)
+                result = If(p.IsEmpty, New Point(), PointsOf({p.Coordinate}, hasZ)(0))
+            ElseIf TypeOf n Is Global.NetTopologySuite.Geometries.Polygon OrElse TypeOf n Is Global.NetTopologySuite.Geometries.MultiPolygon Then
+                Dim pg As New Polygon()
+                For i As Integer = 0 To n.NumGeometries - 1
+                    Dim np = CType(n.GetGeometryN(i), Global.NetTopologySuite.Geometries.Polygon)
+                    If np.IsEmpty Then Continue For
+                    Dim shell As New Ring()
+                    shell.Pts.AddRange(PointsOf(np.ExteriorRing.Coordinates, hasZ))
+                    If shell.SignedArea < 0 Then shell.Pts.Reverse()
+                    pg.Parts.Add(shell)
+                    For Each h In np.InteriorRings
+                        Dim hole As New Ring()
+                        hole.Pts.AddRange(PointsOf(h.Coordinates, hasZ))
+                        If hole.SignedArea > 0 Then hole.Pts.Reverse()
+                        pg.Parts.Add(hole)
+                    Next
+                Next
+                result = pg
+            ElseIf TypeOf n Is Global.NetTopologySuite.Geometries.LineString OrElse TypeOf n Is Global.NetTopologySuite.Geometries.MultiLineString Then
+                Dim pl As New Polyline()
+                For i As Integer = 0 To n.NumGeometries - 1
+                    Dim part As New Path()
+                    part.Pts.AddRange(PointsOf(n.GetGeometryN(i).Coordinates, hasZ))
+                    If part.Pts.Count > 0 Then pl.Parts.Add(part)
+                Next
+                result = pl
+            Else
+                Throw New NotSupportedException("Geometry conversion of " & n.GeometryType)
+            End If
+            result.ZAware = hasZ
+            Return result
+        End Function
+    End Module
 
     ''' <summary>Planar arithmetic shared by the geometry classes.</summary>
     Friend Module GeometryMath
