@@ -462,18 +462,43 @@ Namespace ESRI.ArcGIS.Geodatabase
                 Throw New NotSupportedException("IWorkspace.Datasets")
             End Get
         End Property
+        ''' <summary>
+        ''' The names of the datasets of a type found in the workspace folder: feature classes are
+        ''' shapefiles (named without ".shp"), tables are .dbf files without a shapefile, rasters are
+        ''' .tif/.img files (named with their extension in a folder, without it in a file geodatabase).
+        ''' </summary>
+        Friend Function NamesOf(datasetType As esriDatasetType) As List(Of String)
+            If Kind = WorkspaceKind.InMemory Then
+                If datasetType = esriDatasetType.esriDTAny OrElse datasetType = esriDatasetType.esriDTFeatureClass Then Return Memory.Classes.Keys.ToList()
+                Return New List(Of String)
+            End If
+            Dim result As New List(Of String)
+            If Not IO.Directory.Exists(Path) Then Return result
+            Dim files = IO.Directory.GetFiles(Path).Select(Function(f) IO.Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.OrdinalIgnoreCase).ToList()
+            Dim shapefiles = files.Where(Function(f) f.EndsWith(".shp", StringComparison.OrdinalIgnoreCase)).Select(Function(f) IO.Path.GetFileNameWithoutExtension(f)).ToList()
+            Dim anyType As Boolean = datasetType = esriDatasetType.esriDTAny
+            If anyType OrElse datasetType = esriDatasetType.esriDTFeatureClass Then result.AddRange(shapefiles)
+            If anyType OrElse datasetType = esriDatasetType.esriDTTable Then
+                result.AddRange(files.Where(Function(f) f.EndsWith(".dbf", StringComparison.OrdinalIgnoreCase)).
+                                Select(Function(f) IO.Path.GetFileNameWithoutExtension(f)).
+                                Where(Function(n) Not shapefiles.Contains(n, StringComparer.OrdinalIgnoreCase)))
+            End If
+            If anyType OrElse datasetType = esriDatasetType.esriDTRasterDataset OrElse datasetType = esriDatasetType.esriDTRasterBand Then
+                Dim rasters = files.Where(Function(f) {".tif", ".tiff", ".img"}.Contains(IO.Path.GetExtension(f).ToLowerInvariant()))
+                result.AddRange(If(Kind = WorkspaceKind.FileGdb, rasters.Select(Function(f) IO.Path.GetFileNameWithoutExtension(f)), rasters))
+            End If
+            Return result
+        End Function
+
         Public ReadOnly Property DatasetNames(datasetType As esriDatasetType) As IEnumDatasetName Implements IWorkspace.DatasetNames
             Get
-                If Kind = WorkspaceKind.InMemory Then
-                    Return New EnumDatasetName(Memory.Classes.Keys.Select(Function(n) CType(New DatasetNameImpl With {.Name = n}, IDatasetName)))
-                End If
-                Throw New NotSupportedException("IWorkspace.DatasetNames")
+                Dim wsName = CType(FullName, IWorkspaceName)
+                Return New EnumDatasetName(NamesOf(datasetType).Select(Function(n) CType(New DatasetNameImpl With {.Name = n, .WorkspaceName = wsName}, IDatasetName)))
             End Get
         End Property
         Public ReadOnly Property NameExists(datasetType As esriDatasetType, name As String) As Boolean Implements IWorkspace2.NameExists
             Get
-                If Kind = WorkspaceKind.InMemory Then Return Memory.Classes.ContainsKey(name)
-                Throw New NotSupportedException("IWorkspace2.NameExists")
+                Return NamesOf(datasetType).Contains(name, StringComparer.OrdinalIgnoreCase)
             End Get
         End Property
 
