@@ -57,7 +57,6 @@ Namespace ESRI.ArcGIS.Carto
 
     Public Interface IEnumLayer
         Function [Next]() As ILayer
-        Sub Reset()
     End Interface
 
     Public Interface IMap
@@ -81,10 +80,6 @@ Namespace ESRI.ArcGIS.Carto
 
     Public Interface IIdentify2
         Function Identify(geometry As IGeometry, trackCancel As ITrackCancel) As IArray
-    End Interface
-
-    Public Interface IIdentifyObj
-        ReadOnly Property Name As String
     End Interface
 
     Public Interface IFeatureIdentifyObj
@@ -148,9 +143,6 @@ Namespace ESRI.ArcGIS.Carto
             _i += 1
             Return _items(_i - 1)
         End Function
-        Public Sub Reset() Implements IEnumLayer.Reset
-            _i = 0
-        End Sub
     End Class
 
     ''' <summary>A map: a named list of layers, the newest on top.</summary>
@@ -233,7 +225,7 @@ Namespace ESRI.ArcGIS.Carto
     End Class
 
     Friend Class FeatureIdentifyObj
-        Implements IFeatureIdentifyObj, IRowIdentifyObject, IIdentifyObj
+        Implements IFeatureIdentifyObj, IRowIdentifyObject
         Private ReadOnly _row As IRow
         Public Sub New(row As IRow)
             _row = row
@@ -243,20 +235,15 @@ Namespace ESRI.ArcGIS.Carto
                 Return _row
             End Get
         End Property
-        Public ReadOnly Property Name As String Implements IIdentifyObj.Name
-            Get
-                Return CStr(_row.OID)
-            End Get
-        End Property
     End Class
 
     Friend Class RasterIdentifyObj
-        Implements IRasterIdentifyObj, IIdentifyObj
+        Implements IRasterIdentifyObj
         Private ReadOnly _name As String
         Public Sub New(name As String)
             _name = name
         End Sub
-        Public ReadOnly Property Name As String Implements IRasterIdentifyObj.Name, IIdentifyObj.Name
+        Public ReadOnly Property Name As String Implements IRasterIdentifyObj.Name
             Get
                 Return _name
             End Get
@@ -276,7 +263,7 @@ Namespace ESRI.ArcGIS.Carto
             End Get
             Set(value As IFeatureClass)
                 _fc = value
-                If String.IsNullOrEmpty(Name) AndAlso value IsNot Nothing Then Name = value.AliasName
+                If String.IsNullOrEmpty(Name) AndAlso TypeOf value Is IDataset Then Name = CType(value, IDataset).Name
             End Set
         End Property
         ''' <summary>The object ids of the selected features.</summary>
@@ -334,7 +321,7 @@ Namespace ESRI.ArcGIS.Carto
             Dim cur = _fc.Search(Nothing, False)
             Dim f = cur.NextFeature()
             Do While f IsNot Nothing
-                If f.Shape IsNot Nothing AndAlso Not f.Shape.IsEmpty Then
+                If f.Shape IsNot Nothing AndAlso Not CType(f.Shape, GeometryBase).IsEmpty Then
                     Dim e = f.Shape.Envelope
                     If e.XMin <= env.XMax AndAlso e.XMax >= env.XMin AndAlso e.YMin <= env.YMax AndAlso e.YMax >= env.YMin Then
                         result.Add(New FeatureIdentifyObj(f))

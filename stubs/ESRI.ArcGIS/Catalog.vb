@@ -13,11 +13,9 @@ Namespace ESRI.ArcGIS.Catalog
 
     Public Interface IEnumGxObject
         Function [Next]() As IGxObject
-        Sub Reset()
     End Interface
 
     Public Interface IGxObjectFilter
-        ReadOnly Property Description As String
     End Interface
 
     Public Interface IGxDialog
@@ -42,7 +40,7 @@ Namespace ESRI.ArcGIS.Catalog
     ''' <summary>A filter: its description, the file patterns it offers, and whether it picks folders.</summary>
     Public MustInherit Class GxFilterBase
         Implements IGxObjectFilter
-        Public ReadOnly Property Description As String Implements IGxObjectFilter.Description
+        Friend ReadOnly Description As String
         Friend ReadOnly Patterns As String
         Friend ReadOnly PicksFolder As Boolean
         Protected Sub New(description As String, patterns As String, Optional picksFolder As Boolean = False)
@@ -152,9 +150,6 @@ Namespace ESRI.ArcGIS.Catalog
             _i += 1
             Return _items(_i - 1)
         End Function
-        Public Sub Reset() Implements IEnumGxObject.Reset
-            _i = 0
-        End Sub
     End Class
 
     ''' <summary>A layer file (.lyr) seen through the catalog.</summary>

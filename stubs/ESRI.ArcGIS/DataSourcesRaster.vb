@@ -28,7 +28,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
 
     Public Interface IEnumRasterBand
         Function [Next]() As IRasterBand
-        Sub Reset()
     End Interface
 
     Public Interface IRasterBand
@@ -42,8 +41,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Sub Recalculate()
         ReadOnly Property Minimum As Double
         ReadOnly Property Maximum As Double
-        ReadOnly Property Mean As Double
-        ReadOnly Property StandardDeviation As Double
     End Interface
 
     Public Interface IRasterSurface

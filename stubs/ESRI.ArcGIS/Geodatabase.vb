@@ -42,11 +42,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         esriFTSimple = 1
     End Enum
 
-    Public Enum esriSpatialRelEnum
-        esriSpatialRelUndefined = 0
-        esriSpatialRelIntersects = 1
-    End Enum
-
     Public Enum esriPlaneReferenceType
         esriPlaneReferenceAbove = 0
         esriPlaneReferenceBelow = 1
@@ -80,7 +75,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Function OpenFeatureClass(name As String) As IFeatureClass
         Function CreateFeatureClass(name As String, fields As IFields, clsid As UID, extClsid As UID, featureType As esriFeatureType,
                                     shapeFieldName As String, configKeyword As String) As IFeatureClass
-        Function OpenTable(name As String) As ITable
     End Interface
 
     Public Interface IRasterWorkspaceEx
@@ -113,12 +107,10 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface IEnumDatasetName
         Function [Next]() As IDatasetName
-        Sub Reset()
     End Interface
 
     Public Interface IEnumDataset
         Function [Next]() As IDataset
-        Sub Reset()
     End Interface
 
     ' ---------------------------------------------------------------- datasets
@@ -143,7 +135,6 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface ITable
         Function FindField(name As String) As Integer
-        ReadOnly Property Fields As IFields
         Function Search(queryFilter As IQueryFilter, recycling As Boolean) As ICursor
     End Interface
 
@@ -151,7 +142,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         ReadOnly Property ShapeType As esriGeometryType
         ReadOnly Property ShapeFieldName As String
         ReadOnly Property OIDFieldName As String
-        ReadOnly Property AliasName As String
         ReadOnly Property Fields As IFields
         ReadOnly Property FeatureDataset As IFeatureDataset
         Function FindField(name As String) As Integer
@@ -162,13 +152,11 @@ Namespace ESRI.ArcGIS.Geodatabase
         Function GetFeature(oid As Integer) As IFeature
         Function Insert(useBuffering As Boolean) As IFeatureCursor
         Function Search(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor
-        Function Update(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor
     End Interface
 
     Public Interface IRow
         Property Value(index As Integer) As Object
         ReadOnly Property OID As Integer
-        ReadOnly Property Fields As IFields
         Sub Store()
         Sub Delete()
     End Interface
@@ -191,21 +179,11 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface IFeatureCursor
         Function NextFeature() As IFeature
         Function InsertFeature(buffer As IFeatureBuffer) As Object
-        Sub UpdateFeature(feature As IFeature)
-        Sub DeleteFeature()
         Sub Flush()
     End Interface
 
     Public Interface IQueryFilter
         Property WhereClause As String
-        Property SubFields As String
-    End Interface
-
-    Public Interface ISpatialFilter
-        Inherits IQueryFilter
-        Property Geometry As IGeometry
-        Property GeometryField As String
-        Property SpatialRel As esriSpatialRelEnum
     End Interface
 
     Public Interface IField
@@ -227,7 +205,6 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface IFields
         ReadOnly Property FieldCount As Integer
         ReadOnly Property Field(index As Integer) As IField
-        Function FindField(name As String) As Integer
     End Interface
 
     Public Interface IFields2
@@ -274,23 +251,10 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Class QueryFilter
         Implements IQueryFilter
         Public Property WhereClause As String = "" Implements IQueryFilter.WhereClause
-        Public Property SubFields As String = "*" Implements IQueryFilter.SubFields
     End Class
 
     Public Class QueryFilterClass
         Inherits QueryFilter
-    End Class
-
-    Public Class SpatialFilter
-        Inherits QueryFilter
-        Implements ISpatialFilter
-        Public Property Geometry As IGeometry Implements ISpatialFilter.Geometry
-        Public Property GeometryField As String = "Shape" Implements ISpatialFilter.GeometryField
-        Public Property SpatialRel As esriSpatialRelEnum Implements ISpatialFilter.SpatialRel
-    End Class
-
-    Public Class SpatialFilterClass
-        Inherits SpatialFilter
     End Class
 
     Public Class Field
@@ -320,7 +284,7 @@ Namespace ESRI.ArcGIS.Geodatabase
             End Get
         End Property
         ''' <summary>Index of the field, compared without regard to case; -1 when absent.</summary>
-        Public Function FindField(name As String) As Integer Implements IFields.FindField
+        Friend Function FindField(name As String) As Integer
             Return Items.FindIndex(Function(f) String.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase))
         End Function
         Public Sub AddField(field As IField) Implements IFieldsEdit.AddField
@@ -407,9 +371,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             _i += 1
             Return _items(_i - 1)
         End Function
-        Public Sub Reset() Implements IEnumDatasetName.Reset
-            _i = 0
-        End Sub
     End Class
 
     Friend Class EnumDataset
@@ -424,9 +385,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             _i += 1
             Return _items(_i - 1)
         End Function
-        Public Sub Reset() Implements IEnumDataset.Reset
-            _i = 0
-        End Sub
     End Class
 
     ''' <summary>One object for every workspace interface the code casts a workspace to.</summary>
@@ -519,9 +477,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             End If
             Throw New NotSupportedException("IFeatureWorkspace.CreateFeatureClass")
         End Function
-        Public Function OpenTable(name As String) As ITable Implements IFeatureWorkspace.OpenTable
-            Throw New NotSupportedException("IFeatureWorkspace.OpenTable")
-        End Function
 
         Public Function OpenRasterDataset(name As String) As IRasterDataset Implements IRasterWorkspaceEx.OpenRasterDataset, DataSourcesRaster.IRasterWorkspace.OpenRasterDataset
             Throw New NotSupportedException("IRasterWorkspace.OpenRasterDataset")
@@ -612,12 +567,7 @@ Namespace ESRI.ArcGIS.Geodatabase
                 Return OidField
             End Get
         End Property
-        Public ReadOnly Property AliasName As String Implements IFeatureClass.AliasName
-            Get
-                Return ClassName
-            End Get
-        End Property
-        Public ReadOnly Property Fields As IFields Implements IFeatureClass.Fields, ITable.Fields
+        Public ReadOnly Property Fields As IFields Implements IFeatureClass.Fields
             Get
                 Return Schema
             End Get
@@ -667,9 +617,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Function Search(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor Implements IFeatureClass.Search
             Return New FeatureCursor(Me, Matching(queryFilter))
         End Function
-        Public Function Update(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor Implements IFeatureClass.Update
-            Return New FeatureCursor(Me, Matching(queryFilter))
-        End Function
         Private Function SearchRows(queryFilter As IQueryFilter, recycling As Boolean) As ICursor Implements ITable.Search
             Return New FeatureCursor(Me, Matching(queryFilter))
         End Function
@@ -678,7 +625,7 @@ Namespace ESRI.ArcGIS.Geodatabase
             Get
                 Dim e As New Envelope() With {.SpatialReference = SpatialReference}
                 For Each r In Rows
-                    If r.Geometry Is Nothing OrElse r.Geometry.IsEmpty Then Continue For
+                    If r.Geometry Is Nothing OrElse CType(r.Geometry, GeometryBase).IsEmpty Then Continue For
                     Dim g = r.Geometry.Envelope
                     If e.IsEmpty Then
                         e.PutCoords(g.XMin, g.YMin, g.XMax, g.YMax)
@@ -744,11 +691,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public ReadOnly Property OID As Integer Implements IRow.OID
             Get
                 Return _oid
-            End Get
-        End Property
-        Public ReadOnly Property Fields As IFields Implements IRow.Fields
-            Get
-                Return Owner.Schema
             End Get
         End Property
         Public Property Value(index As Integer) As Object Implements IRow.Value, IFeatureBuffer.Value
@@ -833,14 +775,6 @@ Namespace ESRI.ArcGIS.Geodatabase
             _inserted = True
             Return src.InsertCopy().OID
         End Function
-        Public Sub UpdateFeature(feature As IFeature) Implements IFeatureCursor.UpdateFeature
-            _fc.Persist()
-        End Sub
-        Public Sub DeleteFeature() Implements IFeatureCursor.DeleteFeature
-            If _i = 0 Then Throw New InvalidOperationException("IFeatureCursor.DeleteFeature before NextFeature")
-            _fc.Rows.Remove(_rows(_i - 1))
-            _fc.Persist()
-        End Sub
         Public Sub Flush() Implements IFeatureCursor.Flush
             If _inserted Then _fc.Persist()
             _inserted = False
@@ -868,7 +802,7 @@ Namespace ESRI.ArcGIS.Geodatabase
     ''' quoted text (= &lt;&gt; &lt; &gt; &lt;= &gt;=), joined by AND / OR.
     ''' </summary>
     Friend Module WhereClause
-        Function Compile(where As String, schema As IFields) As Func(Of FeatureImpl, Boolean)
+        Function Compile(where As String, schema As Fields) As Func(Of FeatureImpl, Boolean)
             If String.IsNullOrWhiteSpace(where) Then Return Function(r) True
             Dim orParts = Text.RegularExpressions.Regex.Split(where, "\s+OR\s+", Text.RegularExpressions.RegexOptions.IgnoreCase)
             Dim ors As New List(Of List(Of Func(Of FeatureImpl, Boolean)))
@@ -882,7 +816,7 @@ Namespace ESRI.ArcGIS.Geodatabase
             Return Function(r) ors.Any(Function(ands) ands.All(Function(t) t(r)))
         End Function
 
-        Private Function Comparison(expr As String, schema As IFields) As Func(Of FeatureImpl, Boolean)
+        Private Function Comparison(expr As String, schema As Fields) As Func(Of FeatureImpl, Boolean)
             Dim m = Text.RegularExpressions.Regex.Match(expr, "^[""\[]?([^""\]\s=<>!]+)[""\]]?\s*(<>|!=|<=|>=|=|<|>)\s*(.+)$")
             If Not m.Success Then Throw New NotSupportedException("Where clause: " & expr)
             Dim idx As Integer = schema.FindField(m.Groups(1).Value)

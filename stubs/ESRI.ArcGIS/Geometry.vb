@@ -32,7 +32,6 @@ Namespace ESRI.ArcGIS.Geometry
 
     Public Interface ILinearUnit
         ReadOnly Property Name As String
-        ReadOnly Property MetersPerUnit As Double
     End Interface
 
     Public Interface IProjectedCoordinateSystem
@@ -44,7 +43,6 @@ Namespace ESRI.ArcGIS.Geometry
         ReadOnly Property GeometryType As esriGeometryType
         ReadOnly Property Envelope As IEnvelope
         Property SpatialReference As ISpatialReference
-        ReadOnly Property IsEmpty As Boolean
     End Interface
 
     Public Interface IPoint
@@ -52,7 +50,6 @@ Namespace ESRI.ArcGIS.Geometry
         Property X As Double
         Property Y As Double
         Property Z As Double
-        Sub PutCoords(x As Double, y As Double)
     End Interface
 
     Public Interface IEnvelope
@@ -81,7 +78,6 @@ Namespace ESRI.ArcGIS.Geometry
         Sub QueryPoint(extension As esriSegmentExtension, distanceAlongCurve As Double, asRatio As Boolean, outPoint As IPoint)
         Sub QueryPointAndDistance(extension As esriSegmentExtension, inPoint As IPoint, asRatio As Boolean, outPoint As IPoint,
                                   ByRef distanceAlongCurve As Double, ByRef distanceFromCurve As Double, ByRef bRightSide As Boolean)
-        Sub QueryNormal(extension As esriSegmentExtension, distanceAlongCurve As Double, asRatio As Boolean, length As Double, normal As ILine)
     End Interface
 
     Public Interface IPolycurve
@@ -105,7 +101,6 @@ Namespace ESRI.ArcGIS.Geometry
     Public Interface IPointCollection
         ReadOnly Property PointCount As Integer
         ReadOnly Property Point(i As Integer) As IPoint
-        Sub AddPoint(p As IPoint, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing)
     End Interface
 
     Public Interface IGeometryCollection
@@ -126,16 +121,8 @@ Namespace ESRI.ArcGIS.Geometry
         Function Contains(other As IGeometry) As Boolean
     End Interface
 
-    Public Interface ITopologicalOperator
-        Function Buffer(distance As Double) As IGeometry
-    End Interface
-
     Public Interface IZAware
         Property ZAware As Boolean
-    End Interface
-
-    Public Interface IArea
-        ReadOnly Property Area As Double
     End Interface
 
     ' ---------------------------------------------------------------- spatial references
@@ -154,7 +141,7 @@ Namespace ESRI.ArcGIS.Geometry
                 Return _name
             End Get
         End Property
-        Public ReadOnly Property MetersPerUnit As Double Implements ILinearUnit.MetersPerUnit
+        Public ReadOnly Property MetersPerUnit As Double
             Get
                 Return _mpu
             End Get
@@ -169,7 +156,7 @@ Namespace ESRI.ArcGIS.Geometry
             End Get
         End Property
         ''' <summary>The ESRI WKT text this reference was read from ("" when unknown).</summary>
-        Public Property Wkt As String = ""
+        Friend Property Wkt As String = ""
     End Class
 
     Public Class GeographicCoordinateSystem
@@ -266,7 +253,7 @@ Namespace ESRI.ArcGIS.Geometry
         Implements IGeometry, IClone, IZAware
         Public MustOverride ReadOnly Property GeometryType As esriGeometryType Implements IGeometry.GeometryType
         Public MustOverride ReadOnly Property Envelope As IEnvelope Implements IGeometry.Envelope
-        Public MustOverride ReadOnly Property IsEmpty As Boolean Implements IGeometry.IsEmpty
+        Public MustOverride ReadOnly Property IsEmpty As Boolean
         Public Property SpatialReference As ISpatialReference Implements IGeometry.SpatialReference
         Public Property ZAware As Boolean Implements IZAware.ZAware
         Public Function Clone() As IClone Implements IClone.Clone
@@ -285,9 +272,6 @@ Namespace ESRI.ArcGIS.Geometry
         End Sub
         Friend Sub New(x As Double, y As Double, Optional z As Double = 0)
             Me.X = x : Me.Y = y : Me.Z = z
-        End Sub
-        Public Sub PutCoords(x As Double, y As Double) Implements IPoint.PutCoords
-            Me.X = x : Me.Y = y
         End Sub
         Public Overrides ReadOnly Property GeometryType As esriGeometryType
             Get
@@ -463,9 +447,6 @@ Namespace ESRI.ArcGIS.Geometry
                                          ByRef distanceAlongCurve As Double, ByRef distanceFromCurve As Double, ByRef bRightSide As Boolean) Implements ICurve.QueryPointAndDistance
             GeometryMath.QueryPointAndDistance(AllParts(), inPoint, asRatio, outPoint, distanceAlongCurve, distanceFromCurve, bRightSide)
         End Sub
-        Public Sub QueryNormal(extension As esriSegmentExtension, distanceAlongCurve As Double, asRatio As Boolean, length As Double, normal As ILine) Implements ICurve.QueryNormal
-            GeometryMath.QueryNormal(AllParts(), distanceAlongCurve, asRatio, length, normal)
-        End Sub
         Friend Overridable Function AllParts() As List(Of List(Of Point))
             Return New List(Of List(Of Point)) From {Pts}
         End Function
@@ -480,9 +461,6 @@ Namespace ESRI.ArcGIS.Geometry
                 Return Pts(i).Copy()
             End Get
         End Property
-        Public Overridable Sub AddPoint(p As IPoint, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing) Implements IPointCollection.AddPoint
-            Pts.Add(New Point(p.X, p.Y, p.Z))
-        End Sub
         Public Overridable Sub AddSegmentCollection(segments As ISegmentCollection) Implements ISegmentCollection.AddSegmentCollection
             Dim src = TryCast(segments, CurveBase)
             If src Is Nothing Then Throw New NotSupportedException("ISegmentCollection.AddSegmentCollection")
@@ -575,7 +553,7 @@ Namespace ESRI.ArcGIS.Geometry
     ''' <summary>A geometry made of parts (paths of a polyline, rings of a polygon).</summary>
     Public MustInherit Class MultipartBase
         Inherits CurveBase
-        Implements IGeometryCollection, ITopologicalOperator, IRelationalOperator
+        Implements IGeometryCollection, IRelationalOperator
         Friend ReadOnly Parts As New List(Of CurveBase)
         Friend MustOverride Function NewPart() As CurveBase
 
@@ -658,9 +636,6 @@ Namespace ESRI.ArcGIS.Geometry
                 Throw New ArgumentOutOfRangeException("i")
             End Get
         End Property
-        Public Overrides Sub AddPoint(p As IPoint, Optional ByRef before As Object = Nothing, Optional ByRef after As Object = Nothing)
-            LastPart().AddPoint(p)
-        End Sub
         Public Overrides Sub AddSegmentCollection(segments As ISegmentCollection)
             LastPart().AddSegmentCollection(segments)
         End Sub
@@ -672,12 +647,6 @@ Namespace ESRI.ArcGIS.Geometry
             m.SpatialReference = SpatialReference
             m.ZAware = ZAware
             Return m
-        End Function
-        ''' <summary>The polygon within the distance of this geometry (NetTopologySuite's buffer).</summary>
-        Public Function Buffer(distance As Double) As IGeometry Implements ITopologicalOperator.Buffer
-            Dim g = NtsConvert.FromNts(NtsConvert.ToNts(Me).Buffer(distance), False)
-            g.SpatialReference = SpatialReference
-            Return g
         End Function
         Public Overridable Function Contains(other As IGeometry) As Boolean Implements IRelationalOperator.Contains
             Return NtsConvert.ToNts(Me).Contains(NtsConvert.ToNts(other))
@@ -699,7 +668,7 @@ Namespace ESRI.ArcGIS.Geometry
 
     Public Class Polygon
         Inherits MultipartBase
-        Implements IPolygon, IArea
+        Implements IPolygon
         Friend Overrides Function NewPart() As CurveBase
             Return New Ring()
         End Function
@@ -723,11 +692,6 @@ Namespace ESRI.ArcGIS.Geometry
                 If (r.SignedArea < 0) <> inside Then r.ReverseOrientation()
             Next
         End Sub
-        Public ReadOnly Property Area As Double Implements IArea.Area
-            Get
-                Return Parts.OfType(Of Ring).Sum(Function(r) r.SignedArea)
-            End Get
-        End Property
         ''' <summary>True when the point lies strictly inside the polygon (on the boundary counts as outside).</summary>
         Public Overrides Function Contains(other As IGeometry) As Boolean
             Dim p = TryCast(other, IPoint)
@@ -900,28 +864,6 @@ Namespace ESRI.ArcGIS.Geometry
             Next
             from = best
             If asRatio AndAlso walked > 0 Then along /= walked
-        End Sub
-
-        Sub QueryNormal(parts As List(Of List(Of Point)), d As Double, asRatio As Boolean, length As Double, normal As ILine)
-            Dim total As Double = parts.Sum(Function(p) PathLength(p))
-            If asRatio Then d *= total
-            Dim walked As Double = 0
-            For Each pts In parts
-                For i As Integer = 1 To pts.Count - 1
-                    Dim a = pts(i - 1), b = pts(i)
-                    Dim seg As Double = Math.Sqrt((b.X - a.X) ^ 2 + (b.Y - a.Y) ^ 2)
-                    If seg > 0 AndAlso (walked + seg >= d OrElse (pts Is parts.Last() AndAlso i = pts.Count - 1)) Then
-                        Dim t As Double = Math.Min(1, Math.Max(0, (d - walked) / seg))
-                        Dim px As Double = a.X + t * (b.X - a.X), py As Double = a.Y + t * (b.Y - a.Y)
-                        ' The normal points to the right of the curve's direction.
-                        Dim nx As Double = (b.Y - a.Y) / seg, ny As Double = -(b.X - a.X) / seg
-                        normal.FromPoint = New Point(px, py)
-                        normal.ToPoint = New Point(px + nx * length, py + ny * length)
-                        Return
-                    End If
-                    walked += seg
-                Next
-            Next
         End Sub
 
         Function PointInRing(pts As List(Of Point), x As Double, y As Double) As Boolean

@@ -44,16 +44,10 @@ Namespace ESRI.ArcGIS.Geoprocessor
 
         Public Property TemporaryMapLayers As Boolean
         Public Property AddOutputsToMap As Boolean = True
-        Public Property OverwriteOutput As Boolean
 
         Public Sub SetEnvironmentValue(environmentName As String, value As Object)
             _environment(environmentName) = value
         End Sub
-        Public Function GetEnvironmentValue(environmentName As String) As Object
-            Dim v As Object = Nothing
-            _environment.TryGetValue(environmentName, v)
-            Return v
-        End Function
 
         Public Sub ClearMessages()
             _messages.Clear()
@@ -65,9 +59,6 @@ Namespace ESRI.ArcGIS.Geoprocessor
         End Property
         Public Function GetMessage(index As Integer) As String
             Return _messages(index).Value
-        End Function
-        Public Function GetSeverity(index As Integer) As Integer
-            Return _messages(index).Key
         End Function
         Public ReadOnly Property MaxSeverity As Integer
             Get

@@ -14,7 +14,6 @@ Namespace ESRI.ArcGIS.esriSystem
     Public Interface IArray
         ReadOnly Property Count As Integer
         ReadOnly Property Element(index As Integer) As Object
-        Sub Add(unk As Object)
         Sub RemoveAll()
     End Interface
 
@@ -45,7 +44,7 @@ Namespace ESRI.ArcGIS.esriSystem
                 Return _items(index)
             End Get
         End Property
-        Public Sub Add(unk As Object) Implements IArray.Add
+        Public Sub Add(unk As Object)
             _items.Add(unk)
         End Sub
         Public Sub RemoveAll() Implements IArray.RemoveAll
