@@ -42,7 +42,8 @@ Public NotInheritable Class GCDExtension
     Private m_application As ESRI.ArcGIS.Framework.IApplication
     Private m_sCurrentProjectName As String = String.Empty
 
-    Public Property DoDPanel As DoDPanelCmd
+    ' The Change Detection panel's command (a DoDPanelCmd), handed over by the command itself.
+    Public Property DoDPanel As Object
     Public Property CurrentProjectUserControl As CurrentProjectUserControl
     Public Property CurrentProjectUserControlCmd As CurrentProjectUserControlCmd
 
@@ -54,6 +55,9 @@ Public NotInheritable Class GCDExtension
 
     Public Sub Startup(ByRef initializationData As Object) Implements IExtension.Startup
         m_application = TryCast(initializationData, ESRI.ArcGIS.Framework.IApplication)
+        ' The session starts with no project: nothing is loaded and nothing will be saved over a file.
+        ProjectManager.ds.Clear()
+        My.Settings.XMLFile = String.Empty
     End Sub
 
     Public Sub Shutdown() Implements IExtension.Shutdown

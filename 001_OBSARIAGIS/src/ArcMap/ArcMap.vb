@@ -26,6 +26,17 @@ Namespace ArcMap
             eTo
         End Enum
 
+        ''' <summary>The kinds of raster layer the add-in symbolizes.</summary>
+        Public Enum RasterLayerTypes
+            DEM
+            Slope
+            Density
+            ErrorSurface
+            DoD
+            ObjectFilteredPoints
+            PointQuality
+        End Enum
+
         ''' <summary>
         ''' True if the path is a file geodatabase or lies inside one, i.e. one of its folders ends in
         ''' ".gdb": "C:\data\survey.gdb" and "C:\data\survey.gdb\dem" both give True.

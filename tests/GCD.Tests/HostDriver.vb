@@ -1,0 +1,82 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports ArcMap
+
+''' <summary>
+''' Test plumbing: the host stand-in started with the add-in (GCD.dll beside the tests) and its main window shown, and a
+''' driver for the dialogs a command opens: while the command runs, a timer hands each form that opens to an answer
+''' (fill its fields, click its buttons; a message box is a form too, whose text MessageText reads).
+''' </summary>
+Public NotInheritable Class HostDriver
+    Implements IDisposable
+
+    Public Shared ReadOnly AddInPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GCD.dll")
+
+    Public ReadOnly App As HostApplication
+    Public ReadOnly Window As MainWindow
+
+    Public Sub New()
+        App = HostApplication.Start(AddInPath)
+        Window = App.CreateMainWindow()
+        Window.Show()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks a command as the user does (only if enabled; returns whether it ran); each form that opens
+    ''' meanwhile goes to answer. A form still open after 30 s is closed and the click fails.</summary>
+    Public Function Click(command As String, answer As Action(Of Form)) As Boolean
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim started As Date = Now
+        Dim failure As Exception = Nothing
+        Dim clicked As Boolean
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If (Now - started).TotalSeconds > 30 AndAlso Not seen.Contains(f) Then
+                            failure = If(failure, New TimeoutException("Left open: " & f.Text))
+                            f.Close()
+                        ElseIf f.Visible AndAlso seen.Add(f) Then
+                            f.BeginInvoke(New Action(Sub()
+                                                         Try
+                                                             answer(f)
+                                                         Catch ex As Exception
+                                                             failure = If(failure, ex)
+                                                             f.Close()
+                                                         End Try
+                                                     End Sub))
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            clicked = App.ClickCommand(command)
+            timer.Stop()
+        End Using
+        Application.DoEvents()
+        If failure IsNot Nothing Then Throw New Exception("Dialog answer failed: " & failure.Message, failure)
+        Return clicked
+    End Function
+
+    ''' <summary>The message of a message box form (Mono's MessageBoxForm); Nothing for any other form.</summary>
+    Public Shared Function MessageText(form As Form) As String
+        Dim field As FieldInfo = form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(field Is Nothing, Nothing, CStr(field.GetValue(form)))
+    End Function
+
+    ''' <summary>Answers Mono's open/save file dialog form with a file name.</summary>
+    Public Shared Sub ChooseFile(form As Form, fileName As String)
+        form.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName
+        form.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+    End Sub
+
+    ''' <summary>The control of a form with this name (searched in all its children).</summary>
+    Public Shared Function Find(Of T As Control)(form As Form, name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Window.Close()
+        Window.Dispose()
+        App.Shutdown()
+    End Sub
+End Class
