@@ -84,19 +84,27 @@ Public NotInheritable Class GCDExtension
         If CurrentProjectUserControlCmd IsNot Nothing Then
             CurrentProjectUserControlCmd.SetCurrentProject(m_sCurrentProjectName)
         Else
+            My.Settings.CurrentProjectName = m_sCurrentProjectName
             My.Settings.Save()
         End If
     End Sub
 
     ''' <summary>
-    ''' Leaves no current project: the project data, its file and the project box are cleared.
+    ''' Leaves no current project: the project data is saved and cleared, the project file forgotten,
+    ''' the project box cleared and the Change Detection panel hidden.
     ''' </summary>
     Public Sub CloseCurrentProject()
+        ProjectManager.save()
         ProjectManager.ds.Clear()
         m_sCurrentProjectName = String.Empty
         My.Settings.XMLFile = String.Empty
-        My.Settings.Save()
-        If CurrentProjectUserControl IsNot Nothing Then CurrentProjectUserControl.CurrentProjectName = String.Empty
+        If CurrentProjectUserControlCmd IsNot Nothing Then
+            CurrentProjectUserControlCmd.SetCurrentProject(String.Empty)
+        Else
+            My.Settings.CurrentProjectName = String.Empty
+            My.Settings.Save()
+        End If
+        If DoDPanel IsNot Nothing AndAlso DoDPanel.Checked Then DoDPanel.Visible = False
     End Sub
 
 End Class

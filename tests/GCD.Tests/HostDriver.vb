@@ -25,7 +25,8 @@ Public NotInheritable Class HostDriver
     ''' <summary>Clicks a command as the user does (only if enabled; returns whether it ran); each form that opens
     ''' meanwhile goes to answer. A form still open after 30 s is closed and the click fails.</summary>
     Public Function Click(command As String, answer As Action(Of Form)) As Boolean
-        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
+        Dim seen As New HashSet(Of Form)(before)
         Dim started As Date = Now
         Dim failure As Exception = Nothing
         Dim clicked As Boolean
@@ -52,6 +53,10 @@ Public NotInheritable Class HostDriver
             clicked = App.ClickCommand(command)
             timer.Stop()
         End Using
+        ' A dialog that is closed but not disposed would be disposed by its finalizer, which Mono's forms do not survive.
+        For Each f As Form In seen.Except(before).Except(Application.OpenForms.Cast(Of Form)()).ToList()
+            f.Dispose()
+        Next
         Application.DoEvents()
         If failure IsNot Nothing Then Throw New Exception("Dialog answer failed: " & failure.Message, failure)
         Return clicked

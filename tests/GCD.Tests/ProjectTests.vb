@@ -1,0 +1,81 @@
+Imports System.Windows.Forms
+Imports ESRI.ArcGIS.esriSystem
+Imports GCD
+
+Public Class ProjectTests
+
+    Private Shared Function Extension(host As HostDriver) As GCDExtension
+        Return CType(host.App.FindExtensionByCLSID(New UIDClass With {.Value = CommandAndToolbarConsts.Extension_GUID}), GCDExtension)
+    End Function
+
+    ''' <summary>Clicks New..., fills the dialog and clicks OK (then Cancel, if the dialog is still open); returns the messages shown.</summary>
+    Private Shared Function NewProject(host As HostDriver, name As String, folder As String) As List(Of String)
+        Dim messages As New List(Of String)
+        Assert.True(host.Click("New...",
+            Sub(f)
+                If TypeOf f Is CreateNewProjectForm Then
+                    HostDriver.Find(Of TextBox)(f, "txtName").Text = name
+                    HostDriver.Find(Of TextBox)(f, "txtDescription").Text = "Reach survey"
+                    HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = folder
+                    HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+                    If f.Visible Then HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
+                Else
+                    messages.Add(HostDriver.MessageText(f))
+                    f.Close()
+                End If
+            End Sub))
+        Return messages
+    End Function
+
+    <Fact>
+    Public Sub NewProjectIsSavedShownAndOpenedAgain()
+        Using t As New TempFolder
+            Dim folder As String = t.Child("reach")
+            Dim xml As String = Path.Combine(folder, "UpperReach.xml")
+            Using host As New HostDriver
+                Assert.Empty(NewProject(host, "Upper Reach", folder))
+                Assert.True(File.Exists(xml))
+                Assert.Equal("Upper Reach", Extension(host).CurrentProjectUserControl.txtCurrentProject.Text)
+                Assert.True(host.App.FindCommand("Close").Enabled)
+                ' A row another form adds and saves.
+                ProjectManager.ds.DoDTable.AddDoDTableRow("DoD1", "2006", "2004", "")
+                ProjectManager.save()
+            End Using
+            Using host As New HostDriver
+                Assert.False(Extension(host).IsCurrentProject())
+                Assert.True(host.Click("Open...", Sub(f) HostDriver.ChooseFile(f, xml)))
+                Assert.Equal("Upper Reach", Extension(host).CurrentProjectName)
+                Assert.Equal("Upper Reach", Extension(host).CurrentProjectUserControl.txtCurrentProject.Text)
+                Dim project As ProjectDS.ProjectRow = ProjectManager.ds.Project.Single()
+                Assert.Equal({"Reach survey", folder, folder}, {project.Description, project.OutputDirectory, project.XMLDirectory})
+                Assert.Equal(GetType(GCDExtension).Assembly.GetName().Version.ToString(), project.GCDVersion)
+                Assert.Equal("DoD1", ProjectManager.ds.DoDTable.Single().Name)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CloseLeavesNoProjectAndDisablesItsCommands()
+        Using t As New TempFolder, host As New HostDriver
+            Assert.Empty(NewProject(host, "Lower Reach", t.Path))
+            Assert.True(host.Click("Close", Sub(f) f.Close()))
+            Assert.False(Extension(host).IsCurrentProject())
+            Assert.Equal("", Extension(host).CurrentProjectUserControl.txtCurrentProject.Text)
+            Assert.Equal(0, ProjectManager.ds.Project.Count)
+            Assert.False(host.App.FindCommand("Close").Enabled)
+            Assert.True(File.Exists(t.Child("LowerReach.xml")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmptyNameShowsTheMessageAndCreatesNothing()
+        Using t As New TempFolder, host As New HostDriver
+            Dim folder As String = t.Child("nothing")
+            Assert.Equal({Global.GCD.My.Resources.Resources.errProjectName}, NewProject(host, "", folder))
+            Assert.False(Directory.Exists(folder))
+            Assert.False(Extension(host).IsCurrentProject())
+            Assert.Equal(0, ProjectManager.ds.Project.Count)
+        End Using
+    End Sub
+
+End Class
