@@ -102,7 +102,8 @@ Public NotInheritable Class OpenProjectCmd
         pUID.Value = CommandAndToolbarConsts.Extension_GUID
         Dim pExtension As IExtension = m_application.FindExtensionByCLSID(pUID)
         If TypeOf pExtension Is GCDExtension Then
-            ProjectManager.ds.Clear()
+            ' The project open until now is saved and closed.
+            DirectCast(pExtension, GCDExtension).CloseCurrentProject()
             ProjectManager.ds.ReadXml(sXMLFile)
             DirectCast(pExtension, GCDExtension).SetCurrentProject(sXMLFile)
         End If
