@@ -42,7 +42,8 @@ Public NotInheritable Class GCDExtension
     Private m_application As ESRI.ArcGIS.Framework.IApplication
     Private m_sCurrentProjectName As String = String.Empty
 
-    Public Property DoDPanel As DoDPanelCmd
+    ' The Change Detection panel's command (a DoDPanelCmd), handed over by the command itself.
+    Public Property DoDPanel As Object
     Public Property CurrentProjectUserControl As CurrentProjectUserControl
     Public Property CurrentProjectUserControlCmd As CurrentProjectUserControlCmd
 
@@ -54,6 +55,9 @@ Public NotInheritable Class GCDExtension
 
     Public Sub Startup(ByRef initializationData As Object) Implements IExtension.Startup
         m_application = TryCast(initializationData, ESRI.ArcGIS.Framework.IApplication)
+        ' The session starts with no project: nothing is loaded and nothing will be saved over a file.
+        ProjectManager.ds.Clear()
+        My.Settings.XMLFile = String.Empty
     End Sub
 
     Public Sub Shutdown() Implements IExtension.Shutdown
@@ -80,19 +84,27 @@ Public NotInheritable Class GCDExtension
         If CurrentProjectUserControlCmd IsNot Nothing Then
             CurrentProjectUserControlCmd.SetCurrentProject(m_sCurrentProjectName)
         Else
+            My.Settings.CurrentProjectName = m_sCurrentProjectName
             My.Settings.Save()
         End If
     End Sub
 
     ''' <summary>
-    ''' Leaves no current project: the project data, its file and the project box are cleared.
+    ''' Leaves no current project: the project data is saved and cleared, the project file forgotten,
+    ''' the project box cleared and the Change Detection panel hidden.
     ''' </summary>
     Public Sub CloseCurrentProject()
+        ProjectManager.save()
         ProjectManager.ds.Clear()
         m_sCurrentProjectName = String.Empty
         My.Settings.XMLFile = String.Empty
-        My.Settings.Save()
-        If CurrentProjectUserControl IsNot Nothing Then CurrentProjectUserControl.CurrentProjectName = String.Empty
+        If CurrentProjectUserControlCmd IsNot Nothing Then
+            CurrentProjectUserControlCmd.SetCurrentProject(String.Empty)
+        Else
+            My.Settings.CurrentProjectName = String.Empty
+            My.Settings.Save()
+        End If
+        If DoDPanel IsNot Nothing AndAlso DoDPanel.Checked Then DoDPanel.Visible = False
     End Sub
 
 End Class
