@@ -40,13 +40,21 @@ Namespace ESRI.ArcGIS.CatalogUI
                     d.FilterIndex = _default + 1
                     If RememberLocation AndAlso s_lastFolder IsNot Nothing Then d.InitialDirectory = s_lastFolder
                     If d.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
-                    picked.AddRange(d.FileNames)
+                    picked.AddRange(d.FileNames.Select(AddressOf CatalogPath))
                 End Using
             End If
             If picked.Count = 0 Then Return False
             s_lastFolder = IO.Path.GetDirectoryName(picked(0))
             selection = New EnumGxObject(picked.Select(Function(p) CType(New GxFileObject(p), IGxObject)))
             Return True
+        End Function
+
+        ''' <summary>The catalog path of a picked file: a dataset inside a *.gdb folder is named without its
+        ''' file's extension (x.gdb/roads.shp is the feature class x.gdb/roads); any other file keeps its name.</summary>
+        Friend Shared Function CatalogPath(file As String) As String
+            Dim folder As String = IO.Path.GetDirectoryName(file)
+            If folder Is Nothing OrElse Not folder.EndsWith(".gdb", StringComparison.OrdinalIgnoreCase) Then Return file
+            Return IO.Path.Combine(folder, IO.Path.GetFileNameWithoutExtension(file))
         End Function
     End Class
 

@@ -1,6 +1,6 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.Geodatabase: only the members this project calls.
-' Feature classes hold their fields and rows in memory (an in-memory workspace keeps them there; the
-' file-backed ones get their rows from the feature engine). Workspaces are folders (shapefiles, rasters),
+' Feature classes are those of the feature engine (Engine/FeatureStore.vb), seen through these interfaces by
+' the classes in Engine/FeatureObjects.vb. Workspaces are folders (shapefiles, rasters),
 ' *.gdb folders (file geodatabases) or in-memory scratch workspaces.
 
 Imports ESRI.ArcGIS.esriSystem
@@ -348,9 +348,9 @@ Namespace ESRI.ArcGIS.Geodatabase
         Tin
     End Enum
 
-    ''' <summary>The feature classes of one in-memory workspace.</summary>
+    ''' <summary>The feature classes of one in-memory workspace (an in-memory workspace of the feature engine).</summary>
     Friend Class InMemoryStore
-        Public ReadOnly Classes As New Dictionary(Of String, FeatureClassImpl)(StringComparer.OrdinalIgnoreCase)
+        Public ReadOnly Features As StandIn.FeatureWorkspace = StandIn.FeatureWorkspace.CreateInMemory("in_memory")
     End Class
 
     Friend Class DatasetNameImpl
@@ -416,8 +416,9 @@ Namespace ESRI.ArcGIS.Geodatabase
 
         Public ReadOnly Property Datasets(datasetType As esriDatasetType) As IEnumDataset Implements IWorkspace.Datasets
             Get
-                If Kind = WorkspaceKind.InMemory Then Return New EnumDataset(Memory.Classes.Values)
-                Throw New NotSupportedException("IWorkspace.Datasets")
+                Dim items As New List(Of IDataset)
+                If datasetType = esriDatasetType.esriDTAny OrElse datasetType = esriDatasetType.esriDTFeatureClass Then items.AddRange(FeatureBridge.FeatureClasses(Me))
+                Return New EnumDataset(items)
             End Get
         End Property
         ''' <summary>
@@ -427,7 +428,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         ''' </summary>
         Friend Function NamesOf(datasetType As esriDatasetType) As List(Of String)
             If Kind = WorkspaceKind.InMemory Then
-                If datasetType = esriDatasetType.esriDTAny OrElse datasetType = esriDatasetType.esriDTFeatureClass Then Return Memory.Classes.Keys.ToList()
+                If datasetType = esriDatasetType.esriDTAny OrElse datasetType = esriDatasetType.esriDTFeatureClass Then Return Memory.Features.FeatureClassNames()
                 Return New List(Of String)
             End If
             Dim result As New List(Of String)
@@ -461,21 +462,11 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Property
 
         Public Function OpenFeatureClass(name As String) As IFeatureClass Implements IFeatureWorkspace.OpenFeatureClass
-            If Kind = WorkspaceKind.InMemory Then
-                Dim fc As FeatureClassImpl = Nothing
-                If Memory.Classes.TryGetValue(name, fc) Then Return fc
-                Throw New Runtime.InteropServices.COMException("Feature class " & name & " not found in the in-memory workspace.")
-            End If
-            Throw New NotSupportedException("IFeatureWorkspace.OpenFeatureClass")
+            Return FeatureBridge.OpenFeatureClass(Me, name)
         End Function
         Public Function CreateFeatureClass(name As String, fields As IFields, clsid As UID, extClsid As UID, featureType As esriFeatureType,
                                            shapeFieldName As String, configKeyword As String) As IFeatureClass Implements IFeatureWorkspace.CreateFeatureClass
-            If Kind = WorkspaceKind.InMemory Then
-                Dim fc As New FeatureClassImpl(Me, name, fields, shapeFieldName)
-                Memory.Classes(name) = fc
-                Return fc
-            End If
-            Throw New NotSupportedException("IFeatureWorkspace.CreateFeatureClass")
+            Return FeatureBridge.CreateFeatureClass(Me, name, fields)
         End Function
 
         Public Function OpenRasterDataset(name As String) As IRasterDataset Implements IRasterWorkspaceEx.OpenRasterDataset, DataSourcesRaster.IRasterWorkspace.OpenRasterDataset
@@ -509,345 +500,5 @@ Namespace ESRI.ArcGIS.Geodatabase
             Throw New NotSupportedException("IDataset.Delete (workspace)")
         End Sub
     End Class
-
-    ''' <summary>A feature class: its schema and its rows, kept in memory.</summary>
-    Friend Class FeatureClassImpl
-        Implements IFeatureClass, IGeoDataset, IDataset, ITable
-        Friend ReadOnly Owner As WorkspaceImpl
-        Friend ReadOnly ClassName As String
-        Friend ReadOnly Schema As New Fields()
-        Friend ReadOnly Rows As New List(Of FeatureImpl)
-        Friend NextOid As Integer
-        Friend ShapeField As String = "Shape"
-        Friend OidField As String = "FID"
-
-        Public Sub New(owner As WorkspaceImpl, name As String, fields As IFields, shapeFieldName As String)
-            Me.Owner = owner : ClassName = name
-            If Not String.IsNullOrEmpty(shapeFieldName) Then ShapeField = shapeFieldName
-            Dim hasOid As Boolean = False
-            If fields IsNot Nothing Then
-                For i As Integer = 0 To fields.FieldCount - 1
-                    If fields.Field(i).Type = esriFieldType.esriFieldTypeOID Then hasOid = True : OidField = fields.Field(i).Name
-                Next
-            End If
-            If Not hasOid Then Schema.AddField(New Field With {.Name = OidField, .Type = esriFieldType.esriFieldTypeOID, .Length = 4})
-            If fields IsNot Nothing Then
-                For i As Integer = 0 To fields.FieldCount - 1
-                    Schema.AddField(fields.Field(i))
-                    If fields.Field(i).Type = esriFieldType.esriFieldTypeGeometry Then ShapeField = fields.Field(i).Name
-                Next
-            End If
-        End Sub
-
-        Friend ReadOnly Property GeometryDefinition As IGeometryDef
-            Get
-                Dim i As Integer = Schema.FindField(ShapeField)
-                If i < 0 Then Return Nothing
-                Return Schema.Field(i).GeometryDef
-            End Get
-        End Property
-
-        ''' <summary>Called after rows change; the file-backed classes write themselves back here.</summary>
-        Friend Overridable Sub Persist()
-        End Sub
-
-        Public ReadOnly Property ShapeType As esriGeometryType Implements IFeatureClass.ShapeType
-            Get
-                Dim gd = GeometryDefinition
-                Return If(gd Is Nothing, esriGeometryType.esriGeometryNull, gd.GeometryType)
-            End Get
-        End Property
-        Public ReadOnly Property ShapeFieldName As String Implements IFeatureClass.ShapeFieldName
-            Get
-                Return ShapeField
-            End Get
-        End Property
-        Public ReadOnly Property OIDFieldName As String Implements IFeatureClass.OIDFieldName
-            Get
-                Return OidField
-            End Get
-        End Property
-        Public ReadOnly Property Fields As IFields Implements IFeatureClass.Fields
-            Get
-                Return Schema
-            End Get
-        End Property
-        Public ReadOnly Property FeatureDataset As IFeatureDataset Implements IFeatureClass.FeatureDataset
-            Get
-                Return Nothing
-            End Get
-        End Property
-        Public Function FindField(name As String) As Integer Implements IFeatureClass.FindField, ITable.FindField
-            Return Schema.FindField(name)
-        End Function
-        Public Sub AddField(field As IField) Implements IFeatureClass.AddField
-            Schema.AddField(field)
-            For Each r In Rows
-                r.Values.Add(DBNull.Value)
-            Next
-            Persist()
-        End Sub
-
-        Friend Function Matching(filter As IQueryFilter) As List(Of FeatureImpl)
-            Dim where As String = If(filter Is Nothing, "", filter.WhereClause)
-            Dim test = WhereClause.Compile(where, Schema)
-            Return Rows.Where(Function(r) test(r)).ToList()
-        End Function
-
-        Public Function FeatureCount(queryFilter As IQueryFilter) As Integer Implements IFeatureClass.FeatureCount
-            Return Matching(queryFilter).Count
-        End Function
-        Public Function CreateFeatureBuffer() As IFeatureBuffer Implements IFeatureClass.CreateFeatureBuffer
-            Return New FeatureImpl(Me, -1)
-        End Function
-        Public Function CreateFeature() As IFeature Implements IFeatureClass.CreateFeature
-            Dim f As New FeatureImpl(Me, NextOid)
-            NextOid += 1
-            Rows.Add(f)
-            Return f
-        End Function
-        Public Function GetFeature(oid As Integer) As IFeature Implements IFeatureClass.GetFeature
-            Dim f = Rows.FirstOrDefault(Function(r) r.OID = oid)
-            If f Is Nothing Then Throw New Runtime.InteropServices.COMException("A feature with OID " & oid & " does not exist in " & ClassName & ".")
-            Return f
-        End Function
-        Public Function Insert(useBuffering As Boolean) As IFeatureCursor Implements IFeatureClass.Insert
-            Return New FeatureCursor(Me, New List(Of FeatureImpl))
-        End Function
-        Public Function Search(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor Implements IFeatureClass.Search
-            Return New FeatureCursor(Me, Matching(queryFilter))
-        End Function
-        Private Function SearchRows(queryFilter As IQueryFilter, recycling As Boolean) As ICursor Implements ITable.Search
-            Return New FeatureCursor(Me, Matching(queryFilter))
-        End Function
-
-        Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent
-            Get
-                Dim e As New Envelope() With {.SpatialReference = SpatialReference}
-                For Each r In Rows
-                    If r.Geometry Is Nothing OrElse CType(r.Geometry, GeometryBase).IsEmpty Then Continue For
-                    Dim g = r.Geometry.Envelope
-                    If e.IsEmpty Then
-                        e.PutCoords(g.XMin, g.YMin, g.XMax, g.YMax)
-                    Else
-                        e.PutCoords(Math.Min(e.XMin, g.XMin), Math.Min(e.YMin, g.YMin), Math.Max(e.XMax, g.XMax), Math.Max(e.YMax, g.YMax))
-                    End If
-                Next
-                Return e
-            End Get
-        End Property
-        Public ReadOnly Property SpatialReference As ISpatialReference Implements IGeoDataset.SpatialReference
-            Get
-                Dim gd = GeometryDefinition
-                Return If(gd Is Nothing, Nothing, gd.SpatialReference)
-            End Get
-        End Property
-
-        Public ReadOnly Property Name As String Implements IDataset.Name
-            Get
-                Return ClassName
-            End Get
-        End Property
-        Public ReadOnly Property BrowseName As String Implements IDataset.BrowseName
-            Get
-                Return ClassName
-            End Get
-        End Property
-        Public ReadOnly Property Workspace As IWorkspace Implements IDataset.Workspace
-            Get
-                Return Owner
-            End Get
-        End Property
-        Public ReadOnly Property FullName As IName Implements IDataset.FullName
-            Get
-                Throw New NotSupportedException("IDataset.FullName (feature class)")
-            End Get
-        End Property
-        Public Overridable Sub Delete() Implements IDataset.Delete
-            Rows.Clear()
-            If Owner IsNot Nothing AndAlso Owner.Kind = WorkspaceKind.InMemory Then
-                Owner.Memory.Classes.Remove(ClassName)
-                Return
-            End If
-            Throw New NotSupportedException("IDataset.Delete (feature class on disk)")
-        End Sub
-    End Class
-
-    ''' <summary>A row of a feature class; a feature buffer is the same object before it is inserted.</summary>
-    Friend Class FeatureImpl
-        Implements IFeature, IFeatureBuffer
-        Friend ReadOnly Owner As FeatureClassImpl
-        Friend ReadOnly Values As New List(Of Object)
-        Friend Geometry As IGeometry
-        Private _oid As Integer
-
-        Public Sub New(owner As FeatureClassImpl, oid As Integer)
-            Me.Owner = owner : _oid = oid
-            For i As Integer = 0 To owner.Schema.FieldCount - 1
-                Values.Add(DBNull.Value)
-            Next
-        End Sub
-
-        Public ReadOnly Property OID As Integer Implements IRow.OID
-            Get
-                Return _oid
-            End Get
-        End Property
-        Public Property Value(index As Integer) As Object Implements IRow.Value, IFeatureBuffer.Value
-            Get
-                Dim f = Owner.Schema.Field(index)
-                If f.Type = esriFieldType.esriFieldTypeOID Then Return _oid
-                If f.Type = esriFieldType.esriFieldTypeGeometry Then Return Geometry
-                Return Values(index)
-            End Get
-            Set(v As Object)
-                Dim f = Owner.Schema.Field(index)
-                If f.Type = esriFieldType.esriFieldTypeGeometry Then Geometry = CType(v, IGeometry) : Return
-                If f.Type = esriFieldType.esriFieldTypeOID Then Return
-                Values(index) = FieldValue.Coerce(v, f.Type)
-            End Set
-        End Property
-        Public Property Shape As IGeometry Implements IFeature.Shape, IFeatureBuffer.Shape
-            Get
-                Return Geometry
-            End Get
-            Set(g As IGeometry)
-                Geometry = g
-            End Set
-        End Property
-        Public ReadOnly Property ShapeCopy As IGeometry Implements IFeature.ShapeCopy
-            Get
-                If Geometry Is Nothing Then Return Nothing
-                Return CType(CType(Geometry, IClone).Clone(), IGeometry)
-            End Get
-        End Property
-        Public Sub Store() Implements IRow.Store
-            Owner.Persist()
-        End Sub
-        Public Sub Delete() Implements IRow.Delete
-            Owner.Rows.Remove(Me)
-            Owner.Persist()
-        End Sub
-
-        ''' <summary>A new row holding a copy of this buffer's values and shape.</summary>
-        Friend Function InsertCopy() As FeatureImpl
-            Dim f As New FeatureImpl(Owner, Owner.NextOid)
-            Owner.NextOid += 1
-            For i As Integer = 0 To Values.Count - 1
-                f.Values(i) = Values(i)
-            Next
-            If Geometry IsNot Nothing Then f.Geometry = CType(CType(Geometry, IClone).Clone(), IGeometry)
-            Owner.Rows.Add(f)
-            Return f
-        End Function
-    End Class
-
-    Friend Class FeatureCursor
-        Implements IFeatureCursor, ICursor
-        Private ReadOnly _fc As FeatureClassImpl
-        Private ReadOnly _rows As List(Of FeatureImpl)
-        Private _i As Integer
-        Private _inserted As Boolean
-        Public Sub New(fc As FeatureClassImpl, rows As List(Of FeatureImpl))
-            _fc = fc : _rows = rows
-        End Sub
-        Public Function NextFeature() As IFeature Implements IFeatureCursor.NextFeature
-            If _i >= _rows.Count Then Return Nothing
-            _i += 1
-            Return _rows(_i - 1)
-        End Function
-        Public Function NextRow() As IRow Implements ICursor.NextRow
-            Return NextFeature()
-        End Function
-        Public Function InsertFeature(buffer As IFeatureBuffer) As Object Implements IFeatureCursor.InsertFeature
-            Dim src = TryCast(buffer, FeatureImpl)
-            If src Is Nothing Then Throw New NotSupportedException("IFeatureCursor.InsertFeature(" & buffer.GetType().Name & ")")
-            If src.Owner IsNot _fc Then
-                ' A feature of another class: copy the values of the fields both classes share.
-                Dim b As New FeatureImpl(_fc, -1) With {.Geometry = src.Geometry}
-                For i As Integer = 0 To _fc.Schema.FieldCount - 1
-                    Dim j As Integer = src.Owner.Schema.FindField(_fc.Schema.Field(i).Name)
-                    If j >= 0 AndAlso _fc.Schema.Field(i).Type <> esriFieldType.esriFieldTypeOID AndAlso
-                       _fc.Schema.Field(i).Type <> esriFieldType.esriFieldTypeGeometry Then b.Values(i) = src.Values(j)
-                Next
-                src = b
-            End If
-            _inserted = True
-            Return src.InsertCopy().OID
-        End Function
-        Public Sub Flush() Implements IFeatureCursor.Flush
-            If _inserted Then _fc.Persist()
-            _inserted = False
-        End Sub
-    End Class
-
-    ''' <summary>Field values as plain .NET numbers and strings.</summary>
-    Friend Module FieldValue
-        Function Coerce(v As Object, t As esriFieldType) As Object
-            If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
-            Select Case t
-                Case esriFieldType.esriFieldTypeSmallInteger : Return CShort(v)
-                Case esriFieldType.esriFieldTypeInteger : Return CInt(v)
-                Case esriFieldType.esriFieldTypeSingle : Return CSng(v)
-                Case esriFieldType.esriFieldTypeDouble : Return CDbl(v)
-                Case esriFieldType.esriFieldTypeString : Return CStr(v)
-                Case esriFieldType.esriFieldTypeDate : Return CDate(v)
-                Case Else : Return v
-            End Select
-        End Function
-    End Module
-
-    ''' <summary>
-    ''' The where clauses the code writes: comparisons of a field ("F", [F] or F) with a number or a
-    ''' quoted text (= &lt;&gt; &lt; &gt; &lt;= &gt;=), joined by AND / OR.
-    ''' </summary>
-    Friend Module WhereClause
-        Function Compile(where As String, schema As Fields) As Func(Of FeatureImpl, Boolean)
-            If String.IsNullOrWhiteSpace(where) Then Return Function(r) True
-            Dim orParts = Text.RegularExpressions.Regex.Split(where, "\s+OR\s+", Text.RegularExpressions.RegexOptions.IgnoreCase)
-            Dim ors As New List(Of List(Of Func(Of FeatureImpl, Boolean)))
-            For Each o In orParts
-                Dim ands As New List(Of Func(Of FeatureImpl, Boolean))
-                For Each a In Text.RegularExpressions.Regex.Split(o, "\s+AND\s+", Text.RegularExpressions.RegexOptions.IgnoreCase)
-                    ands.Add(Comparison(a.Trim().Trim("("c, ")"c).Trim(), schema))
-                Next
-                ors.Add(ands)
-            Next
-            Return Function(r) ors.Any(Function(ands) ands.All(Function(t) t(r)))
-        End Function
-
-        Private Function Comparison(expr As String, schema As Fields) As Func(Of FeatureImpl, Boolean)
-            Dim m = Text.RegularExpressions.Regex.Match(expr, "^[""\[]?([^""\]\s=<>!]+)[""\]]?\s*(<>|!=|<=|>=|=|<|>)\s*(.+)$")
-            If Not m.Success Then Throw New NotSupportedException("Where clause: " & expr)
-            Dim idx As Integer = schema.FindField(m.Groups(1).Value)
-            If idx < 0 Then Throw New Runtime.InteropServices.COMException("An invalid SQL statement was used: field " & m.Groups(1).Value & " not found.")
-            Dim op As String = m.Groups(2).Value
-            Dim rhs As String = m.Groups(3).Value.Trim()
-            Dim isText As Boolean = rhs.StartsWith("'")
-            Dim textValue As String = If(isText, rhs.Trim("'"c).Replace("''", "'"), rhs)
-            Dim numValue As Double
-            If Not isText AndAlso Not Double.TryParse(rhs, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, numValue) Then
-                Throw New NotSupportedException("Where clause value: " & rhs)
-            End If
-            Return Function(r)
-                       Dim v = r.Value(idx)
-                       If v Is Nothing OrElse TypeOf v Is DBNull Then Return op = "<>" OrElse op = "!="
-                       Dim c As Integer
-                       If isText Then
-                           c = String.Compare(CStr(v), textValue, StringComparison.Ordinal)
-                       Else
-                           c = CDbl(v).CompareTo(numValue)
-                       End If
-                       Select Case op
-                           Case "=" : Return c = 0
-                           Case "<>", "!=" : Return c <> 0
-                           Case "<" : Return c < 0
-                           Case ">" : Return c > 0
-                           Case "<=" : Return c <= 0
-                           Case Else : Return c >= 0
-                       End Select
-                   End Function
-        End Function
-    End Module
 
 End Namespace

@@ -705,6 +705,43 @@ Namespace ESRI.ArcGIS.Geometry
         End Function
     End Class
 
+    ''' <summary>A set of points (what a multipoint feature class holds).</summary>
+    Public Class Multipoint
+        Inherits GeometryBase
+        Implements IPointCollection
+        Friend ReadOnly Pts As New List(Of Point)
+        Public Overrides ReadOnly Property GeometryType As esriGeometryType
+            Get
+                Return esriGeometryType.esriGeometryMultipoint
+            End Get
+        End Property
+        Public Overrides ReadOnly Property IsEmpty As Boolean
+            Get
+                Return Pts.Count = 0
+            End Get
+        End Property
+        Public Overrides ReadOnly Property Envelope As IEnvelope
+            Get
+                Return GeometryMath.EnvelopeOf(Pts, SpatialReference)
+            End Get
+        End Property
+        Public ReadOnly Property PointCount As Integer Implements IPointCollection.PointCount
+            Get
+                Return Pts.Count
+            End Get
+        End Property
+        Public ReadOnly Property PointAt(i As Integer) As IPoint Implements IPointCollection.Point
+            Get
+                Return Pts(i).Copy()
+            End Get
+        End Property
+        Friend Overrides Function DeepCopy() As GeometryBase
+            Dim m As New Multipoint() With {.SpatialReference = SpatialReference, .ZAware = ZAware}
+            m.Pts.AddRange(Pts.Select(Function(p) p.Copy()))
+            Return m
+        End Function
+    End Class
+
     ''' <summary>
     ''' Conversion between these geometries and NetTopologySuite's, which does the topological work
     ''' (and which the feature engine stores).
@@ -723,12 +760,15 @@ Namespace ESRI.ArcGIS.Geometry
             Return l
         End Function
 
-        Function ToNts(g As IGeometry) As Global.NetTopologySuite.Geometries.Geometry
-            Dim hasZ As Boolean = TypeOf g Is GeometryBase AndAlso CType(g, GeometryBase).ZAware
+        ''' <param name="withZ">Keep Z even when the geometry is not Z aware (for a Z feature class).</param>
+        Function ToNts(g As IGeometry, Optional withZ As Boolean = False) As Global.NetTopologySuite.Geometries.Geometry
+            Dim hasZ As Boolean = withZ OrElse (TypeOf g Is GeometryBase AndAlso CType(g, GeometryBase).ZAware)
             If TypeOf g Is Point Then
                 Dim p = CType(g, Point)
                 If p.IsEmpty Then Return Factory.CreatePoint()
                 Return Factory.CreatePoint(Coords({p}, hasZ)(0))
+            ElseIf TypeOf g Is Multipoint Then
+                Return Factory.CreateMultiPoint(Coords(CType(g, Multipoint).Pts, hasZ).Select(Function(c) Factory.CreatePoint(c)).ToArray())
             ElseIf TypeOf g Is Envelope Then
                 Dim e = CType(g, Envelope)
                 Return Factory.ToGeometry(New Global.NetTopologySuite.Geometries.Envelope(e.XMin, e.XMax, e.YMin, e.YMax))
@@ -767,6 +807,10 @@ Namespace ESRI.ArcGIS.Geometry
             If TypeOf n Is Global.NetTopologySuite.Geometries.Point Then
                 Dim p = CType(n, Global.NetTopologySuite.Geometries.Point)
                 result = If(p.IsEmpty, New Point(), PointsOf({p.Coordinate}, hasZ)(0))
+            ElseIf TypeOf n Is Global.NetTopologySuite.Geometries.MultiPoint Then
+                Dim mp As New Multipoint()
+                mp.Pts.AddRange(PointsOf(n.Coordinates, hasZ))
+                result = mp
             ElseIf TypeOf n Is Global.NetTopologySuite.Geometries.Polygon OrElse TypeOf n Is Global.NetTopologySuite.Geometries.MultiPolygon Then
                 Dim pg As New Polygon()
                 For i As Integer = 0 To n.NumGeometries - 1

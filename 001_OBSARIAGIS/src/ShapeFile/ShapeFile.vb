@@ -199,12 +199,12 @@ Namespace ShapeFile
 
             ' The builder objects are released once the class exists; only FC goes back to the
             ' caller.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(theWorkspace)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(geomDef)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(geomDefEdit)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(pSR)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objectFieldsClass)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(pFields)
+            Marshal.ReleaseComObject(theWorkspace)
+            Marshal.ReleaseComObject(geomDef)
+            Marshal.ReleaseComObject(geomDefEdit)
+            Marshal.ReleaseComObject(pSR)
+            Marshal.ReleaseComObject(objectFieldsClass)
+            Marshal.ReleaseComObject(pFields)
 
             Return FC
         End Function

@@ -1,0 +1,131 @@
+Imports System.Runtime.InteropServices
+Imports ESRI.ArcGIS.Carto
+Imports ESRI.ArcGIS.Geodatabase
+Imports ESRI.ArcGIS.Geometry
+Imports OBSARIA.GIS
+Imports OBSARIA.GIS.ArcMap.ArcMap
+Imports NtsFeature = NetTopologySuite.Features.Feature
+Imports NtsAttributes = NetTopologySuite.Features.AttributesTable
+Imports NtsShapefile = NetTopologySuite.IO.Esri.Shapefile
+
+''' <summary>Feature classes of the stand-in, through the library's own feature helpers.</summary>
+Public Class FeatureTests
+
+    Private Const Utm12 As String = "PROJCS[""NAD_1983_UTM_Zone_12N"",GEOGCS[""GCS_North_American_1983"",DATUM[""D_North_American_1983"",SPHEROID[""GRS_1980"",6378137.0,298.257222101]],PRIMEM[""Greenwich"",0.0],UNIT[""Degree"",0.0174532925199433]],PROJECTION[""Transverse_Mercator""],PARAMETER[""False_Easting"",500000.0],PARAMETER[""False_Northing"",0.0],PARAMETER[""Central_Meridian"",-111.0],PARAMETER[""Scale_Factor"",0.9996],PARAMETER[""Latitude_Of_Origin"",0.0],UNIT[""Meter"",1.0]]"
+
+    ''' <summary>Writes folder/name.shp with NetTopologySuite: a point per value at (value, 10 x value), field VAL, and a .prj.</summary>
+    Private Shared Function WritePoints(folder As String, name As String, ParamArray values As Integer()) As String
+        Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
+        Dim features = values.Select(Function(v) New NtsFeature(factory.CreatePoint(New NetTopologySuite.Geometries.Coordinate(v, 10 * v)),
+                                                                 New NtsAttributes From {{"VAL", v}})).ToList()
+        Dim shp As String = IO.Path.Combine(folder, name & ".shp")
+        NtsShapefile.WriteAllFeatures(features, shp, projection:=Utm12)
+        Return shp
+    End Function
+
+    <Fact>
+    Public Sub CreatedShapefileWithAddedFieldsOpensInNetTopologySuite()
+        Using t As New TempFolder
+            Dim sr As ISpatialReference = CType(Features.GetFeatureClass(WritePoints(t.Path, "input", 1)), IGeoDataset).SpatialReference
+            Assert.Equal("NAD_1983_UTM_Zone_12N", sr.Name)
+
+            Dim fc As IFeatureClass = Features.CreateNewShapeFile("out.shp", t.Path, esriGeometryType.esriGeometryPoint, False, sr)
+            Dim iName As Integer = ShapeFile.AddField(fc, "Name", esriFieldType.esriFieldTypeString, 12)
+            Dim iCount As Integer = ShapeFile.AddField(fc, "Count", esriFieldType.esriFieldTypeInteger)
+            Assert.Equal(iName, ShapeFile.AddField(fc, "NAME", esriFieldType.esriFieldTypeString, 12))
+            Assert.Equal({"FID", "Shape", "Id", "Name", "Count"}, Enumerable.Range(0, fc.Fields.FieldCount).Select(Function(i) fc.Fields.Field(i).Name))
+            Assert.Equal(esriFieldType.esriFieldTypeString, fc.Fields.Field(iName).Type)
+            Assert.Equal(12, fc.Fields.Field(iName).Length)
+            Assert.Equal(esriGeometryType.esriGeometryPoint, fc.Fields.Field(1).GeometryDef.GeometryType)
+
+            Dim buffer As IFeatureBuffer = fc.CreateFeatureBuffer()
+            Dim cursor As IFeatureCursor = fc.Insert(True)
+            For i As Integer = 1 To 3
+                buffer.Shape = New Point() With {.X = i, .Y = 10 * i}
+                buffer.Value(iName) = "p" & i
+                buffer.Value(iCount) = i
+                cursor.InsertFeature(buffer)
+            Next
+            cursor.Flush()
+            Assert.Equal(3L, Features.GetNumberOfFeatures(t.Child("out.shp")))
+
+            Dim read = NtsShapefile.ReadAllFeatures(t.Child("out.shp"))
+            Assert.Equal(3, read.Length)
+            Assert.Equal("p2", read(1).Attributes("Name"))
+            Assert.Equal(2, Convert.ToInt32(read(1).Attributes("Count")))
+            Assert.Equal(20.0, read(1).Geometry.Coordinate.Y)
+            Assert.Equal(Utm12, File.ReadAllText(t.Child("out.prj")).Trim())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FeaturesAreCountedWithAndWithoutWhereClause()
+        Using t As New TempFolder
+            Dim shp As String = WritePoints(t.Path, "pts", 1, 2, 3, 4)
+            Assert.Equal(4L, Features.GetNumberOfFeatures(shp))
+            Assert.Equal(2, Features.GetFeatureCount(shp, """VAL"" > 2"))
+            ' A class whose folder does not exist counts 0; a missing class in an existing folder is an error.
+            Assert.Equal(0L, Features.GetNumberOfFeatures(t.Child("nowhere/pts.shp")))
+            Assert.Throws(Of COMException)(Function() Features.GetFeatureClass(t.Child("missing.shp")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DataSourcesExistForShapefilesAndGdbFeatureClasses()
+        Using t As New TempFolder
+            Dim shp As String = WritePoints(t.Path, "pts", 1, 2, 3)
+            Dim points As New GISDataSource(shp)
+            Assert.Equal(BasicGISTypes.Point, points.Type)
+            Assert.True(points.Exists())
+            Assert.Equal(t.Path, points.Workspace.PathName)
+
+            Dim gdb As String = t.Child("survey.gdb")
+            Assert.True(FileGeodatabase.CreateFileGdbWorkspace(gdb))
+            Dim sr As ISpatialReference = CType(Features.GetFeatureClass(shp), IGeoDataset).SpatialReference
+            Features.CreateFeatureClass(IO.Path.Combine(gdb, "lines"), esriGeometryType.esriGeometryPolyline, False, sr)
+            Dim lines As New GISDataSource(IO.Path.Combine(gdb, "lines"))
+            Assert.Equal(BasicGISTypes.Line, lines.Type)
+            Assert.True(lines.Exists())
+            Assert.Equal(gdb, lines.Folder)
+
+            ' A feature class the .gdb does not hold cannot be opened.
+            Assert.Throws(Of COMException)(Function() New GISDataSource(IO.Path.Combine(gdb, "missing")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LineEndsGoToAnInMemoryPointClassInTheLayersSpatialReference()
+        Using t As New TempFolder
+            Dim layer As ILayer = New GISDataSource(WritePoints(t.Path, "pts", 1)).Layer
+            Dim line As IPolyline = New Polyline()
+            line.FromPoint = New Point() With {.X = 1, .Y = 2}
+            line.ToPoint = New Point() With {.X = 5, .Y = 2}
+
+            Dim fc As IFeatureClass = Features.ConvertLineToFeatureclass(layer, line)
+            Assert.Equal(2, fc.FeatureCount(Nothing))
+            Assert.Equal("NAD_1983_UTM_Zone_12N", CType(fc, IGeoDataset).SpatialReference.Name)
+            Dim env As IEnvelope = CType(fc, IGeoDataset).Extent
+            Assert.Equal({1.0, 2.0, 5.0, 2.0}, {env.XMin, env.YMin, env.XMax, env.YMax})
+            CType(fc, IDataset).Delete()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StoredShapesAndDeletedShapefilesReachTheDisk()
+        Using t As New TempFolder
+            Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
+            Dim shp As String = t.Child("xs.shp")
+            Dim line = factory.CreateLineString({New NetTopologySuite.Geometries.Coordinate(0, 0), New NetTopologySuite.Geometries.Coordinate(10, 0)})
+            NtsShapefile.WriteAllFeatures({New NtsFeature(line, New NtsAttributes From {{"ID", 1}})}, shp)
+
+            Features.ReverseOrientation(New FileInfo(shp))
+            Dim reversed = NtsShapefile.ReadAllFeatures(shp)(0).Geometry.Coordinates
+            Assert.Equal({10.0, 0.0}, {reversed(0).X, reversed(1).X})
+            Assert.Equal(10.0, Features.GetPolylineLength(shp))
+
+            ShapeFile.DeleteShapefile(shp)
+            Assert.Empty(Directory.GetFiles(t.Path, "xs.*"))
+        End Using
+    End Sub
+
+End Class
