@@ -38,7 +38,8 @@ Namespace ESRI.ArcGIS.CatalogUI
                     d.Filter = String.Join("|", _filters.Select(Function(f) f.Description & " (" & f.Patterns & ")|" & f.Patterns)) &
                                If(_filters.Count > 0, "|", "") & "All files (*.*)|*.*"
                     d.FilterIndex = _default + 1
-                    If RememberLocation AndAlso s_lastFolder IsNot Nothing Then d.InitialDirectory = s_lastFolder
+                    ' Always an existing folder: Mono's dialog otherwise starts in its own last folder or ~/Desktop and stops on a message when that is gone.
+                    d.InitialDirectory = If(RememberLocation AndAlso IO.Directory.Exists(s_lastFolder), s_lastFolder, Environment.CurrentDirectory)
                     If d.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
                     picked.AddRange(d.FileNames.Select(AddressOf CatalogPath))
                 End Using

@@ -64,6 +64,7 @@ Public Class FeatureTests
             Dim shp As String = WritePoints(t.Path, "pts", 1, 2, 3, 4)
             Assert.Equal(4L, Features.GetNumberOfFeatures(shp))
             Assert.Equal(2, Features.GetFeatureCount(shp, """VAL"" > 2"))
+            Assert.Equal(1, Features.GetFeatureCount(shp, """FID"" = 3"))
             ' A class whose folder does not exist counts 0; a missing class in an existing folder is an error.
             Assert.Equal(0L, Features.GetNumberOfFeatures(t.Child("nowhere/pts.shp")))
             Assert.Throws(Of COMException)(Function() Features.GetFeatureClass(t.Child("missing.shp")))
@@ -97,6 +98,8 @@ Public Class FeatureTests
     Public Sub LineEndsGoToAnInMemoryPointClassInTheLayersSpatialReference()
         Using t As New TempFolder
             Dim layer As ILayer = New GISDataSource(WritePoints(t.Path, "pts", 1)).Layer
+            Assert.Equal("pts", layer.Name)
+            Assert.Equal(1, CType(layer, IFeatureLayer).FeatureClass.FeatureCount(Nothing))
             Dim line As IPolyline = New Polyline()
             line.FromPoint = New Point() With {.X = 1, .Y = 2}
             line.ToPoint = New Point() With {.X = 5, .Y = 2}
@@ -107,6 +110,39 @@ Public Class FeatureTests
             Dim env As IEnvelope = CType(fc, IGeoDataset).Extent
             Assert.Equal({1.0, 2.0, 5.0, 2.0}, {env.XMin, env.YMin, env.XMax, env.YMax})
             CType(fc, IDataset).Delete()
+        End Using
+    End Sub
+
+    ''' <summary>When the browse dialog shows, types the path into its file name box and presses Open.</summary>
+    Private Shared Sub PickInBrowseDialog(path As String)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().FirstOrDefault(Function(f) f.Text = "Browse" AndAlso f.Visible)
+                If dialog Is Nothing Then Return
+                timer.Stop()
+                dialog.Controls.OfType(Of Windows.Forms.ComboBox)().First(Function(c) c.DropDownStyle = Windows.Forms.ComboBoxStyle.DropDown).Text = path
+                dialog.Controls.OfType(Of Windows.Forms.Button)().First(Function(b) b.Text = "Open").PerformClick()
+            End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub BrowseOpenLayerGivesShapefilesAndGdbFeatureClasses()
+        Using t As New TempFolder
+            Dim sFolder As String = Nothing, sName As String = Nothing
+            Dim shp As String = WritePoints(t.Path, "pts", 1)
+            PickInBrowseDialog(shp)
+            Assert.Equal(shp, Features.BrowseOpenLayer("Browse", sFolder, sName, esriGeometryType.esriGeometryPoint))
+            Assert.Equal({t.Path, "pts"}, {sFolder, sName})
+
+            ' A feature class of a .gdb folder is named without its file's extension.
+            Dim gdb As String = t.Child("survey.gdb")
+            Directory.CreateDirectory(gdb)
+            WritePoints(gdb, "cloud", 1)
+            PickInBrowseDialog(IO.Path.Combine(gdb, "cloud.shp"))
+            Assert.Equal(IO.Path.Combine(gdb, "cloud"), Features.BrowseOpenLayer("Browse", sFolder, sName))
+            Assert.Equal({gdb, "cloud"}, {sFolder, sName})
         End Using
     End Sub
 
