@@ -283,10 +283,6 @@ Namespace ESRI.ArcGIS.Geodatabase
                 Return Items(index)
             End Get
         End Property
-        ''' <summary>Index of the field, compared without regard to case; -1 when absent.</summary>
-        Friend Function FindField(name As String) As Integer
-            Return Items.FindIndex(Function(f) String.Equals(f.Name, name, StringComparison.OrdinalIgnoreCase))
-        End Function
         Public Sub AddField(field As IField) Implements IFieldsEdit.AddField
             Items.Add(field)
         End Sub

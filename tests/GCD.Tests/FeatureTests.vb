@@ -55,6 +55,8 @@ Public Class FeatureTests
             Assert.Equal(2, Convert.ToInt32(read(1).Attributes("Count")))
             Assert.Equal(20.0, read(1).Geometry.Coordinate.Y)
             Assert.Equal(Utm12, File.ReadAllText(t.Child("out.prj")).Trim())
+            ' Created again, it replaces the shapefile.
+            Assert.Equal(0, Features.CreateNewShapeFile("out.shp", t.Path, esriGeometryType.esriGeometryPoint, False, sr).FeatureCount(Nothing))
         End Using
     End Sub
 

@@ -36,8 +36,9 @@ Namespace ESRI.ArcGIS.Geodatabase
             Return New EngineFeatureClass(ws, engine.OpenFeatureClass(name))
         End Function
 
-        ''' <summary>Every feature class of the workspace, opened when first used.</summary>
+        ''' <summary>Every feature class of the workspace, opened when first used (none in a raster or TIN workspace).</summary>
         Function FeatureClasses(ws As WorkspaceImpl) As List(Of IDataset)
+            If ws.Kind = WorkspaceKind.Raster OrElse ws.Kind = WorkspaceKind.Tin Then Return New List(Of IDataset)
             Return EngineOf(ws).FeatureClassNames().Select(Function(n) CType(New EngineFeatureClass(ws, n), IDataset)).ToList()
         End Function
 
