@@ -149,6 +149,34 @@ Public Class FeatureTests
     End Sub
 
     <Fact>
+    Public Sub PolygonsWithHolesAndMultipointsRoundTrip()
+        Using t As New TempFolder
+            Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
+            Dim ring = Function(x0 As Double, x1 As Double) factory.CreateLinearRing({New NetTopologySuite.Geometries.Coordinate(x0, x0), New NetTopologySuite.Geometries.Coordinate(x0, x1),
+                                                                                     New NetTopologySuite.Geometries.Coordinate(x1, x1), New NetTopologySuite.Geometries.Coordinate(x1, x0),
+                                                                                     New NetTopologySuite.Geometries.Coordinate(x0, x0)})
+            Dim gdb As String = t.Child("masks.gdb")
+            Directory.CreateDirectory(gdb)
+            Dim shp As String = IO.Path.Combine(gdb, "mask.shp")
+            NtsShapefile.WriteAllFeatures({New NtsFeature(factory.CreatePolygon(ring(0, 10), {ring(4, 6)}), New NtsAttributes From {{"Zone", "a"}})}, shp)
+
+            Dim fc As IFeatureClass = Features.GetFeatureClass(IO.Path.Combine(gdb, "mask"))
+            Dim poly As IPolygon = Features.GetFirstGeometry(fc)
+            Assert.True(Features.IsPointIn(poly, New Point() With {.X = 2, .Y = 2}))
+            Assert.False(Features.IsPointIn(poly, New Point() With {.X = 5, .Y = 5}))
+            Features.AddGeometry(poly, fc)
+            Assert.Equal({96.0, 96.0}, NtsShapefile.ReadAllFeatures(shp).Select(Function(f) f.Geometry.Area))
+
+            Dim mp As String = t.Child("cloud.shp")
+            NtsShapefile.WriteAllFeatures({New NtsFeature(factory.CreateMultiPointFromCoords({New NetTopologySuite.Geometries.Coordinate(1, 1), New NetTopologySuite.Geometries.Coordinate(2, 3)}),
+                                                          New NtsAttributes From {{"ID", 1}})}, mp)
+            Dim cloud As IFeatureClass = Features.GetFeatureClass(mp)
+            Assert.Equal(esriGeometryType.esriGeometryMultipoint, cloud.ShapeType)
+            Assert.Equal(3.0, CType(Features.GetFirstGeometry(cloud), IPointCollection).Point(1).Y)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StoredShapesAndDeletedShapefilesReachTheDisk()
         Using t As New TempFolder
             Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
