@@ -177,6 +177,21 @@ Public Class FeatureTests
     End Sub
 
     <Fact>
+    Public Sub PointsAlongALineGoToAZShapefile()
+        Using t As New TempFolder
+            Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
+            Dim line = factory.CreateLineString({New NetTopologySuite.Geometries.Coordinate(0, 0), New NetTopologySuite.Geometries.Coordinate(10, 0)})
+            NtsShapefile.WriteAllFeatures({New NtsFeature(line, New NtsAttributes From {{"ID", 1}})}, t.Child("xs.shp"), projection:=Utm12)
+
+            Assert.Equal(4, Features.LineToPointsAtInterval(t.Child("xs.shp"), t.Child("pts.shp"), 4))
+            Dim read = NtsShapefile.ReadAllFeatures(t.Child("pts.shp"))
+            Assert.Equal({0.0, 4.0, 8.0, 10.0}, read.Select(Function(f) f.Geometry.Coordinate.X))
+            Assert.Equal({1, 1, 2, 3}, read.Select(Function(f) Convert.ToInt32(f.Attributes("Seq"))))
+            Assert.Equal(0.0, read(3).Geometry.Coordinate.Z)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StoredShapesAndDeletedShapefilesReachTheDisk()
         Using t As New TempFolder
             Dim factory As New NetTopologySuite.Geometries.GeometryFactory()
