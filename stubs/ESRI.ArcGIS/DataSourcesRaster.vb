@@ -17,6 +17,10 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         ReadOnly Property Height As Integer
         ReadOnly Property Width As Integer
         ReadOnly Property Extent As IEnvelope
+        ReadOnly Property SpatialReference As ISpatialReference
+        ''' <summary>The NoData value of each band (an array, as for any raster).</summary>
+        ReadOnly Property NoDataValue As Object
+        Function MeanCellSize() As IPnt
     End Interface
 
     Public Interface IRasterBandCollection
@@ -41,6 +45,8 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Sub Recalculate()
         ReadOnly Property Minimum As Double
         ReadOnly Property Maximum As Double
+        ReadOnly Property Mean As Double
+        ReadOnly Property StandardDeviation As Double
     End Interface
 
     Public Interface IRasterSurface

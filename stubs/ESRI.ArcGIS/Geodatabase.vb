@@ -479,7 +479,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Function
 
         Public Function OpenRasterDataset(name As String) As IRasterDataset Implements IRasterWorkspaceEx.OpenRasterDataset, DataSourcesRaster.IRasterWorkspace.OpenRasterDataset
-            Throw New NotSupportedException("IRasterWorkspace.OpenRasterDataset")
+            Return RasterDatasetImpl.Open(Me, name)
         End Function
         Public Function OpenTin(name As String) As ITin Implements ITinWorkspace.OpenTin
             Throw New NotSupportedException("ITinWorkspace.OpenTin")

@@ -31,6 +31,15 @@ Namespace ESRI.ArcGIS.Geoprocessor
         End Property
     End Class
 
+    ''' <summary>
+    ''' Marks a Shared Sub (no parameters) that registers tools with Geoprocessor.RegisterTool (and may add to
+    ''' Geoprocessor.DatasetDeleters); the geoprocessor calls each such Sub once, before its first run.
+    ''' </summary>
+    <AttributeUsage(AttributeTargets.Method)>
+    Friend NotInheritable Class GPToolRegistrationAttribute
+        Inherits Attribute
+    End Class
+
     Public Class Geoprocessor
         ''' <summary>Severity of a message: 0 information, 1 warning, 2 error.</summary>
         Private ReadOnly _messages As New List(Of KeyValuePair(Of Integer, String))
@@ -38,9 +47,37 @@ Namespace ESRI.ArcGIS.Geoprocessor
 
         ''' <summary>
         ''' The tools this stand-in can run, by the tool class's full type name. A runner reads the tool's
-        ''' parameters, does the work and may add messages through AddMessage.
+        ''' parameters, does the work and may add messages through AddMessage. Filled, before the first run,
+        ''' by every Shared Sub of this assembly marked &lt;GPToolRegistration&gt; (see RegisterTool).
         ''' </summary>
         Friend Shared ReadOnly Runners As New Dictionary(Of String, Func(Of Object, Geoprocessor, Object))
+
+        ''' <summary>
+        ''' What the Delete tool tries first, in order, on the full path it is given (before rasters, shapefiles
+        ''' and folders): each deletes the dataset of its kind at that path and returns True, or returns False.
+        ''' </summary>
+        Friend Shared ReadOnly DatasetDeleters As New List(Of Func(Of String, Boolean))
+
+        Private Shared ReadOnly RegistryLock As New Object
+        Private Shared _registered As Boolean
+
+        ''' <summary>Makes the geoprocessor run tools of type toolType with runner.</summary>
+        Friend Shared Sub RegisterTool(toolType As Type, runner As Func(Of Object, Geoprocessor, Object))
+            Runners(toolType.FullName) = runner
+        End Sub
+
+        ''' <summary>Calls each &lt;GPToolRegistration&gt; Shared Sub of this assembly, once.</summary>
+        Private Shared Sub EnsureToolsRegistered()
+            SyncLock RegistryLock
+                If _registered Then Return
+                _registered = True
+                For Each t In GetType(Geoprocessor).Assembly.GetTypes()
+                    For Each m In t.GetMethods(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+                        If m.IsDefined(GetType(GPToolRegistrationAttribute), False) Then m.Invoke(Nothing, Nothing)
+                    Next
+                Next
+            End SyncLock
+        End Sub
 
         Public Property TemporaryMapLayers As Boolean
         Public Property AddOutputsToMap As Boolean = True
@@ -48,6 +85,10 @@ Namespace ESRI.ArcGIS.Geoprocessor
         Public Sub SetEnvironmentValue(environmentName As String, value As Object)
             _environment(environmentName) = value
         End Sub
+        Public Function GetEnvironmentValue(environmentName As String) As Object
+            Dim v As Object = Nothing
+            Return If(_environment.TryGetValue(environmentName, v), v, Nothing)
+        End Function
 
         Public Sub ClearMessages()
             _messages.Clear()
@@ -74,6 +115,7 @@ Namespace ESRI.ArcGIS.Geoprocessor
             Dim name As String = process.ToolName & "_" & process.Alias
             AddMessage(0, "Executing: " & name)
             Dim runner As Func(Of Object, Geoprocessor, Object) = Nothing
+            EnsureToolsRegistered()
             If Not Runners.TryGetValue(process.GetType().FullName, runner) Then
                 AddMessage(2, "ERROR 000000: The tool " & name & " is not available in this stand-in.")
                 AddMessage(2, "Failed to execute (" & process.ToolName & ").")

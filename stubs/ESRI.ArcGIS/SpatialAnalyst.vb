@@ -61,7 +61,7 @@ Namespace ESRI.ArcGIS.SpatialAnalyst
             Bound(name) = raster
         End Sub
         Public Function Execute(expression As String) As IGeoDataset Implements IMapAlgebraOp.Execute
-            Throw New NotSupportedException("IMapAlgebraOp.Execute")
+            Return RasterObjects.ExecuteMapAlgebra(Bound, expression, OutWorkspace)
         End Function
     End Class
 
