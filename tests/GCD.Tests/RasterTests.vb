@@ -40,6 +40,12 @@ Public Class RasterTests
 
             Assert.Equal("Meter", Raster.Raster.GetRasterLinearUnits(dem).Name)
             Assert.Null(Raster.Raster.GetRasterLinearUnits(plain))
+
+            ' In a file geodatabase a raster is named without extension.
+            Dim gdbDem = WriteGrid(Path.Combine(Directory.CreateDirectory(t.Child("survey.gdb")).FullName, "dem.tif"), {1, 2, 3, 4, 5, 6})
+            Dim inGdb = Path.Combine(t.Child("survey.gdb"), "dem")
+            Assert.True(Raster.Raster.RasterExists(inGdb))
+            Assert.Equal("Meter", Raster.Raster.GetRasterLinearUnits(inGdb).Name)
         End Using
     End Sub
 
@@ -138,6 +144,22 @@ Public Class RasterTests
             Assert.ThrowsAny(Of Exception)(Sub() Raster.Raster.SaveRaster(Raster.Raster.GetRasterDataset(dem), copies, "copy.tif"))
             Raster.Raster.SaveRaster(Raster.Raster.GetRasterDataset(dem), copies, "copy.tif", True)
             Assert.Equal(original.Values, RasterGrid.Load(Path.Combine(copies, "copy.tif")).Values)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MapAlgebraOperatorWritesItsResultToTheWorkspace()
+        Using t As New TempFolder
+            Dim dem = WriteGrid(t.Child("dem.tif"), {1, 2, Single.NaN, 4, 5, 6})
+            WorkspaceManager.WorkspacePath = t.Path
+            Try
+                Dim result = Raster.Raster.CalculateMapAlgebra("Con([R1] > 1, [R1] * 2)", Raster.Raster.GetRasterDataset(dem))
+                Assert.Equal(4.0, Raster.Raster.GetMinimum(result))
+                Assert.Equal(12.0, Raster.Raster.GetMaximum(result))
+                Assert.Equal(2, Directory.GetFiles(t.Path, "*.tif").Length)
+            Finally
+                WorkspaceManager.WorkspacePath = Nothing
+            End Try
         End Using
     End Sub
 
