@@ -447,7 +447,8 @@ Public Class GISDataSource
                 pEnumDatasetName = pWorkspace.DatasetNames(pDatasetType)
                 pDatasetName = pEnumDatasetName.Next
                 Do While pDatasetName Is Nothing = False
-                    If pDatasetName.Name = m_sDatasetName Then Return True
+                    ' A raster file in a folder is listed with its extension ("dem.tif").
+                    If pDatasetName.Name = m_sDatasetName OrElse pDatasetName.Name = IO.Path.GetFileName(m_sFullPath) Then Return True
                     pDatasetName = pEnumDatasetName.Next
                 Loop
 

@@ -23,6 +23,9 @@ Namespace ESRI.ArcGIS.Catalog
         Property AllowMultiSelect As Boolean
         Property Title As String
         Function DoModalOpen(parentWindow As Integer, ByRef selection As IEnumGxObject) As Boolean
+        Function DoModalSave(parentWindow As Integer) As Boolean
+        ReadOnly Property FinalLocation As IGxObject
+        Property Name As String
     End Interface
 
     Public Interface IGxObjectFilterCollection

@@ -1,6 +1,6 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.CatalogUI: only the members this project calls.
 ' (IGxDialog and IGxObjectFilterCollection are declared in Catalog.vb, where every caller sees them.)
-' The catalog browse dialog is a Windows Forms open-file (or folder) dialog showing the filters' patterns.
+' The catalog browse dialog is a Windows Forms open-file, save-file (or folder) dialog showing the filters' patterns.
 
 Imports ESRI.ArcGIS.Catalog
 
@@ -47,6 +47,24 @@ Namespace ESRI.ArcGIS.CatalogUI
             If picked.Count = 0 Then Return False
             s_lastFolder = IO.Path.GetDirectoryName(picked(0))
             selection = New EnumGxObject(picked.Select(Function(p) CType(New GxFileObject(p), IGxObject)))
+            Return True
+        End Function
+
+        Public Property Name As String = "" Implements IGxDialog.Name
+        Public ReadOnly Property FinalLocation As IGxObject Implements IGxDialog.FinalLocation
+
+        ''' <summary>A save-file dialog (no overwrite prompt: saving onto an existing dataset is the caller's
+        ''' matter); the picked file's folder becomes FinalLocation and its file name Name.</summary>
+        Public Function DoModalSave(parentWindow As Integer) As Boolean Implements IGxDialog.DoModalSave
+            Using d As New Windows.Forms.SaveFileDialog() With {.Title = Title, .OverwritePrompt = False, .FileName = Name}
+                d.Filter = String.Join("|", _filters.Select(Function(f) f.Description & " (" & f.Patterns & ")|" & f.Patterns)) & "|All files (*.*)|*.*"
+                d.FilterIndex = _default + 1
+                d.InitialDirectory = If(RememberLocation AndAlso IO.Directory.Exists(s_lastFolder), s_lastFolder, Environment.CurrentDirectory)
+                If d.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return False
+                s_lastFolder = IO.Path.GetDirectoryName(d.FileName)
+                _FinalLocation = New GxFileObject(s_lastFolder)
+                Name = IO.Path.GetFileName(d.FileName)
+            End Using
             Return True
         End Function
 

@@ -14,9 +14,10 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
     End Interface
 
     Public Interface IRasterProps
-        ReadOnly Property Height As Integer
-        ReadOnly Property Width As Integer
-        ReadOnly Property Extent As IEnvelope
+        ''' <summary>Height, Width and Extent are settable: a raster saved after setting them is resampled onto that grid.</summary>
+        Property Height As Integer
+        Property Width As Integer
+        Property Extent As IEnvelope
         ReadOnly Property SpatialReference As ISpatialReference
         ''' <summary>The NoData value of each band (an array, as for any raster).</summary>
         ReadOnly Property NoDataValue As Object

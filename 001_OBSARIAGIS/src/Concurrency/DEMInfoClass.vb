@@ -186,11 +186,12 @@ Namespace Concurrency
         End Sub
         ''' <summary>
         ''' Opens the other raster and compares grid size, cell size and upper-left corner; right
-        ''' and bottom follow from these. Each side rounds with its own precision.
+        ''' and bottom follow from these. Each side rounds with its own precision. A raster that
+        ''' cannot be read is concurrent with none.
         ''' </summary>
         Public Function isConcurrent(ByVal path As String, Optional ByVal precision As Integer = -1) As Boolean
             Dim cmp As New DEMInfoClass(path, precision)
-            Return (cmp.rows = rows And cmp.columns = columns And cmp.cellWidth = cellWidth And _
+            Return valid And (cmp.rows = rows And cmp.columns = columns And cmp.cellWidth = cellWidth And _
                 cmp.cellHeight = cellHeight And cmp.top = top And cmp.left = left)
         End Function
 

@@ -325,6 +325,37 @@ Namespace Raster
 
         End Function
 
+        ''' <summary>
+        ''' Creates a browse dialog to choose the location and name of an output raster
+        ''' </summary>
+        ''' <param name="sTitle">Dialog title</param>
+        ''' <returns>The full path to the desired file, or an empty string when cancelled</returns>
+        Public Function BrowseSaveRaster(ByVal sTitle As String) As String
+
+            Dim oGxDialog As IGxDialog = New ESRI.ArcGIS.CatalogUI.GxDialog
+            Dim oGxFilterCol As IGxObjectFilterCollection = oGxDialog
+
+            ' Offer rasters only
+            oGxFilterCol.AddFilter(New ESRI.ArcGIS.Catalog.GxFilterRasterDatasets, True)
+
+            oGxDialog.RememberLocation = True
+            oGxDialog.Title = sTitle
+
+            Try
+                If oGxDialog.DoModalSave(0) = True Then
+                    Return System.IO.Path.Combine(oGxDialog.FinalLocation.FullName, oGxDialog.Name)
+                End If
+
+            Catch ex As Exception
+                ex.Data.Add("Title", sTitle)
+                Throw ex
+
+            End Try
+
+            Return String.Empty
+
+        End Function
+
         Public Function GetRasterWorkspace(ByVal sPath As String) As IWorkspace
             If String.IsNullOrEmpty(sPath) Then
                 Throw New ArgumentNullException("sRasterPath", _

@@ -171,20 +171,32 @@ Namespace ESRI.ArcGIS.Geodatabase
             Me.Dataset = dataset
         End Sub
 
-        Public ReadOnly Property Height As Integer Implements IRasterProps.Height
+        ' The output grid set through IRasterProps (Nothing and 0 keep the dataset's); SaveAs resamples onto it.
+        Private _extent As IEnvelope, _width, _height As Integer
+
+        Public Property Height As Integer Implements IRasterProps.Height
             Get
-                Return Dataset.Grid.Rows
+                Return If(_height > 0, _height, Dataset.Grid.Rows)
             End Get
+            Set(value As Integer)
+                _height = value
+            End Set
         End Property
-        Public ReadOnly Property Width As Integer Implements IRasterProps.Width
+        Public Property Width As Integer Implements IRasterProps.Width
             Get
-                Return Dataset.Grid.Columns
+                Return If(_width > 0, _width, Dataset.Grid.Columns)
             End Get
+            Set(value As Integer)
+                _width = value
+            End Set
         End Property
-        Public ReadOnly Property Extent As IEnvelope Implements IRasterProps.Extent, IGeoDataset.Extent
+        Public Property Extent As IEnvelope Implements IRasterProps.Extent, IGeoDataset.Extent
             Get
-                Return Dataset.Extent
+                Return If(_extent, Dataset.Extent)
             End Get
+            Set(value As IEnvelope)
+                _extent = value
+            End Set
         End Property
         Public ReadOnly Property SpatialReference As ISpatialReference Implements IRasterProps.SpatialReference, IGeoDataset.SpatialReference
             Get
@@ -224,7 +236,22 @@ Namespace ESRI.ArcGIS.Geodatabase
             End Get
         End Property
         Public Function SaveAs(name As String, workspace As IWorkspace, format As String) As IDataset Implements IRasterBandCollection.SaveAs
-            Return Dataset.SaveAs(name, workspace, format)
+            If _extent Is Nothing AndAlso _width = 0 AndAlso _height = 0 Then Return Dataset.SaveAs(name, workspace, format)
+            Return RasterDatasetImpl.WriteNew(Resampled(), name, workspace)
+        End Function
+
+        ''' <summary>The cells on the grid set through IRasterProps: each takes the value of the input cell its centre
+        ''' falls in (nearest neighbour), NoData outside the input.</summary>
+        Private Function Resampled() As RasterGrid
+            Dim src = Dataset.Grid, e = Extent
+            Dim g As New RasterGrid(Width, Height, e.XMin, e.YMax, (e.XMax - e.XMin) / Width, (e.YMax - e.YMin) / Height) With {
+                .NoDataValue = src.NoDataValue, .Projection = src.Projection}
+            For r = 0 To g.Rows - 1
+                For c = 0 To g.Columns - 1
+                    g(c, r) = src.ValueAt(g.CellCentreX(c), g.CellCentreY(r))
+                Next
+            Next
+            Return g
         End Function
     End Class
 
