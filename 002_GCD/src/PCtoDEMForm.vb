@@ -1,4 +1,3 @@
-Imports ESRI.ArcGIS.ArcMapUI
 Imports ESRI.ArcGIS.DataSourcesRaster
 Imports ESRI.ArcGIS.Framework
 Imports ESRI.ArcGIS.Geodatabase
@@ -53,9 +52,12 @@ Public Class PCtoDEMForm
     End Sub
 
     Private Sub btnBrowseOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseOutput.Click
-        Using dlg As New SaveFileDialog With {.Title = "Output DEM", .Filter = "TIFF (*.tif)|*.tif"}
-            If dlg.ShowDialog() = DialogResult.OK Then Me.txtOutput.Text = dlg.FileName
-        End Using
+        Try
+            Dim sFile As String = OBSARIA.GIS.Raster.Raster.BrowseSaveRaster("Browse Output DEM")
+            If Not String.IsNullOrEmpty(sFile) Then Me.txtOutput.Text = sFile
+        Catch ex As Exception
+            HandleExceptionTool(ex, "Error browsing to output location")
+        End Try
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
@@ -130,7 +132,7 @@ Public Class PCtoDEMForm
 
             'Add output to display
             If My.Settings.AddOutputLayersToMap Then
-                CType(m_pArcMap.Document, IMxDocument).FocusMap.AddLayer(OBSARIA.GIS.Raster.Raster.GetRasterLayer(Me.txtOutput.Text))
+                OBSARIA.GIS.ArcMap.ArcMap.AddToMap(m_pArcMap, HelperFunctions.GetCurrentProjectName(m_pArcMap), OBSARIA.GIS.ArcMap.ArcMap.GCDRasterType.Generic, Me.txtOutput.Text, IO.Path.GetFileNameWithoutExtension(Me.txtOutput.Text), String.Empty, False, "")
             End If
 
             Cursor.Current = Cursors.Default

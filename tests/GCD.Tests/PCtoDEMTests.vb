@@ -66,7 +66,7 @@ Public Class PCtoDEMTests
             Next
             Dim map = host.App.MxDocument.FocusMap
             Assert.Equal(1, map.LayerCount)
-            Assert.Equal("dem.tif", map.Layer(0).Name)
+            Assert.Equal("dem", map.Layer(0).Name)
         End Using
     End Sub
 
