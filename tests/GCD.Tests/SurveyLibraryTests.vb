@@ -1,0 +1,153 @@
+Imports System.Windows.Forms
+Imports ESRI.ArcGIS.StandIn
+Imports GCD
+
+Public Class SurveyLibraryTests
+
+    ''' <summary>Test input: a 3 x 2 float GeoTIFF with its top-left corner at (xMin, yMax); NaN cells are NoData.</summary>
+    Private Shared Function WriteDem(path As String, xMin As Double, yMax As Double, cellSize As Double, Optional values As Single() = Nothing) As String
+        Dim g As New RasterGrid(3, 2, xMin, yMax, cellSize) With {.NoDataValue = -9999}
+        Array.Copy(If(values, {101, 102, 103, 104, 105, 106}), g.Values, 6)
+        g.Save(path)
+        Return path
+    End Function
+
+    ''' <summary>Creates a project through New... in folder; its file is folder/Reach.xml.</summary>
+    Private Shared Sub NewProject(host As HostDriver, folder As String)
+        Assert.True(host.Click("New...",
+            Sub(f)
+                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
+                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = folder
+                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+            End Sub))
+    End Sub
+
+    Private Shared Function AddSurveyRow(name As String, source As String) As Integer
+        Dim row = ProjectManager.ds.DEMSurvey.NewDEMSurveyRow()
+        row.Name = name
+        row.Source = source
+        ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(row)
+        Return row.DEMSurveyID
+    End Function
+
+    <Fact>
+    Public Sub TwoSurveysAreAddedFromRastersAndListedAfterReopening()
+        Using t As New TempFolder, host As New HostDriver
+            Dim folder As String = t.Child("reach")
+            Dim dems As New Queue(Of String)({WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2), WriteDem(t.Child("dem2006.tif"), 1002, 2004, 1)})
+            NewProject(host, folder)
+            Assert.True(host.Click("Survey Library",
+                Sub(f)
+                    If TypeOf f Is SurveyLibraryForm Then
+                        Dim library = CType(f, SurveyLibraryForm)
+                        For Each name In {"2004", "2006"}
+                            library.txtName.Text = name
+                            library.btnBrowseDEM.PerformClick()
+                            library.btnAddSurvey.PerformClick()
+                        Next
+                        library.btnAddToMap.PerformClick()
+                        library.btnClose.PerformClick()
+                    Else
+                        HostDriver.ChooseFile(f, dems.Dequeue())
+                    End If
+                End Sub))
+
+            Dim surveys = ProjectManager.ds.DEMSurvey.ToList()
+            Assert.Equal({"2004", "2006"}, surveys.Select(Function(s) s.Name))
+            Assert.Equal({t.Child("dem2004.tif"), t.Child("dem2006.tif")}, surveys.Select(Function(s) s.Source))
+            Assert.Equal({2.0, 1000, 1996, 1006, 2000}, {surveys(0).CellResolution, surveys(0).ExtentLeft, surveys(0).ExtentBottom, surveys(0).ExtentRight, surveys(0).ExtentTop})
+            Assert.Equal({1.0, 1002, 2002, 1005, 2004}, {surveys(1).CellResolution, surveys(1).ExtentLeft, surveys(1).ExtentBottom, surveys(1).ExtentRight, surveys(1).ExtentTop})
+            Assert.Equal(1, host.App.MxDocument.FocusMap.LayerCount)
+            Assert.Equal("dem2004.tif", host.App.MxDocument.FocusMap.Layer(0).Name)
+
+            Assert.True(host.Click("Close", Sub(f) f.Close()))
+            Assert.True(host.Click("Open...", Sub(f) HostDriver.ChooseFile(f, Path.Combine(folder, "Reach.xml"))))
+            Dim listed As New List(Of String)
+            Assert.True(host.Click("Survey Library",
+                Sub(f)
+                    Dim library = CType(f, SurveyLibraryForm)
+                    listed.AddRange(library.dgvSurveys.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("colName").Value) & " " & CStr(r.Cells("colSource").Value)))
+                    library.btnClose.PerformClick()
+                End Sub))
+            Assert.Equal({"2004 " & t.Child("dem2004.tif"), "2006 " & t.Child("dem2006.tif")}, listed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErrorSurfaceHoldsTheErrorOnTheDemsCells()
+        Using t As New TempFolder, host As New HostDriver
+            Dim folder As String = t.Child("reach")
+            NewProject(host, folder)
+            Dim surveyID = AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2, {101, Single.NaN, 103, 104, 105, Single.NaN}))
+            Dim listed As Integer
+            Assert.True(host.Click("Survey Library",
+                Sub(f)
+                    If TypeOf f Is SurveyLibraryForm Then
+                        Dim library = CType(f, SurveyLibraryForm)
+                        library.btnAddError.PerformClick()
+                        listed = library.dgvErrors.Rows.Count
+                        library.btnClose.PerformClick()
+                    Else
+                        Dim calc = CType(f, ErrorCalculationForm)
+                        Assert.False(calc.cboSurvey.Enabled)
+                        Assert.Equal("2004", calc.cboSurvey.Text)
+                        calc.txtName.Text = "Uniform15"
+                        calc.nudError.Value = 0.15D
+                        calc.btnOK.PerformClick()
+                    End If
+                End Sub))
+
+            Dim errorRow = ProjectManager.ds.ErrorTable.Single()
+            Assert.Equal({"Uniform15", "Uniform", Path.Combine(folder, "Uniform15.tif")}, {errorRow.Name, errorRow.Type, errorRow.Source})
+            Assert.Equal(surveyID, errorRow.DEMSurveyID)
+            Assert.Equal(1, listed)
+            Dim cells = RasterGrid.Load(errorRow.Source).Values
+            Assert.Equal({0.15F, Single.NaN, 0.15F, 0.15F, 0.15F, Single.NaN}, cells)
+            Assert.Equal("Uniform15.tif", host.App.MxDocument.FocusMap.Layer(0).Name)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ErrorCalculationCommandLetsTheUserChooseTheSurvey()
+        Using t As New TempFolder, host As New HostDriver
+            NewProject(host, t.Child("reach"))
+            AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2))
+            Dim surveyID = AddSurveyRow("2006", WriteDem(t.Child("dem2006.tif"), 1000, 2000, 2))
+            Assert.True(host.Click("Error Calculation",
+                Sub(f)
+                    Dim calc = CType(f, ErrorCalculationForm)
+                    Assert.True(calc.cboSurvey.Enabled)
+                    calc.cboSurvey.SelectedIndex = 1
+                    calc.txtName.Text = "Err2006"
+                    calc.nudError.Value = 0.2D
+                    calc.btnOK.PerformClick()
+                End Sub))
+            Dim errorRow = ProjectManager.ds.ErrorTable.Single()
+            Assert.Equal({"Err2006", surveyID.ToString()}, {errorRow.Name, errorRow.DEMSurveyID.ToString()})
+            Assert.All(RasterGrid.Load(errorRow.Source).Values, Sub(v) Assert.Equal(0.2F, v))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SurveyWithoutRasterShowsTheMessageAndAddsNothing()
+        Using t As New TempFolder, host As New HostDriver
+            NewProject(host, t.Child("reach"))
+            Dim messages As New List(Of String)
+            Assert.True(host.Click("Survey Library",
+                Sub(f)
+                    If TypeOf f Is SurveyLibraryForm Then
+                        Dim library = CType(f, SurveyLibraryForm)
+                        library.txtName.Text = "2004"
+                        library.btnAddSurvey.PerformClick()
+                        library.btnClose.PerformClick()
+                    Else
+                        messages.Add(HostDriver.MessageText(f))
+                        f.Close()
+                    End If
+                End Sub))
+            Assert.Equal({Global.GCD.My.Resources.Resources.errMissingDEMSource}, messages)
+            Assert.Equal(0, ProjectManager.ds.DEMSurvey.Count)
+        End Using
+    End Sub
+
+End Class
