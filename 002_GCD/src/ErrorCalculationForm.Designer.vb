@@ -50,9 +50,9 @@ Partial Class ErrorCalculationForm
         Me.cboSurvey.DataSource = Me.DEMSurveyBindingSource
         Me.cboSurvey.DisplayMember = "Name"
         Me.cboSurvey.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cboSurvey.Location = New System.Drawing.Point(110, 12)
+        Me.cboSurvey.Location = New System.Drawing.Point(120, 12)
         Me.cboSurvey.Name = "cboSurvey"
-        Me.cboSurvey.Size = New System.Drawing.Size(200, 21)
+        Me.cboSurvey.Size = New System.Drawing.Size(190, 21)
         Me.cboSurvey.TabIndex = 1
         Me.cboSurvey.ValueMember = "DEMSurveyID"
         '
@@ -61,15 +61,15 @@ Partial Class ErrorCalculationForm
         Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(12, 43)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(92, 13)
+        Me.Label2.Size = New System.Drawing.Size(100, 13)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Error surface name:"
         '
         'txtName
         '
-        Me.txtName.Location = New System.Drawing.Point(110, 40)
+        Me.txtName.Location = New System.Drawing.Point(120, 40)
         Me.txtName.Name = "txtName"
-        Me.txtName.Size = New System.Drawing.Size(200, 20)
+        Me.txtName.Size = New System.Drawing.Size(190, 20)
         Me.txtName.TabIndex = 3
         '
         'Label3
@@ -85,7 +85,7 @@ Partial Class ErrorCalculationForm
         '
         Me.nudError.DecimalPlaces = 3
         Me.nudError.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
-        Me.nudError.Location = New System.Drawing.Point(110, 67)
+        Me.nudError.Location = New System.Drawing.Point(120, 67)
         Me.nudError.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
         Me.nudError.Name = "nudError"
         Me.nudError.Size = New System.Drawing.Size(80, 20)

@@ -83,43 +83,43 @@ Partial Class SurveyLibraryForm
         Me.txtDEM.Location = New System.Drawing.Point(246, 12)
         Me.txtDEM.Name = "txtDEM"
         Me.txtDEM.ReadOnly = True
-        Me.txtDEM.Size = New System.Drawing.Size(232, 20)
+        Me.txtDEM.Size = New System.Drawing.Size(200, 20)
         Me.txtDEM.TabIndex = 3
         '
         'btnBrowseDEM
         '
-        Me.btnBrowseDEM.Image = My.Resources.Resources.BrowseFolder
-        Me.btnBrowseDEM.Location = New System.Drawing.Point(484, 10)
+        Me.btnBrowseDEM.Location = New System.Drawing.Point(452, 10)
         Me.btnBrowseDEM.Name = "btnBrowseDEM"
         Me.btnBrowseDEM.Size = New System.Drawing.Size(29, 23)
         Me.btnBrowseDEM.TabIndex = 4
+        Me.btnBrowseDEM.Text = "..."
         Me.btnBrowseDEM.UseVisualStyleBackColor = True
         '
         'btnAddSurvey
         '
-        Me.btnAddSurvey.Image = My.Resources.Resources.Add
-        Me.btnAddSurvey.Location = New System.Drawing.Point(519, 10)
+        Me.btnAddSurvey.Location = New System.Drawing.Point(487, 10)
         Me.btnAddSurvey.Name = "btnAddSurvey"
-        Me.btnAddSurvey.Size = New System.Drawing.Size(29, 23)
+        Me.btnAddSurvey.Size = New System.Drawing.Size(61, 23)
         Me.btnAddSurvey.TabIndex = 5
+        Me.btnAddSurvey.Text = "Add"
         Me.btnAddSurvey.UseVisualStyleBackColor = True
         '
         'btnDeleteSurvey
         '
-        Me.btnDeleteSurvey.Image = My.Resources.Resources.Delete
         Me.btnDeleteSurvey.Location = New System.Drawing.Point(12, 42)
         Me.btnDeleteSurvey.Name = "btnDeleteSurvey"
-        Me.btnDeleteSurvey.Size = New System.Drawing.Size(29, 23)
+        Me.btnDeleteSurvey.Size = New System.Drawing.Size(75, 23)
         Me.btnDeleteSurvey.TabIndex = 6
+        Me.btnDeleteSurvey.Text = "Delete"
         Me.btnDeleteSurvey.UseVisualStyleBackColor = True
         '
         'btnAddToMap
         '
-        Me.btnAddToMap.Image = My.Resources.Resources.AddToMap
-        Me.btnAddToMap.Location = New System.Drawing.Point(47, 42)
+        Me.btnAddToMap.Location = New System.Drawing.Point(93, 42)
         Me.btnAddToMap.Name = "btnAddToMap"
-        Me.btnAddToMap.Size = New System.Drawing.Size(29, 23)
+        Me.btnAddToMap.Size = New System.Drawing.Size(85, 23)
         Me.btnAddToMap.TabIndex = 7
+        Me.btnAddToMap.Text = "Add to Map"
         Me.btnAddToMap.UseVisualStyleBackColor = True
         '
         'dgvSurveys
@@ -174,29 +174,29 @@ Partial Class SurveyLibraryForm
         '
         'btnAddError
         '
-        Me.btnAddError.Image = My.Resources.Resources.Add
         Me.btnAddError.Location = New System.Drawing.Point(12, 250)
         Me.btnAddError.Name = "btnAddError"
-        Me.btnAddError.Size = New System.Drawing.Size(29, 23)
+        Me.btnAddError.Size = New System.Drawing.Size(75, 23)
         Me.btnAddError.TabIndex = 10
+        Me.btnAddError.Text = "Add..."
         Me.btnAddError.UseVisualStyleBackColor = True
         '
         'btnSettingsError
         '
-        Me.btnSettingsError.Image = My.Resources.Resources.Settings
-        Me.btnSettingsError.Location = New System.Drawing.Point(47, 250)
+        Me.btnSettingsError.Location = New System.Drawing.Point(93, 250)
         Me.btnSettingsError.Name = "btnSettingsError"
-        Me.btnSettingsError.Size = New System.Drawing.Size(29, 23)
+        Me.btnSettingsError.Size = New System.Drawing.Size(75, 23)
         Me.btnSettingsError.TabIndex = 11
+        Me.btnSettingsError.Text = "Edit..."
         Me.btnSettingsError.UseVisualStyleBackColor = True
         '
         'btnDeleteError
         '
-        Me.btnDeleteError.Image = My.Resources.Resources.Delete
-        Me.btnDeleteError.Location = New System.Drawing.Point(82, 250)
+        Me.btnDeleteError.Location = New System.Drawing.Point(174, 250)
         Me.btnDeleteError.Name = "btnDeleteError"
-        Me.btnDeleteError.Size = New System.Drawing.Size(29, 23)
+        Me.btnDeleteError.Size = New System.Drawing.Size(75, 23)
         Me.btnDeleteError.TabIndex = 12
+        Me.btnDeleteError.Text = "Delete"
         Me.btnDeleteError.UseVisualStyleBackColor = True
         '
         'dgvErrors

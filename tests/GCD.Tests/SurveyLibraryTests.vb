@@ -78,12 +78,15 @@ Public Class SurveyLibraryTests
         Using t As New TempFolder, host As New HostDriver
             Dim folder As String = t.Child("reach")
             NewProject(host, folder)
-            Dim surveyID = AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2, {101, Single.NaN, 103, 104, 105, Single.NaN}))
+            Dim dem = WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2, {101, Single.NaN, 103, 104, 105, Single.NaN})
             Dim listed As Integer
             Assert.True(host.Click("Survey Library",
                 Sub(f)
                     If TypeOf f Is SurveyLibraryForm Then
                         Dim library = CType(f, SurveyLibraryForm)
+                        library.txtName.Text = "2004"
+                        library.txtDEM.Text = dem
+                        library.btnAddSurvey.PerformClick()
                         library.btnAddError.PerformClick()
                         listed = library.dgvErrors.Rows.Count
                         library.btnClose.PerformClick()
@@ -99,7 +102,7 @@ Public Class SurveyLibraryTests
 
             Dim errorRow = ProjectManager.ds.ErrorTable.Single()
             Assert.Equal({"Uniform15", "Uniform", Path.Combine(folder, "Uniform15.tif")}, {errorRow.Name, errorRow.Type, errorRow.Source})
-            Assert.Equal(surveyID, errorRow.DEMSurveyID)
+            Assert.Equal(ProjectManager.ds.DEMSurvey.Single().DEMSurveyID, errorRow.DEMSurveyID)
             Assert.Equal(1, listed)
             Dim cells = RasterGrid.Load(errorRow.Source).Values
             Assert.Equal({0.15F, Single.NaN, 0.15F, 0.15F, 0.15F, Single.NaN}, cells)
