@@ -47,7 +47,6 @@ Partial Class ErrorCalculationForm
         '
         'cboSurvey
         '
-        Me.cboSurvey.DataSource = Me.DEMSurveyBindingSource
         Me.cboSurvey.DisplayMember = "Name"
         Me.cboSurvey.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboSurvey.Location = New System.Drawing.Point(120, 12)

@@ -120,6 +120,7 @@ Public Class SurveyLibraryTests
                 Sub(f)
                     Dim calc = CType(f, ErrorCalculationForm)
                     Assert.True(calc.cboSurvey.Enabled)
+                    Assert.Equal("2004", calc.cboSurvey.Text)
                     calc.cboSurvey.SelectedIndex = 1
                     calc.txtName.Text = "Err2006"
                     calc.nudError.Value = 0.2D
@@ -128,6 +129,36 @@ Public Class SurveyLibraryTests
             Dim errorRow = ProjectManager.ds.ErrorTable.Single()
             Assert.Equal({"Err2006", surveyID.ToString()}, {errorRow.Name, errorRow.DEMSurveyID.ToString()})
             Assert.All(RasterGrid.Load(errorRow.Source).Values, Sub(v) Assert.Equal(0.2F, v))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditingAnErrorSurfaceReplacesItsRasterAndRow()
+        Using t As New TempFolder, host As New HostDriver
+            Dim folder As String = t.Child("reach")
+            NewProject(host, folder)
+            AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2))
+            Dim answers As New Queue(Of Tuple(Of String, Decimal))({Tuple.Create("First", 0.1D), Tuple.Create("Second", 0.3D)})
+            Assert.True(host.Click("Survey Library",
+                Sub(f)
+                    If TypeOf f Is SurveyLibraryForm Then
+                        Dim library = CType(f, SurveyLibraryForm)
+                        library.btnAddError.PerformClick()
+                        library.btnSettingsError.PerformClick()
+                        library.btnClose.PerformClick()
+                    Else
+                        Dim calc = CType(f, ErrorCalculationForm)
+                        Dim answer = answers.Dequeue()
+                        If answer.Item1 = "Second" Then Assert.Equal("First", calc.txtName.Text)
+                        calc.txtName.Text = answer.Item1
+                        calc.nudError.Value = answer.Item2
+                        calc.btnOK.PerformClick()
+                    End If
+                End Sub))
+            Dim errorRow = ProjectManager.ds.ErrorTable.Single()
+            Assert.Equal({"Second", Path.Combine(folder, "Second.tif")}, {errorRow.Name, errorRow.Source})
+            Assert.All(RasterGrid.Load(errorRow.Source).Values, Sub(v) Assert.Equal(0.3F, v))
+            Assert.False(File.Exists(Path.Combine(folder, "First.tif")))
         End Using
     End Sub
 
