@@ -106,6 +106,46 @@ Public Module Features
     End Function
 
     ''' <summary>
+    '''   Displays a browse dialog box to name a new feature class.
+    ''' </summary>
+    ''' <param name="sTitle">Title of browse dialog box</param>
+    ''' <param name="sFolder">Folder the dialog starts in; the chosen folder, or empty string if cancelled</param>
+    ''' <param name="sFCName">Chosen feature class name or empty string if cancelled</param>
+    ''' <param name="sDefaultName">Name the dialog proposes</param>
+    ''' <param name="geomType">Type of feature class geometry to be written</param>
+    ''' <returns>Full path to the new feature class, or empty string if cancelled</returns>
+    Public Function BrowseSaveLayer(ByVal sTitle As String, ByRef sFolder As String, ByRef sFCName As String, ByVal sDefaultName As String, _
+                                    Optional geomType As ESRI.ArcGIS.Geometry.esriGeometryType = esriGeometryType.esriGeometryAny) As String
+
+        Dim pGxDialog As IGxDialog = New GxDialogClass
+        Dim pGxObjectFilterColl As IGxObjectFilterCollection = pGxDialog
+        Select Case geomType
+            Case esriGeometryType.esriGeometryPoint, esriGeometryType.esriGeometryMultipoint
+                pGxObjectFilterColl.AddFilter(New GxFilterPointFeatureClasses, True)
+            Case esriGeometryType.esriGeometryPolyline, esriGeometryType.esriGeometryLine
+                pGxObjectFilterColl.AddFilter(New GxFilterPolylineFeatureClasses, True)
+            Case esriGeometryType.esriGeometryPolygon
+                pGxObjectFilterColl.AddFilter(New GxFilterPolygonFeatureClasses, True)
+            Case Else
+                pGxObjectFilterColl.AddFilter(New GxFilterFeatureClasses, True)
+        End Select
+
+        pGxDialog.RememberLocation = True
+        pGxDialog.Title = sTitle
+        pGxDialog.Name = sDefaultName
+        pGxDialog.StartingLocation = sFolder
+        sFolder = "" : sFCName = ""
+
+        If pGxDialog.DoModalSave(0) Then
+            sFolder = pGxDialog.FinalLocation.FullName
+            sFCName = pGxDialog.Name
+            Return System.IO.Path.Combine(sFolder, sFCName)
+        End If
+        Return String.Empty
+
+    End Function
+
+    ''' <summary>
     ''' Determines if feature class is in meters
     ''' </summary>
     ''' <param name="pFClass">Feature class</param>
