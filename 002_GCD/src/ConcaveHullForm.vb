@@ -5,7 +5,7 @@ Imports OBSARIA.GIS
 
 Partial Public Class ConcaveHullForm
     Private m_pArcMap As IApplication
-    Private m_sOutputWorkspace As String
+    Private m_sOutputWorkspace As String = String.Empty
 
     Const m_sDefaultOutputFeatureClassName As String = "Bounding"
 

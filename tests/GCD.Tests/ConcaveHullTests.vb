@@ -32,6 +32,8 @@ Public Class ConcaveHullTests
                         okEnabled = HostDriver.Find(Of Button)(f, "btnOK").Enabled
                         units = HostDriver.Find(Of Label)(f, "lblUnits").Text
                         inputs = HostDriver.Find(Of ComboBox)(f, "cboPoints").Items.Cast(Of GISDataSource)().Select(Function(d) d.FullPath).ToArray()
+                        ' A name typed before any input is picked is taken (no output folder yet).
+                        HostDriver.Find(Of TextBox)(f, "txtOutput").Text = "Bounding.shp"
                         ' The form is handed over while it loads, under its message: it is cancelled once shown.
                         AddHandler f.Shown, Sub() HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
                     Else
