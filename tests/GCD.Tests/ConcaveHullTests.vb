@@ -35,7 +35,8 @@ Public Class ConcaveHullTests
                         ' A name typed before any input is picked is taken (no output folder yet).
                         HostDriver.Find(Of TextBox)(f, "txtOutput").Text = "Bounding.shp"
                         ' The form is handed over while it loads, under its message: it is cancelled once shown.
-                        AddHandler f.Shown, Sub() HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
+                        Dim cancel As Action = Sub() HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
+                        If message Is Nothing Then AddHandler f.Shown, Sub() cancel() Else cancel()
                     Else
                         message = HostDriver.MessageText(f)
                         f.Close()
