@@ -1,6 +1,3 @@
-Imports ESRI.ArcGIS.Carto
-Imports ESRI.ArcGIS.ArcMapUI
-
 Namespace ArcMap
     Partial Public Module ArcMap
 
@@ -17,25 +14,7 @@ Namespace ArcMap
         ''' </summary>
         Public Sub AddToMap(pApp As ESRI.ArcGIS.Framework.IApplication, sGroupLayer As String, eType As GCDRasterType, sFullPath As String,
                             sLayerName As String, sLayerFile As String, bZoomTo As Boolean, sDescription As String)
-            Dim pDoc As IMxDocument = pApp.Document
-            Dim pLayer As IRasterLayer = OBSARIA.GIS.Raster.Raster.GetRasterLayer(sFullPath)
-            pLayer.Name = sLayerName
-
-            If String.IsNullOrEmpty(sGroupLayer) Then
-                pDoc.FocusMap.AddLayer(pLayer)
-            Else
-                Dim pGroup As IGroupLayer = Nothing
-                For i As Integer = 0 To pDoc.FocusMap.LayerCount - 1
-                    If TypeOf pDoc.FocusMap.Layer(i) Is IGroupLayer AndAlso pDoc.FocusMap.Layer(i).Name = sGroupLayer Then pGroup = pDoc.FocusMap.Layer(i)
-                Next
-                If pGroup Is Nothing Then
-                    pGroup = New GroupLayer
-                    pGroup.Name = sGroupLayer
-                    pDoc.FocusMap.AddLayer(pGroup)
-                End If
-                pGroup.Add(pLayer)
-            End If
-            pDoc.UpdateContents()
+            AddToMap(pApp, sFullPath, sLayerName, BasicGISTypes.Raster, sGroupLayer, sLayerFile, False)
         End Sub
 
     End Module
