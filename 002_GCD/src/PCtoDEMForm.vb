@@ -24,6 +24,9 @@ Public Class PCtoDEMForm
         Me.ttpTooltip.SetToolTip(Me.nbrCellSize, My.Resources.ttpPCCellsize)
         Me.ttpTooltip.SetToolTip(Me.txtOutput, My.Resources.ttpPCOut)
         Me.ttpTooltip.SetToolTip(Me.btnBrowseOutput, My.Resources.ttpPCBrowseOut)
+
+        'Fill the combobox with the available point layers
+        OBSARIA.GIS.ArcMap.ArcMap.FillComboFromMap(Me.cboPoints, m_pArcMap, esriGeometryType.esriGeometryPoint, True, OBSARIA.GIS.ArcMap.ArcMap.eShapeFileStore.AddOnlyWithPoints)
     End Sub
 
     Private Sub btnBrowsePoints_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowsePoints.Click
