@@ -30,10 +30,14 @@ Public Class DoDHistogramForm
     Private Sub DoDHistogramForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Name = _filepath
 
-        ' A null or empty path leaves the picture box blank. Otherwise the image is read from disk
-        ' when the form loads.
+        ' A null or empty path leaves the picture box blank. Otherwise the histogram CSV is read
+        ' when the form loads and its volume histogram drawn into the picture.
         If Not String.IsNullOrEmpty(_filepath) Then
-            pbHistogram.Load(_filepath)
+            Dim zg As New ZedGraph.ZedGraphControl With {.Size = pbHistogram.Size}
+            Dim viewer As New DoDHistogramViewerClass(zg, "")
+            viewer.Hist1 = New StatsDataClass(_filepath, _filepath).ThresholdedVolumeHist
+            viewer.refresh()
+            pbHistogram.Image = zg.GetImage()
         End If
     End Sub
 End Class

@@ -39,6 +39,8 @@ Public Class DoDSimpleForm
         ' dataset, so bound edits reach the data that ProjectManager.save writes.
         NewDEMBinding.DataSource = ProjectManager.ds
         OldDEMBinding.DataSource = ProjectManager.ds
+        NewDEMBinding.DataMember = "DEMSurvey"
+        OldDEMBinding.DataMember = "DEMSurvey"
 
         DoDTableBindingSource.DataSource = ProjectManager.ds
         UncertaintyPropertiesBindingSource.DataSource = ProjectManager.ds
@@ -77,6 +79,8 @@ Public Class DoDSimpleForm
             ElseIf cboNewDEM.Text = cboOldDEM.Text Then
                 MsgBox(My.Resources.ErrSameDEM, MsgBoxStyle.Exclamation, My.Resources.idsApplicationLong)
             Else
+                DoDTableBindingSource.EndEdit()
+                ProjectManager.save()
                 Me.Close()
             End If
         Catch ex As Exception
@@ -150,6 +154,8 @@ Public Class DoDSimpleForm
             MsgBox(My.Resources.ErrMissingOldDEM, MsgBoxStyle.Exclamation, My.Resources.idsApplicationLong)
             Exit Sub
         End If
+        ' The analysis reads the DoD's surveys from its row, so the DoD edits are committed first.
+        DoDTableBindingSource.EndEdit()
         ' DoDID links the new row to this DoD; without it the filter would hide the row.
         Dim newView As DataRowView = UncertaintyPropertiesBindingSource.AddNew
         newView = UncertaintyPropertiesBindingSource.Current

@@ -26,11 +26,8 @@ Public Class UncertaintyPropertiesForm
 
         ' Initialize the form
         rdoNone.Checked = True
-        ' Of these controls, only nbrElevation is re-enabled in this form, by
-        ' rdoSimple_CheckedChanged.
+        ' These controls are re-enabled for the checked method by rdoSimple_CheckedChanged.
         nbrElevation.Enabled = False
-        rdoProbability.Enabled = False
-        rdoPropogated.Enabled = False
         chkBayesian.Enabled = False
         cboFilter.Enabled = False
         nbrProbability.Enabled = False
@@ -60,6 +57,13 @@ Public Class UncertaintyPropertiesForm
         ttpTooltip.SetToolTip(nbrLess, My.Resources.ttpErrorName)
         ttpTooltip.SetToolTip(nbrGreater, My.Resources.ttpErrorGrid)
 
+        ' Mono's bindings cannot show DBNull in a check box, radio button or number box, so the
+        ' row's empty flags and numbers start as False and 0.
+        Dim row As ProjectDS.UncertaintyPropertiesRow = ProjectManager.ds.UncertaintyProperties.FindByUncertaintyID(m_UncertaintyID)
+        For Each col As DataColumn In row.Table.Columns
+            If row.IsNull(col) AndAlso col.DataType IsNot GetType(String) Then row(col) = If(col.DataType Is GetType(Boolean), CObj(False), 0)
+        Next
+
         'bind the controls to the databuffer
         UncertaintyPropertiesBindingSource.DataSource = ProjectManager.ds
         ErrorBindingOne.DataSource = ProjectManager.ds
@@ -68,6 +72,14 @@ Public Class UncertaintyPropertiesForm
         UncertaintyPropertiesBindingSource.DataMember = "UncertaintyProperties"
         ' Filter for the current uncertainty
         UncertaintyPropertiesBindingSource.Filter = ProjectManager.ds.UncertaintyProperties.UncertaintyIDColumn.ColumnName & "=" & CStr(m_UncertaintyID)
+
+        ' The error combos list the error surfaces of the DoD's new and old surveys; the filter
+        ' combo the window sizes of the Bayesian update.
+        Dim dod As ProjectDS.DoDTableRow = ProjectManager.ds.DoDTable.FindByDoDID(row.DoDID)
+        cboNewDEM.DataSource = DataManagement.GetErrorNames(dod.NewSurveyName)
+        cboOldDEM.DataSource = DataManagement.GetErrorNames(dod.OldSurveyName)
+        cboFilter.DataSource = New Integer() {3, 5, 7, 9, 11, 13, 15}
+        cboFilter.DataBindings.Add("SelectedItem", UncertaintyPropertiesBindingSource, "Filter", True)
 
     End Sub
 
@@ -113,13 +125,21 @@ Public Class UncertaintyPropertiesForm
 
     End Sub
 
-    Private Sub rdoSimple_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSimple.CheckedChanged
+    Private Sub rdoSimple_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSimple.CheckedChanged, rdoPropogated.CheckedChanged, rdoProbability.CheckedChanged, chkBayesian.CheckedChanged
 
         If rdoSimple.Checked = True Then
             nbrElevation.Enabled = True
         Else
             nbrElevation.Enabled = False
         End If
+        cboNewDEM.Enabled = rdoPropogated.Checked OrElse rdoProbability.Checked
+        cboOldDEM.Enabled = cboNewDEM.Enabled
+        txtPropagated.Enabled = rdoPropogated.Checked
+        nbrProbability.Enabled = rdoProbability.Checked
+        chkBayesian.Enabled = rdoProbability.Checked
+        cboFilter.Enabled = chkBayesian.Enabled AndAlso chkBayesian.Checked
+        nbrLess.Enabled = cboFilter.Enabled
+        nbrGreater.Enabled = cboFilter.Enabled
 
 
     End Sub

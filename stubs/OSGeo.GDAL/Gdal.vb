@@ -79,6 +79,18 @@ Namespace OSGeo.GDAL
             val = _grid.NoDataValue
             hasval = If(_grid.HasNoData, 1, 0)
         End Sub
+
+        ''' <summary>Reads a window of cells into buffer at full resolution (NoData cells as the NoData value); 0 = CE_None.</summary>
+        Public Function ReadRaster(xOff As Integer, yOff As Integer, xSize As Integer, ySize As Integer, buffer As Single(), buf_xSize As Integer, buf_ySize As Integer, pixelSpace As Integer, lineSpace As Integer) As Integer
+            If buf_xSize <> xSize OrElse buf_ySize <> ySize Then Throw New NotSupportedException("Band.ReadRaster with resampling")
+            For r = 0 To ySize - 1
+                For c = 0 To xSize - 1
+                    Dim v = _grid(xOff + c, yOff + r)
+                    buffer(r * xSize + c) = If(Single.IsNaN(v), CSng(_grid.NoDataValue), v)
+                Next
+            Next
+            Return 0
+        End Function
     End Class
 
 End Namespace
