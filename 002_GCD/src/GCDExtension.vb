@@ -42,8 +42,8 @@ Public NotInheritable Class GCDExtension
     Private m_application As ESRI.ArcGIS.Framework.IApplication
     Private m_sCurrentProjectName As String = String.Empty
 
-    ' The Change Detection panel's command (a DoDPanelCmd), handed over by the command itself.
-    Public Property DoDPanel As Object
+    ' The Change Detection panel's command, handed over by the command itself.
+    Public Property DoDPanel As DoDPanelCmd
     Public Property CurrentProjectUserControl As CurrentProjectUserControl
     Public Property CurrentProjectUserControlCmd As CurrentProjectUserControlCmd
 

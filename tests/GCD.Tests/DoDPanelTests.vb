@@ -1,0 +1,142 @@
+Imports System.Windows.Forms
+Imports ESRI.ArcGIS.StandIn
+Imports GCD
+
+Public Class DoDPanelTests
+
+    Private Shared Function WriteGrid(path As String, values As Single()) As String
+        Dim g As New RasterGrid(2, 2, 1000, 2000, 1) With {.NoDataValue = -9999}
+        Array.Copy(values, g.Values, values.Length)
+        g.Save(path)
+        Return path
+    End Function
+
+    ''' <summary>A new project in folder t holding surveys 2004 and 2006 (2 x 2 cells) with their error surfaces, and the panel shown.</summary>
+    Private Shared Function PanelOnProject(host As HostDriver, t As TempFolder) As DoDPanel
+        Assert.True(host.Click("New...",
+            Sub(f)
+                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
+                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = t.Child("reach")
+                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+            End Sub))
+        Dim project = ProjectManager.ds.Project.Single()
+        For Each s In {New With {.Name = "2004", .Dem = New Single() {10, 10, 10, 10}}, New With {.Name = "2006", .Dem = New Single() {10.5F, 9, 10.25F, 12}}}
+            Dim survey = ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(s.Name, WriteGrid(t.Child("dem" & s.Name & ".tif"), s.Dem), "", "", "", "", "", "", "", project.ProjectID,
+                                                                     "", "", "", "", 1, 1000, 1998, 1002, 2000)
+            ProjectManager.ds.ErrorTable.AddErrorTableRow("Error", "Uniform", WriteGrid(t.Child("err" & s.Name & ".tif"), {0.3F, 0.3F, 0.3F, 0.3F}), survey.DEMSurveyID)
+        Next
+        Assert.True(host.Click("Change Detection", Sub(f) f.Close()))
+        Return CType(host.App.DockableWindows.Single().UserData, DoDPanel)
+    End Function
+
+    ''' <summary>Clicks a panel button; each form that opens meanwhile goes to answer (one still open after 30 s is closed).</summary>
+    Private Shared Sub Press(button As Button, answer As Action(Of Form))
+        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim started As Date = Now
+        Dim failure As Exception = Nothing
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If (Now - started).TotalSeconds > 30 AndAlso f.Modal Then
+                            failure = If(failure, New TimeoutException("Left open: " & f.Text))
+                            f.Close()
+                        ElseIf f.Visible AndAlso seen.Add(f) Then
+                            f.BeginInvoke(New Action(Sub()
+                                                         Try
+                                                             answer(f)
+                                                         Catch ex As Exception
+                                                             failure = If(failure, ex)
+                                                             f.Close()
+                                                         End Try
+                                                     End Sub))
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            button.PerformClick()
+        End Using
+        Application.DoEvents()
+        If failure IsNot Nothing Then Throw New Exception("Dialog answer failed: " & failure.Message, failure)
+    End Sub
+
+    Private Shared Function LayerNames(map As ESRI.ArcGIS.Carto.IMap) As String()
+        Return Enumerable.Range(0, map.LayerCount).SelectMany(Function(i)
+            Dim group = CType(map.Layer(i), ESRI.ArcGIS.Carto.ICompositeLayer)
+            Return Enumerable.Range(0, group.Count).Select(Function(j) map.Layer(i).Name & "/" & group.Layer(j).Name)
+        End Function).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub TheCommandShowsAndHidesThePanel()
+        Using t As New TempFolder, host As New HostDriver
+            Dim panel = PanelOnProject(host, t)
+            Dim command = host.App.FindCommand("Change Detection")
+            Dim window = host.App.DockableWindows.Single()
+            Assert.True(window.IsVisible())
+            Assert.True(command.Checked)
+            Assert.Same(panel, window.Control)
+            Assert.Equal({"2004", "2006"}, panel.cboNewSurvey.Items.Cast(Of String)())
+            Assert.True(host.Click("Change Detection", Sub(f) f.Close()))
+            Assert.False(window.IsVisible())
+            Assert.False(command.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveMakesTheDoDAndLoadBringsItBackToTheMap()
+        Using t As New TempFolder, host As New HostDriver
+            Dim panel = PanelOnProject(host, t)
+            panel.txtName.Text = "Simple"
+            panel.cboNewSurvey.SelectedItem = "2006"
+            panel.cboOldSurvey.SelectedItem = "2004"
+            panel.nudThreshold.Value = 0.4D
+            Dim messages As New List(Of String)
+            Press(panel.btnSave, Sub(f)
+                                     messages.Add(HostDriver.MessageText(f))
+                                     f.Close()
+                                 End Sub)
+            Assert.Empty(messages)
+
+            Dim dod = ProjectManager.ds.DoDTable.Single()
+            Assert.Equal({"Simple", "2006", "2004"}, {dod.Name, dod.NewSurveyName, dod.OldSurveyName})
+            Dim row = ProjectManager.ds.UncertaintyProperties.Single()
+            Assert.Equal({"simple", "Error", dod.DoDID.ToString()}, {row.Type, row.NewSurveyError, row.DoDID.ToString()})
+            Assert.Equal({0.5F, -1, 0.25F, 2}, RasterGrid.Load(row.RawSource).Values)
+            Dim kept = RasterGrid.Load(row.LayerSource).Values
+            Assert.True(Single.IsNaN(kept(2)))
+            Assert.Equal({0.5F, -1, 2}, {kept(0), kept(1), kept(3)})
+            Assert.True(File.Exists(row.HistogramSource))
+            ' The result went to the map, in the project's group layer; it is taken out so that Load brings it back.
+            Dim map = host.App.MxDocument.FocusMap
+            Assert.Equal({"Reach/Simple"}, LayerNames(map))
+            map.DeleteLayer(map.Layer(0))
+
+            Dim listed As Integer
+            Press(panel.btnLoad, Sub(f)
+                                     Dim grid = HostDriver.Find(Of DataGridView)(f, "UncertaintyPropertiesDataGridView")
+                                     listed = grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
+                                     HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+                                 End Sub)
+            Assert.Equal(1, listed)
+            Assert.Equal({"Reach/Simple"}, LayerNames(map))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveWithoutANameShowsErrDoDName()
+        Using t As New TempFolder, host As New HostDriver
+            Dim panel = PanelOnProject(host, t)
+            panel.cboNewSurvey.SelectedItem = "2006"
+            panel.cboOldSurvey.SelectedItem = "2004"
+            Dim messages As New List(Of String)
+            Press(panel.btnSave, Sub(f)
+                                     messages.Add(HostDriver.MessageText(f))
+                                     f.Close()
+                                 End Sub)
+            Assert.Equal({Global.GCD.My.Resources.Resources.errDoDName}, messages)
+            Assert.Empty(ProjectManager.ds.DoDTable)
+        End Using
+    End Sub
+
+End Class
