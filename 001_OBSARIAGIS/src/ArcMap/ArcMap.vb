@@ -10,6 +10,7 @@ Namespace ArcMap
             Line
             Polygon
             Raster
+            esriBasicGISFeatureLayer
         End Enum
 
         ''' <summary>How a dataset is stored.</summary>
