@@ -79,6 +79,7 @@ Public Class DoDSimpleForm
             ElseIf cboNewDEM.Text = cboOldDEM.Text Then
                 MsgBox(My.Resources.ErrSameDEM, MsgBoxStyle.Exclamation, My.Resources.idsApplicationLong)
             Else
+                WriteBoundValues()
                 DoDTableBindingSource.EndEdit()
                 ProjectManager.save()
                 Me.Close()
@@ -155,16 +156,18 @@ Public Class DoDSimpleForm
             Exit Sub
         End If
         ' The analysis reads the DoD's surveys from its row, so the DoD edits are committed first.
+        WriteBoundValues()
         DoDTableBindingSource.EndEdit()
         ' DoDID links the new row to this DoD; without it the filter would hide the row.
+        ' The new row is the one AddNew returns (with the grid's selection, Current may stay on
+        ' another row), and its own edit is ended.
         Dim newView As DataRowView = UncertaintyPropertiesBindingSource.AddNew
-        newView = UncertaintyPropertiesBindingSource.Current
         newView.Item("DoDID") = DoDID
         Dim UncertaintyID As Integer = newView.Item("UncertaintyID")
 
         ' The row is saved before the properties form opens, because that form receives only the
         ' UncertaintyID.
-        UncertaintyPropertiesBindingSource.EndEdit()
+        newView.EndEdit()
         ProjectManager.save()
 
         Dim pUncertaintyPropertiesForm As New UncertaintyPropertiesForm(m_pApp, UncertaintyID)
@@ -176,6 +179,20 @@ Public Class DoDSimpleForm
             ProjectManager.save()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Writes the name and DEM choices to the DoD row, all before the controls are refreshed from
+    ''' it (Mono's EndEdit does not pull them from the controls).
+    ''' </summary>
+    Private Sub WriteBoundValues()
+        DoDTableBindingSource.RaiseListChangedEvents = False
+        For Each c As Control In New Control() {txtName, cboNewDEM, cboOldDEM}
+            For Each b As Binding In c.DataBindings
+                b.WriteValue()
+            Next
+        Next
+        DoDTableBindingSource.RaiseListChangedEvents = True
     End Sub
 
     Private Sub btnSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSettings.Click

@@ -96,7 +96,16 @@ Public Class UncertaintyPropertiesForm
             Dim pdrv As System.Data.DataRowView = Me.UncertaintyPropertiesBindingSource.Current
             Dim nID As Integer = pdrv(ProjectManager.ds.UncertaintyProperties.UncertaintyIDColumn.ColumnName)
 
-            ' Save to the project
+            ' Save to the project (the controls' values are written to the row first, all before
+            ' the controls are refreshed from it: Mono's EndEdit does not pull them)
+            Me.UncertaintyPropertiesBindingSource.RaiseListChangedEvents = False
+            For Each c As Control In New Control() {txtName, cboNewDEM, cboOldDEM, rdoNone, rdoSimple, rdoPropogated, rdoProbability, nbrElevation, _
+                                                    txtPropagated, nbrProbability, chkBayesian, cboFilter, nbrLess, nbrGreater}
+                For Each b As Binding In c.DataBindings
+                    b.WriteValue()
+                Next
+            Next
+            Me.UncertaintyPropertiesBindingSource.RaiseListChangedEvents = True
             Me.UncertaintyPropertiesBindingSource.EndEdit()
             ProjectManager.save()
 

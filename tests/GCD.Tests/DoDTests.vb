@@ -185,8 +185,7 @@ Public Class DoDTests
                     If TypeOf f Is DoDSimpleForm Then
                         HostDriver.Find(Of ComboBox)(f, "cboNewDEM").SelectedValue = "2006"
                         HostDriver.Find(Of ComboBox)(f, "cboOldDEM").SelectedValue = "2004"
-                        ' Leaving the edited controls validates them, which writes their values to the bound row.
-                        f.ValidateChildren()
+                        HostDriver.Find(Of Button)(f, "btnAdd").PerformClick()
                         HostDriver.Find(Of Button)(f, "btnAdd").PerformClick()
                         HostDriver.Find(Of Button)(f, "btnAddToMap").PerformClick()
                         HostDriver.Find(Of Button)(f, "btnHistogram").PerformClick()
@@ -197,11 +196,15 @@ Public Class DoDTests
                         histogramForm.Close()
                         HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
                         If f.Visible Then f.Close()
+                    ElseIf TypeOf f Is UncertaintyPropertiesForm AndAlso ProjectManager.ds.UncertaintyProperties.Count = 1 Then
+                        ' The first analysis has none: the raw DoD is its result.
+                        HostDriver.Find(Of TextBox)(f, "txtName").Text = "Raw"
+                        HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+                        If f.Visible Then f.Close()
                     ElseIf TypeOf f Is UncertaintyPropertiesForm Then
                         HostDriver.Find(Of TextBox)(f, "txtName").Text = "Simple 0.25"
                         HostDriver.Find(Of RadioButton)(f, "rdoSimple").Checked = True
                         HostDriver.Find(Of NumericUpDown)(f, "nbrElevation").Value = 0.25D
-                        f.ValidateChildren()
                         HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
                         If f.Visible Then f.Close()
                     ElseIf Not TypeOf f Is DoDHistogramForm Then
@@ -214,8 +217,10 @@ Public Class DoDTests
             Assert.NotNull(histogram)
             Dim dod = ProjectManager.ds.DoDTable.Single()
             Assert.Equal({"DoD" & dod.DoDID, "2006", "2004"}, {dod.Name, dod.NewSurveyName, dod.OldSurveyName})
-            Dim row = ProjectManager.ds.UncertaintyProperties.Single()
-            Assert.Equal({"Simple 0.25", "simple"}, {row.Name, row.Type})
+            Assert.Equal({"Raw", "none"}, {ProjectManager.ds.UncertaintyProperties(0).Name, ProjectManager.ds.UncertaintyProperties(0).Type})
+            AssertCells({0.5F, -1, 0.1F, 0, 2, -0.2F, 0.3F, -2, N}, ProjectManager.ds.UncertaintyProperties(0).LayerSource)
+            Dim row = ProjectManager.ds.UncertaintyProperties(1)
+            Assert.Equal({"Simple 0.25", "simple", CStr(dod.DoDID)}, {row.Name, row.Type, CStr(row.DoDID)})
             AssertCells({0.5F, -1, N, N, 2, N, 0.3F, -2, N}, row.LayerSource)
             Assert.True(File.Exists(row.HistogramSource))
             Dim map = host.App.MxDocument.FocusMap
@@ -224,7 +229,7 @@ Public Class DoDTests
             Dim saved As New ProjectDS
             saved.ReadXml(Path.Combine(t.Child("reach"), "Reach.xml"))
             Assert.Equal("2006", saved.DoDTable.Single().NewSurveyName)
-            Assert.Equal(row.LayerSource, saved.UncertaintyProperties.Single().LayerSource)
+            Assert.Equal(row.LayerSource, saved.UncertaintyProperties(1).LayerSource)
         End Using
     End Sub
 
