@@ -52,9 +52,10 @@ Public Class DoDSimpleForm
 
 
         ' The new DoD row is committed and saved as soon as the form loads, so its DoDID is fixed
-        ' before any uncertainty row points at it. DoDID is read from Current before EndEdit.
+        ' before any uncertainty row points at it. DoDID is read from the new row before EndEdit.
+        ' The new row is made the current one (Mono's AddNew leaves the position where it was).
         CurrentRow = DoDTableBindingSource.AddNew
-        CurrentRow = DoDTableBindingSource.Current
+        DoDTableBindingSource.Position = DoDTableBindingSource.IndexOf(CurrentRow)
         DoDID = CurrentRow.Item("DoDID")
         DoDTableBindingSource.EndEdit()
         ProjectManager.save()

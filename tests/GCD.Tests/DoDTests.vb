@@ -178,6 +178,7 @@ Public Class DoDTests
         Using t As New TempFolder, host As New HostDriver
             Assert.True(NewProject(host, t.Child("reach")))
             AddSurveys(t)
+            ProjectManager.ds.DoDTable.AddDoDTableRow("Earlier", "2004", "2006", "")
             Dim histogram As PictureBox = Nothing
             Dim messages As New List(Of String)
             Assert.True(host.Click("Simple",
@@ -215,7 +216,7 @@ Public Class DoDTests
 
             Assert.Empty(messages)
             Assert.NotNull(histogram)
-            Dim dod = ProjectManager.ds.DoDTable.Single()
+            Dim dod = ProjectManager.ds.DoDTable(1)
             Assert.Equal({"DoD" & dod.DoDID, "2006", "2004"}, {dod.Name, dod.NewSurveyName, dod.OldSurveyName})
             Assert.Equal({"Raw", "none"}, {ProjectManager.ds.UncertaintyProperties(0).Name, ProjectManager.ds.UncertaintyProperties(0).Type})
             AssertCells({0.5F, -1, 0.1F, 0, 2, -0.2F, 0.3F, -2, N}, ProjectManager.ds.UncertaintyProperties(0).LayerSource)
@@ -228,7 +229,7 @@ Public Class DoDTests
             ' The saved project holds the DoD and its analysis.
             Dim saved As New ProjectDS
             saved.ReadXml(Path.Combine(t.Child("reach"), "Reach.xml"))
-            Assert.Equal("2006", saved.DoDTable.Single().NewSurveyName)
+            Assert.Equal("2006", saved.DoDTable(1).NewSurveyName)
             Assert.Equal(row.LayerSource, saved.UncertaintyProperties(1).LayerSource)
         End Using
     End Sub
