@@ -78,5 +78,20 @@ Namespace ArcMap
             Return sName
         End Function
 
+        ''' <summary>
+        ''' The name of the focus map's display units: the linear unit of its first raster layer (the
+        ''' layer that gives the map its spatial reference), e.g. "Meter", or "m" with bAbbreviate; ""
+        ''' when the map has no such layer.
+        ''' </summary>
+        Public Function GetArcMapDisplayUnitsAsString(pApp As ESRI.ArcGIS.Framework.IApplication, bAbbreviate As Boolean) As String
+            Dim pMap As ESRI.ArcGIS.Carto.IMap = CType(pApp.Document, ESRI.ArcGIS.ArcMapUI.IMxDocument).FocusMap
+            For i As Integer = 0 To pMap.LayerCount - 1
+                If TypeOf pMap.Layer(i) Is ESRI.ArcGIS.Carto.IRasterLayer Then
+                    Return GetLinearUnitsAsString(Raster.Raster.GetRasterLinearUnits(CType(pMap.Layer(i), ESRI.ArcGIS.Carto.IRasterLayer).FilePath), bAbbreviate, 1)
+                End If
+            Next
+            Return String.Empty
+        End Function
+
     End Module
 End Namespace

@@ -41,5 +41,17 @@ Namespace FileSystem
             Return IO.Path.GetFileNameWithoutExtension(sFullPath.TrimEnd(IO.Path.DirectorySeparatorChar, IO.Path.AltDirectorySeparatorChar))
         End Function
 
+        ''' <summary>
+        ''' The path shortened to at most nMaxLength characters for a message: the start and the file
+        ''' name are kept and the middle is replaced by "...".
+        ''' </summary>
+        Public Function TrimFilename(sPath As String, nMaxLength As Integer) As String
+            If String.IsNullOrEmpty(sPath) OrElse sPath.Length <= nMaxLength Then Return sPath
+            Dim sName As String = IO.Path.GetFileName(sPath)
+            Dim nStart As Integer = Math.Max(nMaxLength - sName.Length - 4, 0)
+            Dim sTrimmed As String = sPath.Substring(0, nStart) & "..." & IO.Path.DirectorySeparatorChar & sName
+            Return If(sTrimmed.Length <= nMaxLength, sTrimmed, "..." & sName.Substring(sName.Length - nMaxLength + 3))
+        End Function
+
     End Module
 End Namespace
