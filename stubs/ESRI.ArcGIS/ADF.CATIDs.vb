@@ -44,72 +44,39 @@ Namespace ESRI.ArcGIS.ADF.CATIDs
         End Function
     End Class
 
-    ''' <summary>Commands (buttons, menu items, tool controls).</summary>
-    Public NotInheritable Class MxCommands
-        Private Sub New()
-        End Sub
+    ''' <summary>A component category named by its class: Register/Unregister record the key's CLSID under it.</summary>
+    Public MustInherit Class ComponentCategory(Of T)
         Public Shared Sub Register(regKey As String)
-            ComponentCategoryRegistry.Register(NameOf(MxCommands), regKey)
+            ComponentCategoryRegistry.Register(GetType(T).Name, regKey)
         End Sub
         Public Shared Sub Unregister(regKey As String)
-            ComponentCategoryRegistry.Unregister(NameOf(MxCommands), regKey)
+            ComponentCategoryRegistry.Unregister(GetType(T).Name, regKey)
         End Sub
         Public Shared ReadOnly Property Classes As Guid()
             Get
-                Return ComponentCategoryRegistry.Members(NameOf(MxCommands))
+                Return ComponentCategoryRegistry.Members(GetType(T).Name)
             End Get
         End Property
+    End Class
+
+    ''' <summary>Commands (buttons, menu items, tool controls).</summary>
+    Public NotInheritable Class MxCommands
+        Inherits ComponentCategory(Of MxCommands)
     End Class
 
     ''' <summary>Command bars (toolbars and menus).</summary>
     Public NotInheritable Class MxCommandBars
-        Private Sub New()
-        End Sub
-        Public Shared Sub Register(regKey As String)
-            ComponentCategoryRegistry.Register(NameOf(MxCommandBars), regKey)
-        End Sub
-        Public Shared Sub Unregister(regKey As String)
-            ComponentCategoryRegistry.Unregister(NameOf(MxCommandBars), regKey)
-        End Sub
-        Public Shared ReadOnly Property Classes As Guid()
-            Get
-                Return ComponentCategoryRegistry.Members(NameOf(MxCommandBars))
-            End Get
-        End Property
+        Inherits ComponentCategory(Of MxCommandBars)
     End Class
 
     ''' <summary>Application extensions, created and started when the application starts.</summary>
     Public NotInheritable Class MxExtension
-        Private Sub New()
-        End Sub
-        Public Shared Sub Register(regKey As String)
-            ComponentCategoryRegistry.Register(NameOf(MxExtension), regKey)
-        End Sub
-        Public Shared Sub Unregister(regKey As String)
-            ComponentCategoryRegistry.Unregister(NameOf(MxExtension), regKey)
-        End Sub
-        Public Shared ReadOnly Property Classes As Guid()
-            Get
-                Return ComponentCategoryRegistry.Members(NameOf(MxExtension))
-            End Get
-        End Property
+        Inherits ComponentCategory(Of MxExtension)
     End Class
 
     ''' <summary>Dockable window definitions, created by IDockableWindowManager.GetDockableWindow.</summary>
     Public NotInheritable Class MxDockableWindows
-        Private Sub New()
-        End Sub
-        Public Shared Sub Register(regKey As String)
-            ComponentCategoryRegistry.Register(NameOf(MxDockableWindows), regKey)
-        End Sub
-        Public Shared Sub Unregister(regKey As String)
-            ComponentCategoryRegistry.Unregister(NameOf(MxDockableWindows), regKey)
-        End Sub
-        Public Shared ReadOnly Property Classes As Guid()
-            Get
-                Return ComponentCategoryRegistry.Members(NameOf(MxDockableWindows))
-            End Get
-        End Property
+        Inherits ComponentCategory(Of MxDockableWindows)
     End Class
 
 End Namespace
