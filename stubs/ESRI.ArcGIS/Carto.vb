@@ -250,42 +250,28 @@ Namespace ESRI.ArcGIS.Carto
         End Property
     End Class
 
-    ''' <summary>A layer over a feature class.</summary>
-    Public Class FeatureLayer
-        Implements IGeoFeatureLayer, IGeoDataset, IIdentify2, IFeatureSelection, IDataset
-        Public Property Name As String = "" Implements ILayer.Name
-        Public Property Visible As Boolean = True Implements ILayer.Visible
-        Public Property Selectable As Boolean = True Implements IGeoFeatureLayer.Selectable
-        Private _fc As IFeatureClass
-        Public Property FeatureClass As IFeatureClass Implements IFeatureLayer.FeatureClass
-            Get
-                Return _fc
-            End Get
-            Set(value As IFeatureClass)
-                _fc = value
-                If String.IsNullOrEmpty(Name) AndAlso TypeOf value Is IDataset Then Name = CType(value, IDataset).Name
-            End Set
-        End Property
-        ''' <summary>The object ids of the selected features.</summary>
-        Public ReadOnly Property SelectedOids As New List(Of Integer)
+    ''' <summary>A layer that answers as the geodataset and dataset it shows (its feature class, or its raster and raster dataset).</summary>
+    Public MustInherit Class DatasetLayer
+        Implements IGeoDataset, IDataset
+        Protected MustOverride ReadOnly Property GeoSource As Object
+        Protected MustOverride ReadOnly Property DataSource As Object
 
         Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent
             Get
-                Dim gd = TryCast(_fc, IGeoDataset)
+                Dim gd = TryCast(GeoSource, IGeoDataset)
                 Return If(gd Is Nothing, Nothing, gd.Extent)
             End Get
         End Property
         Public ReadOnly Property SpatialReference As ISpatialReference Implements IGeoDataset.SpatialReference
             Get
-                Dim gd = TryCast(_fc, IGeoDataset)
+                Dim gd = TryCast(GeoSource, IGeoDataset)
                 Return If(gd Is Nothing, Nothing, gd.SpatialReference)
             End Get
         End Property
-
         Private ReadOnly Property Data As IDataset
             Get
-                Dim d = TryCast(_fc, IDataset)
-                If d Is Nothing Then Throw New InvalidOperationException("The layer has no feature class.")
+                Dim d = TryCast(DataSource, IDataset)
+                If d Is Nothing Then Throw New InvalidOperationException("The layer has no data.")
                 Return d
             End Get
         End Property
@@ -312,6 +298,38 @@ Namespace ESRI.ArcGIS.Carto
         Private Sub DeleteDataset() Implements IDataset.Delete
             Throw New NotSupportedException("IDataset.Delete (layer)")
         End Sub
+    End Class
+
+    ''' <summary>A layer over a feature class.</summary>
+    Public Class FeatureLayer
+        Inherits DatasetLayer
+        Implements IGeoFeatureLayer, IIdentify2, IFeatureSelection
+        Public Property Name As String = "" Implements ILayer.Name
+        Public Property Visible As Boolean = True Implements ILayer.Visible
+        Public Property Selectable As Boolean = True Implements IGeoFeatureLayer.Selectable
+        Private _fc As IFeatureClass
+        Public Property FeatureClass As IFeatureClass Implements IFeatureLayer.FeatureClass
+            Get
+                Return _fc
+            End Get
+            Set(value As IFeatureClass)
+                _fc = value
+                If String.IsNullOrEmpty(Name) AndAlso TypeOf value Is IDataset Then Name = CType(value, IDataset).Name
+            End Set
+        End Property
+        ''' <summary>The object ids of the selected features.</summary>
+        Public ReadOnly Property SelectedOids As New List(Of Integer)
+
+        Protected Overrides ReadOnly Property GeoSource As Object
+            Get
+                Return _fc
+            End Get
+        End Property
+        Protected Overrides ReadOnly Property DataSource As Object
+            Get
+                Return _fc
+            End Get
+        End Property
 
         ''' <summary>The features whose extent meets the given geometry's extent.</summary>
         Public Function Identify(geometry As IGeometry, trackCancel As ITrackCancel) As IArray Implements IIdentify2.Identify
@@ -363,7 +381,8 @@ Namespace ESRI.ArcGIS.Carto
 
     ''' <summary>A layer over a raster dataset.</summary>
     Public Class RasterLayer
-        Implements IRasterLayer, IGeoDataset, IIdentify, IDataset
+        Inherits DatasetLayer
+        Implements IRasterLayer, IIdentify
         Public Property Name As String = "" Implements ILayer.Name
         Public Property Visible As Boolean = True Implements ILayer.Visible
         Public Property Renderer As IRasterRenderer Implements IRasterLayer.Renderer
@@ -401,48 +420,16 @@ Namespace ESRI.ArcGIS.Carto
             _path = dataset.CompleteName
             Name = CType(dataset, IDataset).Name
         End Sub
-        Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent
+        Protected Overrides ReadOnly Property GeoSource As Object
             Get
-                Dim gd = TryCast(_raster, IGeoDataset)
-                Return If(gd Is Nothing, Nothing, gd.Extent)
+                Return _raster
             End Get
         End Property
-        Public ReadOnly Property SpatialReference As ISpatialReference Implements IGeoDataset.SpatialReference
+        Protected Overrides ReadOnly Property DataSource As Object
             Get
-                Dim gd = TryCast(_raster, IGeoDataset)
-                Return If(gd Is Nothing, Nothing, gd.SpatialReference)
+                Return _dataset
             End Get
         End Property
-        Private ReadOnly Property Data As IDataset
-            Get
-                Dim d = TryCast(_dataset, IDataset)
-                If d Is Nothing Then Throw New InvalidOperationException("The layer has no raster dataset.")
-                Return d
-            End Get
-        End Property
-        Private ReadOnly Property DatasetName As String Implements IDataset.Name
-            Get
-                Return Data.Name
-            End Get
-        End Property
-        Private ReadOnly Property BrowseName As String Implements IDataset.BrowseName
-            Get
-                Return Data.BrowseName
-            End Get
-        End Property
-        Private ReadOnly Property Workspace As IWorkspace Implements IDataset.Workspace
-            Get
-                Return Data.Workspace
-            End Get
-        End Property
-        Private ReadOnly Property FullName As IName Implements IDataset.FullName
-            Get
-                Return Data.FullName
-            End Get
-        End Property
-        Private Sub DeleteDataset() Implements IDataset.Delete
-            Throw New NotSupportedException("IDataset.Delete (layer)")
-        End Sub
         Public Function Identify(geometry As IGeometry) As IArray Implements IIdentify.Identify
             Throw New NotSupportedException("RasterLayer.Identify")
         End Function
