@@ -11,18 +11,11 @@ Public Class BudgetTests
     ''' <summary>A project (through New...) holding a 3 x 3 DoD "raw" of 2 m cells at (1000, 2000):
     ''' {0.5, -1, 0.1 / 0, 2, -0.2 / 0.3, -2, NoData}; returns its analysis row.</summary>
     Private Shared Function ProjectWithDoD(host As HostDriver, t As TempFolder) As ProjectDS.UncertaintyPropertiesRow
-        Assert.True(host.Click("New...",
-            Sub(f)
-                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
-                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = t.Child("reach")
-                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
-            End Sub))
+        NewProject(host, t.Child("reach"))
         Dim project = ProjectManager.ds.Project.Single()
         For Each s In {New With {.Name = "2004", .Cells = {10.0F, 10, 10, 10, 10, 10, 10, 10, Single.NaN}},
                        New With {.Name = "2006", .Cells = {10.5F, 9, 10.1F, 10, 12, 9.8F, 10.3F, 8, 10}}}
-            Dim g As New RasterGrid(3, 3, 1000, 2000, 2) With {.NoDataValue = -9999}
-            Array.Copy(s.Cells, g.Values, 9)
-            g.Save(t.Child("dem" & s.Name & ".tif"))
+            WriteGrid(t.Child("dem" & s.Name & ".tif"), 3, 3, 1000, 2000, 2, s.Cells)
             ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(s.Name, t.Child("dem" & s.Name & ".tif"), "", "", "", "", "", "", "", project.ProjectID, "", "", "", "", 2, 1000, 1994, 1006, 2000)
         Next
         Dim dod = ProjectManager.ds.DoDTable.AddDoDTableRow("DoD1", "2006", "2004", "")

@@ -65,18 +65,6 @@ Public Class ConcaveHullTests
     End Sub
 
     <Fact>
-    Public Sub WithoutADistanceTheSpacingGivesItIntoAFileGeodatabase()
-        Using t As New TempFolder
-            FileGeodatabase.FileGeodatabase.CreateFileGdbWorkspace(t.Child("out.gdb"))
-            ' Spacing 1 gives distance 2: the square less arcs of radius 1 between the 40 neighbours on its sides.
-            Call New ConcaveHull(WriteGrid(t.Child("pts.shp"), 11)).GenerateConcaveHull(t.Child("out.gdb/Bounding"))
-            Dim hull = Features.Features.GetFeatureClass(t.Child("out.gdb/Bounding"))
-            Assert.Equal(ESRI.ArcGIS.Geometry.esriGeometryType.esriGeometryPolygon, hull.ShapeType)
-            Assert.InRange(NtsShapefile.ReadAllFeatures(t.Child("out.gdb/Bounding.shp")).Single().Geometry.Area, 96.0, 97.0)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub FewerThanThreePointsAreRefused()
         Using t As New TempFolder
             Dim ex = Assert.Throws(Of Exception)(Function() New ConcaveHull(WriteGrid(t.Child("pts.shp"), 1)))

@@ -4,16 +4,6 @@ Imports GCD
 
 Public Class ConcurrencyTests
 
-    ''' <summary>Test input: a GeoTIFF whose cells count up from 1, row by row from the top-left corner (xMin, yMax).</summary>
-    Private Shared Function WriteGrid(path As String, columns As Integer, rows As Integer, xMin As Double, yMax As Double, cellSize As Double) As String
-        Dim g As New RasterGrid(columns, rows, xMin, yMax, cellSize) With {.NoDataValue = -9999}
-        For i = 0 To g.Values.Length - 1
-            g.Values(i) = i + 1
-        Next
-        g.Save(path)
-        Return path
-    End Function
-
     ''' <summary>Clicks Create Concurrent Grids, picks the inputs and outputs through the browse buttons and clicks OK
     ''' (then Cancel, if the dialog is still open); returns the messages shown.</summary>
     Private Shared Function CreateConcurrentGrids(host As HostDriver, primary As String, primaryOut As String, secondary As String, secondaryOut As String) As List(Of String)

@@ -4,26 +4,14 @@ Imports GCD
 
 Public Class DoDPanelTests
 
-    Private Shared Function WriteGrid(path As String, values As Single()) As String
-        Dim g As New RasterGrid(2, 2, 1000, 2000, 1) With {.NoDataValue = -9999}
-        Array.Copy(values, g.Values, values.Length)
-        g.Save(path)
-        Return path
-    End Function
-
     ''' <summary>A new project in folder t holding surveys 2004 and 2006 (2 x 2 cells) with their error surfaces, and the panel shown.</summary>
     Private Shared Function PanelOnProject(host As HostDriver, t As TempFolder) As DoDPanel
-        Assert.True(host.Click("New...",
-            Sub(f)
-                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
-                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = t.Child("reach")
-                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
-            End Sub))
+        NewProject(host, t.Child("reach"))
         Dim project = ProjectManager.ds.Project.Single()
         For Each s In {New With {.Name = "2004", .Dem = New Single() {10, 10, 10, 10}}, New With {.Name = "2006", .Dem = New Single() {10.5F, 9, 10.25F, 12}}}
-            Dim survey = ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(s.Name, WriteGrid(t.Child("dem" & s.Name & ".tif"), s.Dem), "", "", "", "", "", "", "", project.ProjectID,
+            Dim survey = ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(s.Name, WriteGrid(t.Child("dem" & s.Name & ".tif"), 2, 2, 1000, 2000, 1, s.Dem), "", "", "", "", "", "", "", project.ProjectID,
                                                                      "", "", "", "", 1, 1000, 1998, 1002, 2000)
-            ProjectManager.ds.ErrorTable.AddErrorTableRow("Error", "Uniform", WriteGrid(t.Child("err" & s.Name & ".tif"), {0.3F, 0.3F, 0.3F, 0.3F}), survey.DEMSurveyID)
+            ProjectManager.ds.ErrorTable.AddErrorTableRow("Error", "Uniform", WriteGrid(t.Child("err" & s.Name & ".tif"), 2, 2, 1000, 2000, 1, {0.3F, 0.3F, 0.3F, 0.3F}), survey.DEMSurveyID)
         Next
         Assert.True(host.Click("Change Detection", Sub(f) f.Close()))
         Return CType(host.App.DockableWindows.Single().UserData, DoDPanel)

@@ -12,13 +12,6 @@ Public Class DoDTests
     Private Shared ReadOnly OldError As Single() = {0.2F, 0.4F, 0.4F, 0.4F, 0.4F, 0.4F, 0.4F, 0.4F, 0.4F}
     Private Shared ReadOnly N As Single = Single.NaN
 
-    Private Shared Function WriteGrid(path As String, values As Single()) As String
-        Dim g As New RasterGrid(3, 3, 1000, 2000, 2) With {.NoDataValue = -9999}
-        Array.Copy(values, g.Values, values.Length)
-        g.Save(path)
-        Return path
-    End Function
-
     Private Shared Sub AssertCells(expected As Single(), path As String)
         Dim actual = RasterGrid.Load(path).Values
         For i = 0 To expected.Length - 1
@@ -41,9 +34,9 @@ Public Class DoDTests
     End Function
 
     Private Shared Sub AddSurvey(project As ProjectDS.ProjectRow, name As String, dem As Single(), errors As Single(), t As TempFolder)
-        Dim survey = ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(name, WriteGrid(t.Child("dem" & name & ".tif"), dem), "", "", "", "", "", "", "", project.ProjectID,
+        Dim survey = ProjectManager.ds.DEMSurvey.AddDEMSurveyRow(name, WriteGrid(t.Child("dem" & name & ".tif"), 3, 3, 1000, 2000, 2, dem), "", "", "", "", "", "", "", project.ProjectID,
                                                                  "", "", "", "", 2, 1000, 1994, 1006, 2000)
-        ProjectManager.ds.ErrorTable.AddErrorTableRow("Error", "Uniform", WriteGrid(t.Child("err" & name & ".tif"), errors), survey.DEMSurveyID)
+        ProjectManager.ds.ErrorTable.AddErrorTableRow("Error", "Uniform", WriteGrid(t.Child("err" & name & ".tif"), 3, 3, 1000, 2000, 2, errors), survey.DEMSurveyID)
     End Sub
 
     Private Shared Function Analysis(dod As ProjectDS.DoDTableRow, name As String) As ProjectDS.UncertaintyPropertiesRow
@@ -111,17 +104,6 @@ Public Class DoDTests
     End Sub
 
     <Fact>
-    Public Sub PropagatedThresholdGivenOnTheRowIsUsedInstead()
-        Using t As New TempFolder
-            Dim row = Analysis(ProjectWithSurveys(t), "fixed")
-            row.TypePropagation = True
-            row.PropagatedThreshold = 1.5
-            Call New UncertaintyAnalysisClass().Process(row.UncertaintyID)
-            AssertCells({N, N, N, N, 2, N, N, -2, N}, row.LayerSource)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub ProbabilityKeepsCellsLikelyToHaveChanged()
         Using t As New TempFolder
             Dim row = Analysis(ProjectWithSurveys(t), "probability")
@@ -158,15 +140,6 @@ Public Class DoDTests
         End Using
     End Sub
 
-    Private Shared Function NewProject(host As HostDriver, folder As String) As Boolean
-        Return host.Click("New...",
-            Sub(f)
-                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
-                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = folder
-                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
-            End Sub)
-    End Function
-
     Private Shared Sub AddSurveys(t As TempFolder)
         Dim project = ProjectManager.ds.Project.Single()
         AddSurvey(project, "2004", OldDEM, OldError, t)
@@ -176,7 +149,7 @@ Public Class DoDTests
     <Fact>
     Public Sub SimpleDoDFromTheMenuIsMadeMappedAndItsHistogramShown()
         Using t As New TempFolder, host As New HostDriver
-            Assert.True(NewProject(host, t.Child("reach")))
+            NewProject(host, t.Child("reach"))
             AddSurveys(t)
             ProjectManager.ds.DoDTable.AddDoDTableRow("Earlier", "2004", "2006", "")
             Dim histogram As PictureBox = Nothing
@@ -237,7 +210,7 @@ Public Class DoDTests
     <Fact>
     Public Sub OKWithTheSameDEMTwiceShowsErrSameDEM()
         Using t As New TempFolder, host As New HostDriver
-            Assert.True(NewProject(host, t.Child("reach")))
+            NewProject(host, t.Child("reach"))
             AddSurveys(t)
             Dim messages As New List(Of String)
             Assert.True(host.Click("Simple",

@@ -8,32 +8,13 @@ Public Class ProjectTests
         Return CType(host.App.FindExtensionByCLSID(New UIDClass With {.Value = CommandAndToolbarConsts.Extension_GUID}), GCDExtension)
     End Function
 
-    ''' <summary>Clicks New..., fills the dialog and clicks OK (then Cancel, if the dialog is still open); returns the messages shown.</summary>
-    Private Shared Function NewProject(host As HostDriver, name As String, folder As String) As List(Of String)
-        Dim messages As New List(Of String)
-        Assert.True(host.Click("New...",
-            Sub(f)
-                If TypeOf f Is CreateNewProjectForm Then
-                    HostDriver.Find(Of TextBox)(f, "txtName").Text = name
-                    HostDriver.Find(Of TextBox)(f, "txtDescription").Text = "Reach survey"
-                    HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = folder
-                    HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
-                    If f.Visible Then HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
-                Else
-                    messages.Add(HostDriver.MessageText(f))
-                    f.Close()
-                End If
-            End Sub))
-        Return messages
-    End Function
-
     <Fact>
     Public Sub NewProjectIsSavedShownAndOpenedAgain()
         Using t As New TempFolder
             Dim folder As String = t.Child("reach")
             Dim xml As String = Path.Combine(folder, "UpperReach.xml")
             Using host As New HostDriver
-                Assert.Empty(NewProject(host, "Upper Reach", folder))
+                Assert.Empty(NewProject(host, folder, "Upper Reach"))
                 Assert.True(File.Exists(xml))
                 Assert.Equal("Upper Reach", Extension(host).CurrentProjectUserControl.txtCurrentProject.Text)
                 Assert.True(host.App.FindCommand("Close").Enabled)
@@ -57,7 +38,7 @@ Public Class ProjectTests
     <Fact>
     Public Sub CloseLeavesNoProjectAndDisablesItsCommands()
         Using t As New TempFolder, host As New HostDriver
-            Assert.Empty(NewProject(host, "Lower Reach", t.Path))
+            Assert.Empty(NewProject(host, t.Path, "Lower Reach"))
             Assert.True(host.Click("Close", Sub(f) f.Close()))
             Assert.False(Extension(host).IsCurrentProject())
             Assert.Equal("", Extension(host).CurrentProjectUserControl.txtCurrentProject.Text)
@@ -71,7 +52,7 @@ Public Class ProjectTests
     Public Sub EmptyNameShowsTheMessageAndCreatesNothing()
         Using t As New TempFolder, host As New HostDriver
             Dim folder As String = t.Child("nothing")
-            Assert.Equal({Global.GCD.My.Resources.Resources.errProjectName}, NewProject(host, "", folder))
+            Assert.Equal({Global.GCD.My.Resources.Resources.errProjectName}, NewProject(host, folder, ""))
             Assert.False(Directory.Exists(folder))
             Assert.False(Extension(host).IsCurrentProject())
             Assert.Equal(0, ProjectManager.ds.Project.Count)

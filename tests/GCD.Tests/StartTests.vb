@@ -28,4 +28,17 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MultiMethodPolygonCommandOpensItsForm()
+        Using host As New HostDriver
+            Dim opened As Form = Nothing
+            Assert.True(host.Click("Create Multi-method Polygon",
+                Sub(f)
+                    opened = f
+                    f.Close()
+                End Sub))
+            Assert.IsType(Of MultiPolygonsForm)(opened)
+        End Using
+    End Sub
+
 End Class

@@ -4,24 +4,6 @@ Imports GCD
 
 Public Class SurveyLibraryTests
 
-    ''' <summary>Test input: a 3 x 2 float GeoTIFF with its top-left corner at (xMin, yMax); NaN cells are NoData.</summary>
-    Private Shared Function WriteDem(path As String, xMin As Double, yMax As Double, cellSize As Double, Optional values As Single() = Nothing) As String
-        Dim g As New RasterGrid(3, 2, xMin, yMax, cellSize) With {.NoDataValue = -9999}
-        Array.Copy(If(values, {101, 102, 103, 104, 105, 106}), g.Values, 6)
-        g.Save(path)
-        Return path
-    End Function
-
-    ''' <summary>Creates a project through New... in folder; its file is folder/Reach.xml.</summary>
-    Private Shared Sub NewProject(host As HostDriver, folder As String)
-        Assert.True(host.Click("New...",
-            Sub(f)
-                HostDriver.Find(Of TextBox)(f, "txtName").Text = "Reach"
-                HostDriver.Find(Of TextBox)(f, "txtProjectDir").Text = folder
-                HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
-            End Sub))
-    End Sub
-
     Private Shared Function AddSurveyRow(name As String, source As String) As Integer
         Dim row = ProjectManager.ds.DEMSurvey.NewDEMSurveyRow()
         row.Name = name
@@ -34,7 +16,7 @@ Public Class SurveyLibraryTests
     Public Sub TwoSurveysAreAddedFromRastersAndListedAfterReopening()
         Using t As New TempFolder, host As New HostDriver
             Dim folder As String = t.Child("reach")
-            Dim dems As New Queue(Of String)({WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2), WriteDem(t.Child("dem2006.tif"), 1002, 2004, 1)})
+            Dim dems As New Queue(Of String)({WriteGrid(t.Child("dem2004.tif"), 3, 2, 1000, 2000, 2), WriteGrid(t.Child("dem2006.tif"), 3, 2, 1002, 2004, 1)})
             NewProject(host, folder)
             Assert.True(host.Click("Survey Library",
                 Sub(f)
@@ -78,7 +60,7 @@ Public Class SurveyLibraryTests
         Using t As New TempFolder, host As New HostDriver
             Dim folder As String = t.Child("reach")
             NewProject(host, folder)
-            Dim dem = WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2, {101, Single.NaN, 103, 104, 105, Single.NaN})
+            Dim dem = WriteGrid(t.Child("dem2004.tif"), 3, 2, 1000, 2000, 2, {101, Single.NaN, 103, 104, 105, Single.NaN})
             Dim listed As Integer
             Assert.True(host.Click("Survey Library",
                 Sub(f)
@@ -114,8 +96,8 @@ Public Class SurveyLibraryTests
     Public Sub ErrorCalculationCommandLetsTheUserChooseTheSurvey()
         Using t As New TempFolder, host As New HostDriver
             NewProject(host, t.Child("reach"))
-            AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2))
-            Dim surveyID = AddSurveyRow("2006", WriteDem(t.Child("dem2006.tif"), 1000, 2000, 2))
+            AddSurveyRow("2004", WriteGrid(t.Child("dem2004.tif"), 3, 2, 1000, 2000, 2))
+            Dim surveyID = AddSurveyRow("2006", WriteGrid(t.Child("dem2006.tif"), 3, 2, 1000, 2000, 2))
             Assert.True(host.Click("Error Calculation",
                 Sub(f)
                     Dim calc = CType(f, ErrorCalculationForm)
@@ -137,7 +119,7 @@ Public Class SurveyLibraryTests
         Using t As New TempFolder, host As New HostDriver
             Dim folder As String = t.Child("reach")
             NewProject(host, folder)
-            AddSurveyRow("2004", WriteDem(t.Child("dem2004.tif"), 1000, 2000, 2))
+            AddSurveyRow("2004", WriteGrid(t.Child("dem2004.tif"), 3, 2, 1000, 2000, 2))
             Dim answers As New Queue(Of Tuple(Of String, Decimal))({Tuple.Create("First", 0.1D), Tuple.Create("Second", 0.3D)})
             Assert.True(host.Click("Survey Library",
                 Sub(f)
