@@ -1,5 +1,5 @@
 ' Stand-in for the host program ArcMap, as far as this add-in needs it: it loads the add-in assembly (GCD.dll beside
-' ArcMap.exe unless "--addin <path>" names another), registers its classes the way the registration tool does (each
+' ArcMap.exe), registers its classes the way the registration tool does (each
 ' public type's <ComRegisterFunction>, which files the class under the ADF.CATIDs component categories), creates the
 ' application object (IApplication, IMxApplication, IDockableWindowManager; a map document whose FocusMap is a Carto
 ' Map; a status bar), creates and starts the registered extensions, and shows one window (MainWindow.vb) with the
@@ -17,16 +17,16 @@ Imports ESRI.ArcGIS.SystemUI
 
 Public Module Program
 
-    ''' <summary>ArcMap.exe [--addin path\to\addin.dll]</summary>
+    ''' <summary>ArcMap.exe: an exception that leaves an add-in's handler is shown, and the program goes on.</summary>
     <STAThread>
-    Public Sub Main(args As String())
+    Public Sub Main()
         Application.EnableVisualStyles()
+        Application.SetUnhandledExceptionMode(UnhandledExceptionMode.CatchException)
+        AddHandler Application.ThreadException, Sub(sender, e) MessageBox.Show(e.Exception.Message, "ArcMap", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Trace.Listeners.Add(New ConsoleTraceListener(True))
-        Dim addInPath As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GCD.dll")
-        For i As Integer = 0 To args.Length - 2
-            If args(i) = "--addin" OrElse args(i) = "/addin" Then addInPath = args(i + 1)
-        Next
-        Dim app As HostApplication = HostApplication.Start(addInPath)
+        ' Programs that the add-in starts by name (explorer.exe) stand beside ArcMap.exe, where Mono looks for them.
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Dim app As HostApplication = HostApplication.Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "GCD.dll"))
         Application.Run(app.CreateMainWindow())
         app.Shutdown()
     End Sub
