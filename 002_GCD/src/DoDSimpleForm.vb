@@ -125,7 +125,7 @@ Public Class DoDSimpleForm
     Private Sub btnHistogram_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHistogram.Click
         Dim currentView As DataRowView = UncertaintyPropertiesBindingSource.Current
         If Not currentView Is Nothing Then
-            Dim HistogramSource As String = currentView.Item("HistogramSource")
+            Dim HistogramSource As String = currentView.Item("HistogramSource").ToString()
             Dim HistogramSourceString As String = HistogramSource
 
             If Not String.IsNullOrEmpty(HistogramSourceString) Then
@@ -138,7 +138,7 @@ Public Class DoDSimpleForm
     Private Sub btnExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         Dim currentView As DataRowView = UncertaintyPropertiesBindingSource.Current
         If Not currentView Is Nothing Then
-            Dim ExcelSource As String = currentView.Item("ExcelSource")
+            Dim ExcelSource As String = currentView.Item("ExcelSource").ToString()
             Dim ExcelSourceString As String = ExcelSource
 
             If Not String.IsNullOrEmpty(ExcelSourceString) Then

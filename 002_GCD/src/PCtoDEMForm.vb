@@ -67,23 +67,23 @@ Public Class PCtoDEMForm
         'Validation
         Dim pPoints As GISDataSource = CType(Me.cboPoints.SelectedItem, GISDataSource)
         Dim sMessage As String = Nothing
-        If pPoints Is Nothing Then
-            sMessage = "Please select a point cloud to continue."
-        ElseIf Me.cboElevation.SelectedItem Is Nothing Then
-            sMessage = "Please select the field that holds the elevation to continue."
-        ElseIf Me.nbrCellSize.Value <= 0 Then
-            sMessage = "Please enter a cell size greater than 0 to continue."
-        ElseIf String.IsNullOrEmpty(Me.txtOutput.Text) Then
-            sMessage = "Please select an output DEM to continue."
-        ElseIf OBSARIA.GIS.Raster.Raster.RasterExists(Me.txtOutput.Text) Then
-            sMessage = "The output DEM already exists. Please choose a new, unique name."
-        End If
-        If sMessage IsNot Nothing Then
-            MsgBox(sMessage, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, My.Resources.idsApplicationLong)
-            Return
-        End If
-
         Try
+            If pPoints Is Nothing Then
+                sMessage = "Please select a point cloud to continue."
+            ElseIf Me.cboElevation.SelectedItem Is Nothing Then
+                sMessage = "Please select the field that holds the elevation to continue."
+            ElseIf Me.nbrCellSize.Value <= 0 Then
+                sMessage = "Please enter a cell size greater than 0 to continue."
+            ElseIf String.IsNullOrEmpty(Me.txtOutput.Text) Then
+                sMessage = "Please select an output DEM to continue."
+            ElseIf OBSARIA.GIS.Raster.Raster.RasterExists(Me.txtOutput.Text) Then
+                sMessage = "The output DEM already exists. Please choose a new, unique name."
+            End If
+            If sMessage IsNot Nothing Then
+                MsgBox(sMessage, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, My.Resources.idsApplicationLong)
+                Return
+            End If
+
             Cursor.Current = Cursors.WaitCursor
 
             'Read the points and their elevations

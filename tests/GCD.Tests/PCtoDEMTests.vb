@@ -36,6 +36,8 @@ Public Class PCtoDEMTests
                     HostDriver.Find(Of NumericUpDown)(f, "nbrCellSize").Value = 1
                     HostDriver.Find(Of TextBox)(f, "txtOutput").Text = output
                     HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
+                    ' After a message the dialog stays open with what was entered.
+                    If messages.Count > 0 Then Assert.True(f.Visible AndAlso HostDriver.Find(Of TextBox)(f, "txtOutput").Text = output)
                     If f.Visible Then HostDriver.Find(Of Button)(f, "btnCancel").PerformClick()
                 ElseIf HostDriver.MessageText(f) IsNot Nothing Then
                     messages.Add(HostDriver.MessageText(f))
@@ -75,6 +77,8 @@ Public Class PCtoDEMTests
         Using t As New TempFolder, host As New HostDriver
             Dim shp = WritePoints(t.Path, 0.5, 0.5, 10)
             Assert.Equal({"Please select the field that holds the elevation to continue."}, Run(host, shp, Nothing, t.Child("dem.tif"), Nothing))
+            ' An output in a folder that does not exist: the error's message.
+            Assert.Contains("Error creating DEM from point cloud", Run(host, shp, "ELEV", t.Child("none/dem.tif"), Nothing).Single())
             Assert.False(File.Exists(t.Child("dem.tif")))
             Assert.Equal(0, host.App.MxDocument.FocusMap.LayerCount)
         End Using

@@ -98,16 +98,28 @@ Public Class SurveyLibraryTests
             NewProject(host, t.Child("reach"))
             AddSurveyRow("2004", WriteGrid(t.Child("dem2004.tif"), 3, 2, 1000, 2000, 2))
             Dim surveyID = AddSurveyRow("2006", WriteGrid(t.Child("dem2006.tif"), 3, 2, 1000, 2000, 2))
+            Dim messages As New List(Of String)
             Assert.True(host.Click("Error Calculation",
                 Sub(f)
-                    Dim calc = CType(f, ErrorCalculationForm)
-                    Assert.True(calc.cboSurvey.Enabled)
-                    Assert.Equal("2004", calc.cboSurvey.Text)
-                    calc.cboSurvey.SelectedIndex = 1
-                    calc.txtName.Text = "Err2006"
-                    calc.nudError.Value = 0.2D
-                    calc.btnOK.PerformClick()
+                    If TypeOf f Is ErrorCalculationForm Then
+                        Dim calc = CType(f, ErrorCalculationForm)
+                        Assert.True(calc.cboSurvey.Enabled)
+                        Assert.Equal("2004", calc.cboSurvey.Text)
+                        calc.cboSurvey.SelectedIndex = 1
+                        calc.nudError.Value = 0.2D
+                        ' Without a name: its message, and the dialog stays open (after its loop has run) for the name.
+                        calc.btnOK.PerformClick()
+                        calc.BeginInvoke(New Action(Sub()
+                                                        If Not calc.Visible Then Return
+                                                        calc.txtName.Text = "Err2006"
+                                                        calc.btnOK.PerformClick()
+                                                    End Sub))
+                    Else
+                        messages.Add(HostDriver.MessageText(f))
+                        f.Close()
+                    End If
                 End Sub))
+            Assert.Equal({"Please enter a name for the error surface."}, messages)
             Dim errorRow = ProjectManager.ds.ErrorTable.Single()
             Assert.Equal({"Err2006", surveyID.ToString()}, {errorRow.Name, errorRow.DEMSurveyID.ToString()})
             Assert.All(RasterGrid.Load(errorRow.Source).Values, Sub(v) Assert.Equal(0.2F, v))
