@@ -26,8 +26,11 @@ Public Class UncertaintyPropertiesForm
 
         ' Initialize the form
         rdoNone.Checked = True
-        ' These controls are re-enabled for the checked method by rdoSimple_CheckedChanged.
+        ' Of these controls, only nbrElevation is re-enabled in this form, by
+        ' rdoSimple_CheckedChanged.
         nbrElevation.Enabled = False
+        rdoProbability.Enabled = False
+        rdoPropogated.Enabled = False
         chkBayesian.Enabled = False
         cboFilter.Enabled = False
         nbrProbability.Enabled = False
@@ -72,14 +75,6 @@ Public Class UncertaintyPropertiesForm
         UncertaintyPropertiesBindingSource.DataMember = "UncertaintyProperties"
         ' Filter for the current uncertainty
         UncertaintyPropertiesBindingSource.Filter = ProjectManager.ds.UncertaintyProperties.UncertaintyIDColumn.ColumnName & "=" & CStr(m_UncertaintyID)
-
-        ' The error combos list the error surfaces of the DoD's new and old surveys; the filter
-        ' combo the window sizes of the Bayesian update.
-        Dim dod As ProjectDS.DoDTableRow = ProjectManager.ds.DoDTable.FindByDoDID(row.DoDID)
-        cboNewDEM.DataSource = DataManagement.GetErrorNames(dod.NewSurveyName)
-        cboOldDEM.DataSource = DataManagement.GetErrorNames(dod.OldSurveyName)
-        cboFilter.DataSource = New Integer() {3, 5, 7, 9, 11, 13, 15}
-        cboFilter.DataBindings.Add("SelectedItem", UncertaintyPropertiesBindingSource, "Filter", True)
 
     End Sub
 
@@ -134,21 +129,13 @@ Public Class UncertaintyPropertiesForm
 
     End Sub
 
-    Private Sub rdoSimple_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSimple.CheckedChanged, rdoPropogated.CheckedChanged, rdoProbability.CheckedChanged, chkBayesian.CheckedChanged
+    Private Sub rdoSimple_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoSimple.CheckedChanged
 
         If rdoSimple.Checked = True Then
             nbrElevation.Enabled = True
         Else
             nbrElevation.Enabled = False
         End If
-        cboNewDEM.Enabled = rdoPropogated.Checked OrElse rdoProbability.Checked
-        cboOldDEM.Enabled = cboNewDEM.Enabled
-        txtPropagated.Enabled = rdoPropogated.Checked
-        nbrProbability.Enabled = rdoProbability.Checked
-        chkBayesian.Enabled = rdoProbability.Checked
-        cboFilter.Enabled = chkBayesian.Enabled AndAlso chkBayesian.Checked
-        nbrLess.Enabled = cboFilter.Enabled
-        nbrGreater.Enabled = cboFilter.Enabled
 
 
     End Sub
