@@ -189,12 +189,14 @@ Namespace ESRI.ArcGIS.Geodatabase
             Table.AddField(FeatureBridge.ToEngineField(field))
         End Sub
 
-        Private Shared Function WhereOf(filter As IQueryFilter) As String
-            Return If(filter Is Nothing, Nothing, filter.WhereClause)
-        End Function
+        ''' <summary>No job filters rows: only a filter without a where clause (every row) is taken.</summary>
+        Private Shared Sub CheckNoWhere(filter As IQueryFilter)
+            If filter IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(filter.WhereClause) Then Throw New NotSupportedException("IQueryFilter.WhereClause")
+        End Sub
 
         Public Function FeatureCount(queryFilter As IQueryFilter) As Integer Implements IFeatureClass.FeatureCount
-            Return Table.Count(WhereOf(queryFilter))
+            CheckNoWhere(queryFilter)
+            Return Table.Count()
         End Function
 
         Public Function CreateFeatureBuffer() As IFeatureBuffer Implements IFeatureClass.CreateFeatureBuffer
@@ -219,11 +221,13 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Function
 
         Public Function Search(queryFilter As IQueryFilter, recycling As Boolean) As IFeatureCursor Implements IFeatureClass.Search
-            Return New EngineFeatureCursor(Me, Table.Search(WhereOf(queryFilter)))
+            CheckNoWhere(queryFilter)
+            Return New EngineFeatureCursor(Me, Table.Search())
         End Function
 
         Private Function SearchRows(queryFilter As IQueryFilter, recycling As Boolean) As ICursor Implements ITable.Search
-            Return New EngineFeatureCursor(Me, Table.Search(WhereOf(queryFilter)))
+            CheckNoWhere(queryFilter)
+            Return New EngineFeatureCursor(Me, Table.Search())
         End Function
 
         Public ReadOnly Property Extent As IEnvelope Implements IGeoDataset.Extent

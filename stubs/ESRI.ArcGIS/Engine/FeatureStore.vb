@@ -425,33 +425,15 @@ Namespace ESRI.ArcGIS.StandIn
             Save(True)
         End Sub
 
-        ''' <summary>Copies of the rows that match the where clause (all rows for Nothing or ""), in object id order.</summary>
-        Public Function Search(Optional whereClause As String = Nothing) As List(Of FeatureRow)
+        ''' <summary>Copies of every row, in object id order.</summary>
+        Public Function Search() As List(Of FeatureRow)
             CheckAlive()
-            Dim filter As FeatureWhereClause = FeatureWhereClause.Parse(whereClause, Me)
-            Dim result As New List(Of FeatureRow)
-            For Each r In m_rows
-                If filter Is Nothing OrElse filter.Matches(r) Then result.Add(r.Copy())
-            Next
-            Return result
+            Return m_rows.Select(Function(r) r.Copy()).ToList()
         End Function
 
-        ''' <summary>The object ids of the rows that match the where clause.</summary>
-        Public Function SearchOids(Optional whereClause As String = Nothing) As List(Of Integer)
+        Public Function Count() As Integer
             CheckAlive()
-            Dim filter As FeatureWhereClause = FeatureWhereClause.Parse(whereClause, Me)
-            Dim result As New List(Of Integer)
-            For Each r In m_rows
-                If filter Is Nothing OrElse filter.Matches(r) Then result.Add(r.Oid)
-            Next
-            Return result
-        End Function
-
-        ''' <summary>Number of rows that match the where clause (all rows for Nothing or "").</summary>
-        Public Function Count(Optional whereClause As String = Nothing) As Integer
-            CheckAlive()
-            If String.IsNullOrWhiteSpace(whereClause) Then Return m_rows.Count
-            Return SearchOids(whereClause).Count
+            Return m_rows.Count
         End Function
 
         ''' <summary>The bounding box of every shape (an empty envelope when there is none).</summary>
