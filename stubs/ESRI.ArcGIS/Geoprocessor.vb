@@ -1,5 +1,5 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.Geoprocessor: only the members this project calls.
-' The geoprocessor runs a tool object by handing it to the runner registered for the tool's type; a tool
+' The geoprocessor runs a tool object by handing it to the runner its table holds for the tool's type; a tool
 ' with no runner ends with an error-severity message naming it, as a failed tool does.
 
 Imports ESRI.ArcGIS.esriSystem
@@ -31,53 +31,19 @@ Namespace ESRI.ArcGIS.Geoprocessor
         End Property
     End Class
 
-    ''' <summary>
-    ''' Marks a Shared Sub (no parameters) that registers tools with Geoprocessor.RegisterTool (and may add to
-    ''' Geoprocessor.DatasetDeleters); the geoprocessor calls each such Sub once, before its first run.
-    ''' </summary>
-    <AttributeUsage(AttributeTargets.Method)>
-    Friend NotInheritable Class GPToolRegistrationAttribute
-        Inherits Attribute
-    End Class
-
     Public Class Geoprocessor
         ''' <summary>Severity of a message: 0 information, 1 warning, 2 error.</summary>
         Private ReadOnly _messages As New List(Of KeyValuePair(Of Integer, String))
         Private ReadOnly _environment As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
 
         ''' <summary>
-        ''' The tools this stand-in can run, by the tool class's full type name. A runner reads the tool's
-        ''' parameters, does the work and may add messages through AddMessage. Filled, before the first run,
-        ''' by every Shared Sub of this assembly marked &lt;GPToolRegistration&gt; (see RegisterTool).
+        ''' The tools this stand-in runs, by the tool class, with their runners (Engine/Geoprocessor*Tools.vb).
+        ''' A runner reads the tool's parameters, does the work and may add messages through AddMessage.
         ''' </summary>
-        Friend Shared ReadOnly Runners As New Dictionary(Of String, Func(Of Object, Geoprocessor, Object))
-
-        ''' <summary>
-        ''' What the Delete tool tries first, in order, on the full path it is given (before rasters, shapefiles
-        ''' and folders): each deletes the dataset of its kind at that path and returns True, or returns False.
-        ''' </summary>
-        Friend Shared ReadOnly DatasetDeleters As New List(Of Func(Of String, Boolean))
-
-        Private Shared ReadOnly RegistryLock As New Object
-        Private Shared _registered As Boolean
-
-        ''' <summary>Makes the geoprocessor run tools of type toolType with runner.</summary>
-        Friend Shared Sub RegisterTool(toolType As Type, runner As Func(Of Object, Geoprocessor, Object))
-            Runners(toolType.FullName) = runner
-        End Sub
-
-        ''' <summary>Calls each &lt;GPToolRegistration&gt; Shared Sub of this assembly, once.</summary>
-        Private Shared Sub EnsureToolsRegistered()
-            SyncLock RegistryLock
-                If _registered Then Return
-                _registered = True
-                For Each t In GetType(Geoprocessor).Assembly.GetTypes()
-                    For Each m In t.GetMethods(Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
-                        If m.IsDefined(GetType(GPToolRegistrationAttribute), False) Then m.Invoke(Nothing, Nothing)
-                    Next
-                Next
-            End SyncLock
-        End Sub
+        Private Shared ReadOnly Runners As New Dictionary(Of Type, Func(Of Object, Geoprocessor, Object)) From {
+            {GetType(SpatialAnalystTools.SingleOutputMapAlgebra), AddressOf GeoprocessorRasterTools.RunMapAlgebra},
+            {GetType(SpatialAnalystTools.FocalStatistics), AddressOf GeoprocessorFocalTools.RunFocalStatistics},
+            {GetType(DataManagementTools.Delete), AddressOf GeoprocessorRasterTools.RunDelete}}
 
         Public Property TemporaryMapLayers As Boolean
         Public Property AddOutputsToMap As Boolean = True
@@ -115,8 +81,7 @@ Namespace ESRI.ArcGIS.Geoprocessor
             Dim name As String = process.ToolName & "_" & process.Alias
             AddMessage(0, "Executing: " & name)
             Dim runner As Func(Of Object, Geoprocessor, Object) = Nothing
-            EnsureToolsRegistered()
-            If Not Runners.TryGetValue(process.GetType().FullName, runner) Then
+            If Not Runners.TryGetValue(process.GetType(), runner) Then
                 AddMessage(2, "ERROR 000000: The tool " & name & " is not available in this stand-in.")
                 AddMessage(2, "Failed to execute (" & process.ToolName & ").")
                 Throw New Runtime.InteropServices.COMException("Error HRESULT E_FAIL has been returned from a call to a COM component (tool " & name & " is not available).", &H80004005)

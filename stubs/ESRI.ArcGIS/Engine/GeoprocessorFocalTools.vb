@@ -8,12 +8,7 @@ Namespace ESRI.ArcGIS.Geoprocessor
 
     Friend Module GeoprocessorFocalTools
 
-        <GPToolRegistration>
-        Sub Register()
-            Geoprocessor.RegisterTool(GetType(SpatialAnalystTools.FocalStatistics), AddressOf RunFocalStatistics)
-        End Sub
-
-        Private Function RunFocalStatistics(tool As Object, gp As Geoprocessor) As Object
+        Friend Function RunFocalStatistics(tool As Object, gp As Geoprocessor) As Object
             Dim t = CType(tool, SpatialAnalystTools.FocalStatistics)
             Dim ws = TryCast(gp.GetEnvironmentValue("workspace"), String)
             Dim src = RasterGrid.Load(RasterObjects.InFolder(CStr(t.in_raster), ws))

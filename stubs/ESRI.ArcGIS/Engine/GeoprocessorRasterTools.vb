@@ -1,6 +1,6 @@
 ' Stand-in for the ArcObjects geoprocessing tools this project runs on rasters, as the Geoprocessor stand-in's
-' runners: SpatialAnalystTools.SingleOutputMapAlgebra (the raster calculator, evaluated by StandIn.MapAlgebra),
-' DataManagementTools.CopyRaster, and DataManagementTools.Delete (whatever dataset lies at the path).
+' runners: SpatialAnalystTools.SingleOutputMapAlgebra (the raster calculator, evaluated by StandIn.MapAlgebra)
+' and DataManagementTools.Delete (whatever dataset lies at the path).
 ' Relative paths are taken in the geoprocessor's "workspace" environment, as the tools do.
 Imports ESRI.ArcGIS.Geodatabase
 Imports ESRI.ArcGIS.StandIn
@@ -8,13 +8,6 @@ Imports ESRI.ArcGIS.StandIn
 Namespace ESRI.ArcGIS.Geoprocessor
 
     Friend Module GeoprocessorRasterTools
-
-        <GPToolRegistration>
-        Sub Register()
-            Geoprocessor.RegisterTool(GetType(SpatialAnalystTools.SingleOutputMapAlgebra), AddressOf RunMapAlgebra)
-            Geoprocessor.RegisterTool(GetType(DataManagementTools.CopyRaster), AddressOf RunCopyRaster)
-            Geoprocessor.RegisterTool(GetType(DataManagementTools.Delete), AddressOf RunDelete)
-        End Sub
 
         Private Function Workspace(gp As Geoprocessor) As String
             Return TryCast(gp.GetEnvironmentValue("workspace"), String)
@@ -37,7 +30,7 @@ Namespace ESRI.ArcGIS.Geoprocessor
         ''' The raster calculator: rasters are the quoted paths in the expression (relative ones in the
         ''' workspace); the result lies on the first raster's grid and is written to out_raster.
         ''' </summary>
-        Private Function RunMapAlgebra(tool As Object, gp As Geoprocessor) As Object
+        Friend Function RunMapAlgebra(tool As Object, gp As Geoprocessor) As Object
             Dim t = CType(tool, SpatialAnalystTools.SingleOutputMapAlgebra)
             If t.expression_string Is Nothing OrElse String.IsNullOrWhiteSpace(CStr(t.expression_string)) Then
                 Throw New ArgumentException("ERROR 000735: Input expression: Value is required")
@@ -61,33 +54,15 @@ Namespace ESRI.ArcGIS.Geoprocessor
             Return outPath
         End Function
 
-        Private Function RunCopyRaster(tool As Object, gp As Geoprocessor) As Object
-            Dim t = CType(tool, DataManagementTools.CopyRaster)
-            Dim grid As RasterGrid
-            If TypeOf t.in_raster Is String Then
-                grid = RasterGrid.Load(PathParameter(gp, t.in_raster, "Input raster"))
-            Else
-                grid = RasterObjects.GridOf(t.in_raster)
-            End If
-            Dim outPath = PathParameter(gp, t.out_rasterdataset, "Output raster dataset")
-            WriteOutput(grid, outPath)
-            Return outPath
-        End Function
-
         Private ReadOnly ShapefileParts As String() = {".shp", ".shx", ".dbf", ".prj", ".cpg", ".sbn", ".sbx", ".shp.xml"}
 
         ''' <summary>
-        ''' Deletes the dataset at in_data: first through Geoprocessor.DatasetDeleters (the feature datasets'
-        ''' hook), then a raster file (.tif/.tiff/.img, or a raster name in a *.gdb) with its .prj, a
-        ''' shapefile with its side files, a folder (a *.gdb too) with its content, or any other file.
+        ''' Deletes the dataset at in_data: a raster file (.tif/.tiff/.img, or a raster name in a *.gdb) with its
+        ''' .prj, a shapefile with its side files, a folder (a *.gdb too) with its content, or any other file.
         ''' </summary>
-        Private Function RunDelete(tool As Object, gp As Geoprocessor) As Object
+        Friend Function RunDelete(tool As Object, gp As Geoprocessor) As Object
             Dim t = CType(tool, DataManagementTools.Delete)
             Dim path = PathParameter(gp, t.in_data, "Input data element")
-            For Each deleter In Geoprocessor.DatasetDeleters
-                If deleter(path) Then Return path
-            Next
-
             Dim rasterFile = RasterGrid.ResolvePath(path)
             If {".tif", ".tiff", ".img"}.Contains(IO.Path.GetExtension(rasterFile).ToLowerInvariant()) AndAlso IO.File.Exists(rasterFile) Then
                 RasterGrid.Delete(rasterFile)
