@@ -87,12 +87,6 @@ Namespace ESRI.ArcGIS.StandIn
             End Set
         End Property
 
-        Public ReadOnly Property Editable As Boolean
-            Get
-                Return Type <> FeatureFieldType.OID
-            End Get
-        End Property
-
         Public Function Clone() As FeatureField
             Dim f As New FeatureField(Name, Type, Length, Precision, Scale)
             f.IsNullable = IsNullable
@@ -140,16 +134,6 @@ Namespace ESRI.ArcGIS.StandIn
             End Get
             Set(value As Object)
                 SetValue(Table.Field(index), value)
-            End Set
-        End Property
-
-        ''' <summary>Value by field name (case-insensitive).</summary>
-        Public Property ValueByName(fieldName As String) As Object
-            Get
-                Return GetValue(Table.FieldByName(fieldName))
-            End Get
-            Set(value As Object)
-                SetValue(Table.FieldByName(fieldName), value)
             End Set
         End Property
 
@@ -228,22 +212,10 @@ Namespace ESRI.ArcGIS.StandIn
         Public ReadOnly Property HasM As Boolean
         ''' <summary>True once the dataset was deleted; the object then holds nothing.</summary>
         Public ReadOnly Property IsDeleted As Boolean
-        ''' <summary>True when rows were inserted and not yet saved.</summary>
-        Public ReadOnly Property IsDirty As Boolean
-            Get
-                Return m_dirty
-            End Get
-        End Property
 
         Public ReadOnly Property IsFeatureClass As Boolean
             Get
                 Return ShapeType <> FeatureShapeType.Null
-            End Get
-        End Property
-
-        Public ReadOnly Property WorkspacePath As String
-            Get
-                Return Workspace.Path
             End Get
         End Property
 
@@ -293,12 +265,6 @@ Namespace ESRI.ArcGIS.StandIn
             End Get
         End Property
 
-        Public ReadOnly Property FieldCount As Integer
-            Get
-                Return m_fields.Count
-            End Get
-        End Property
-
         Public ReadOnly Property Field(index As Integer) As FeatureField
             Get
                 Return m_fields(index)
@@ -315,12 +281,6 @@ Namespace ESRI.ArcGIS.StandIn
             Return -1
         End Function
 
-        Friend Function FieldByName(fieldName As String) As FeatureField
-            Dim i As Integer = FindField(fieldName)
-            If i < 0 Then Throw New ArgumentException("Field '" & fieldName & "' not found in " & Name & ".")
-            Return m_fields(i)
-        End Function
-
         ''' <summary>Adds an attribute field (existing rows get null) and saves; returns its index.</summary>
         Public Function AddField(field As FeatureField) As Integer
             CheckAlive()
@@ -333,22 +293,6 @@ Namespace ESRI.ArcGIS.StandIn
             Save(True)
             Return m_fields.Count - 1
         End Function
-
-        ''' <summary>Removes an attribute field and its values, and saves.</summary>
-        Public Sub DeleteField(fieldName As String)
-            CheckAlive()
-            Dim i As Integer = FindField(fieldName)
-            If i < 0 Then Throw New ArgumentException("Field '" & fieldName & "' not found in " & Name & ".")
-            Dim f As FeatureField = m_fields(i)
-            If f.Type = FeatureFieldType.OID OrElse f.Type = FeatureFieldType.Geometry Then
-                Throw New ArgumentException("The field '" & f.Name & "' cannot be deleted.")
-            End If
-            m_fields.RemoveAt(i)
-            For Each r In m_rows
-                r.m_values.Remove(f)
-            Next
-            Save(True)
-        End Sub
 
         ''' <summary>A new detached row (object id -1, every value null).</summary>
         Public Function NewRow() As FeatureRow
@@ -409,10 +353,6 @@ Namespace ESRI.ArcGIS.StandIn
             Dim r As FeatureRow = Nothing
             If m_rowsByOid.TryGetValue(oid, r) Then Return r.Copy()
             Return Nothing
-        End Function
-
-        Public Function ContainsOid(oid As Integer) As Boolean
-            Return m_rowsByOid.ContainsKey(oid)
         End Function
 
         ''' <summary>Deletes the row with that object id and saves.</summary>
@@ -737,12 +677,6 @@ Namespace ESRI.ArcGIS.StandIn
             Return Not String.IsNullOrEmpty(folder) AndAlso Directory.Exists(folder)
         End Function
 
-        ''' <summary>Opens a folder of shapefiles, or a .gdb folder as a file geodatabase. Throws when the folder does not exist.</summary>
-        Public Shared Function Open(folder As String) As FeatureWorkspace
-            If IsFileGdb(folder) Then Return OpenFileGdb(folder)
-            Return OpenFolder(folder)
-        End Function
-
         Public Shared Function OpenFolder(folder As String) As FeatureWorkspace
             If Not IsFolder(folder) Then Throw New DirectoryNotFoundException("The workspace folder does not exist: " & folder)
             Dim full As String = System.IO.Path.GetFullPath(folder).TrimEnd(System.IO.Path.DirectorySeparatorChar)
@@ -755,24 +689,9 @@ Namespace ESRI.ArcGIS.StandIn
             Return New FeatureWorkspace(full, System.IO.Path.GetFileName(full), FeatureWorkspaceKind.FileGdb)
         End Function
 
-        ''' <summary>Creates the folder parentFolder/name(.gdb) and opens it. Throws when it exists already.</summary>
-        Public Shared Function CreateFileGdb(parentFolder As String, name As String) As FeatureWorkspace
-            If Not name.EndsWith(".gdb", StringComparison.OrdinalIgnoreCase) Then name &= ".gdb"
-            If Not Directory.Exists(parentFolder) Then Throw New DirectoryNotFoundException("The folder does not exist: " & parentFolder)
-            Dim full As String = System.IO.Path.Combine(parentFolder, name)
-            If Directory.Exists(full) OrElse File.Exists(full) Then Throw New IOException("The file geodatabase already exists: " & full)
-            Directory.CreateDirectory(full)
-            Return OpenFileGdb(full)
-        End Function
-
         ''' <summary>A new, empty workspace that lives in memory only.</summary>
         Public Shared Function CreateInMemory(name As String) As FeatureWorkspace
             Return New FeatureWorkspace(name, name, FeatureWorkspaceKind.InMemory)
-        End Function
-
-        Public Function Exists() As Boolean
-            If Kind = FeatureWorkspaceKind.InMemory Then Return True
-            Return Directory.Exists(Path)
         End Function
 
         ''' <summary>Names of the feature classes (shapefile base names, no extension).</summary>
@@ -817,11 +736,6 @@ Namespace ESRI.ArcGIS.StandIn
             Return OpenDataset(name, True)
         End Function
 
-        ''' <summary>Opens a plain table by name, with or without ".dbf". Throws when there is none.</summary>
-        Public Function OpenTable(name As String) As FeatureTable
-            Return OpenDataset(name, False)
-        End Function
-
         Private Function OpenDataset(name As String, featureClass As Boolean) As FeatureTable
             Dim n As String = FeatureStore.DatasetName(name)
             If Kind = FeatureWorkspaceKind.InMemory Then
@@ -846,11 +760,6 @@ Namespace ESRI.ArcGIS.StandIn
                                            spatialReferenceWkt As String, fields As IEnumerable(Of FeatureField)) As FeatureTable
             If shapeType = FeatureShapeType.Null Then Throw New ArgumentException("A feature class needs a shape type.")
             Return CreateDataset(name, shapeType, hasZ, hasM, spatialReferenceWkt, fields)
-        End Function
-
-        ''' <summary>Creates a plain table (a .dbf file, or in memory). Throws when the name exists.</summary>
-        Public Function CreateTable(name As String, fields As IEnumerable(Of FeatureField)) As FeatureTable
-            Return CreateDataset(name, FeatureShapeType.Null, False, False, Nothing, fields)
         End Function
 
         Private Function CreateDataset(name As String, shapeType As FeatureShapeType, hasZ As Boolean, hasM As Boolean,
@@ -906,12 +815,6 @@ Namespace ESRI.ArcGIS.StandIn
 
         Private ReadOnly s_cache As New Dictionary(Of String, FeatureTable)(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly s_lock As New Object()
-
-        ''' <summary>Opens a feature class from a full path: folder\name(.shp) or x.gdb\name.</summary>
-        Public Function OpenFeatureClass(fullPath As String) As FeatureTable
-            Dim folder As String = System.IO.Path.GetDirectoryName(fullPath)
-            Return FeatureWorkspace.Open(folder).OpenFeatureClass(System.IO.Path.GetFileName(fullPath))
-        End Function
 
         ''' <summary>The dataset name: the file name without a ".shp" or ".dbf" extension.</summary>
         Public Function DatasetName(name As String) As String

@@ -15,11 +15,6 @@ Namespace ESRI.ArcGIS.StandIn
         Private Sub New()
         End Sub
 
-        ''' <summary>Evaluates an expression whose rasters are quoted paths.</summary>
-        Public Shared Function Evaluate(expression As String) As RasterGrid
-            Return Evaluate(expression, Nothing)
-        End Function
-
         ''' <summary>
         ''' Evaluates an expression; [name] (or "name") refers to a raster in bindings (names compared
         ''' ignoring case), any other quoted text is a raster path.
