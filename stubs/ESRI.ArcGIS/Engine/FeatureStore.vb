@@ -1,10 +1,10 @@
 ' Stand-in engine for ArcObjects feature classes: shapefiles through NetTopologySuite.IO.Esri.Shapefile,
-' a file geodatabase as a *.gdb folder of shapefiles (its plain tables as .dbf files), and in-memory
+' a file geodatabase as a *.gdb folder of shapefiles, and in-memory
 ' workspaces. Only what this project calls. The ArcObjects-shaped interfaces sit on top of this engine.
 '
 ' A feature class is held in memory (fields, rows, spatial reference as .prj text) and written back whole.
 ' Field order follows ArcGIS shapefiles: the object id field (FID, from 0; OBJECTID from 1 in a .gdb),
-' then the geometry field "Shape" (feature classes only), then the attribute fields.
+' then the geometry field "Shape", then the attribute fields.
 Imports System.Globalization
 Imports System.IO
 Imports System.Text
@@ -41,9 +41,8 @@ Namespace ESRI.ArcGIS.StandIn
         Geometry = 7
     End Enum
 
-    ''' <summary>Shape types of a feature class; the numbers are those of esriGeometryType. Null: a plain table.</summary>
+    ''' <summary>Shape types of a feature class; the numbers are those of esriGeometryType.</summary>
     Public Enum FeatureShapeType
-        Null = 0
         Point = 1
         Multipoint = 2
         Polyline = 3
@@ -56,7 +55,7 @@ Namespace ESRI.ArcGIS.StandIn
         InMemory = 2
     End Enum
 
-    ''' <summary>One field of a table or feature class.</summary>
+    ''' <summary>One field of a feature class.</summary>
     Public Class FeatureField
         Private m_alias As String
 
@@ -184,8 +183,8 @@ Namespace ESRI.ArcGIS.StandIn
     End Class
 
     ''' <summary>
-    ''' A feature class (ShapeType &lt;&gt; Null) or a plain table, held in memory and written back whole.
-    ''' Shapefile folders and .gdb folders keep it on disk (.shp/.shx/.dbf/.prj, or .dbf for a table);
+    ''' A feature class, held in memory and written back whole.
+    ''' Shapefile folders and .gdb folders keep it on disk (.shp/.shx/.dbf/.prj);
     ''' an in-memory workspace keeps it in memory only.
     ''' </summary>
     Public Class FeatureTable
@@ -213,23 +212,17 @@ Namespace ESRI.ArcGIS.StandIn
         ''' <summary>True once the dataset was deleted; the object then holds nothing.</summary>
         Public ReadOnly Property IsDeleted As Boolean
 
-        Public ReadOnly Property IsFeatureClass As Boolean
-            Get
-                Return ShapeType <> FeatureShapeType.Null
-            End Get
-        End Property
-
         Public ReadOnly Property Kind As FeatureWorkspaceKind
             Get
                 Return Workspace.Kind
             End Get
         End Property
 
-        ''' <summary>The .shp (feature class) or .dbf (table) file; Nothing in memory.</summary>
+        ''' <summary>The .shp file; Nothing in memory.</summary>
         Public ReadOnly Property FilePath As String
             Get
                 If Kind = FeatureWorkspaceKind.InMemory Then Return Nothing
-                Dim p As String = System.IO.Path.Combine(Workspace.Path, Name & If(IsFeatureClass, ".shp", ".dbf"))
+                Dim p As String = System.IO.Path.Combine(Workspace.Path, Name & ".shp")
                 Return If(FeatureStore.FindFileIgnoreCase(p), p)
             End Get
         End Property
@@ -251,11 +244,10 @@ Namespace ESRI.ArcGIS.StandIn
             End Get
         End Property
 
-        ''' <summary>"Shape" for a feature class, Nothing for a table.</summary>
+        ''' <summary>"Shape".</summary>
         Public ReadOnly Property ShapeFieldName As String
             Get
-                If IsFeatureClass Then Return m_fields(1).Name
-                Return Nothing
+                Return m_fields(1).Name
             End Get
         End Property
 
@@ -395,11 +387,7 @@ Namespace ESRI.ArcGIS.StandIn
             If IsDeleted Then Return
             If Not (force OrElse m_dirty) Then Return
             If Kind <> FeatureWorkspaceKind.InMemory Then
-                If IsFeatureClass Then
-                    WriteShapefile()
-                Else
-                    WriteDbf()
-                End If
+                WriteShapefile()
                 m_stamp = FeatureStore.DiskStamp(FilePath)
             End If
             m_dirty = False
@@ -433,7 +421,7 @@ Namespace ESRI.ArcGIS.StandIn
         Friend Sub InitFields(attributeFields As IEnumerable(Of FeatureField))
             m_fields.Clear()
             m_fields.Add(New FeatureField(If(Kind = FeatureWorkspaceKind.ShapefileFolder, "FID", "OBJECTID"), FeatureFieldType.OID) With {.IsNullable = False})
-            If IsFeatureClass Then m_fields.Add(New FeatureField("Shape", FeatureFieldType.Geometry))
+            m_fields.Add(New FeatureField("Shape", FeatureFieldType.Geometry))
             If attributeFields IsNot Nothing Then
                 For Each f In attributeFields
                     If f.Type = FeatureFieldType.OID OrElse f.Type = FeatureFieldType.Geometry Then Continue For
@@ -455,7 +443,6 @@ Namespace ESRI.ArcGIS.StandIn
         ''' MultiPoint, and so on); throws for a geometry of another dimension.</summary>
         Friend Function NormalizeShape(g As NtsGeometry) As NtsGeometry
             If g Is Nothing Then Return Nothing
-            If Not IsFeatureClass Then Throw New InvalidOperationException("The table '" & Name & "' has no shape field.")
             Select Case ShapeType
                 Case FeatureShapeType.Point
                     If TypeOf g Is NtsPoint Then Return g
@@ -481,11 +468,7 @@ Namespace ESRI.ArcGIS.StandIn
             m_rowsByOid.Clear()
             m_fields.Clear()
             Dim path As String = FilePath
-            If IsFeatureClass Then
-                LoadShapefile(path)
-            Else
-                LoadDbf(path)
-            End If
+            LoadShapefile(path)
             m_dirty = False
             m_stamp = FeatureStore.DiskStamp(path)
         End Sub
@@ -527,31 +510,10 @@ Namespace ESRI.ArcGIS.StandIn
             m_wkt = If(prj Is Nothing, Nothing, File.ReadAllText(prj).Trim())
         End Sub
 
-        Private Sub LoadDbf(dbfPath As String)
-            Using reader As New DbfReader(dbfPath, FeatureStore.EncodingForDbf(dbfPath))
-                Dim attrs As New List(Of FeatureField)
-                For Each df As DbfField In reader.Fields
-                    attrs.Add(FeatureStore.FieldFromDbf(df))
-                Next
-                InitFields(attrs)
-                Dim deleted As Boolean
-                Dim oid As Integer = FirstOid
-                Do While reader.Read(deleted)
-                    If deleted Then Continue Do
-                    Dim r As New FeatureRow(Me, oid)
-                    FillValues(r, reader.Fields)
-                    AddLoadedRow(r)
-                    oid += 1
-                Loop
-            End Using
-            m_wkt = Nothing
-        End Sub
-
         Private Sub FillValues(r As FeatureRow, dbfFields As DbfFieldCollection)
             ' Attribute fields follow the object id field and the Shape field in the same order as the dbf.
-            Dim first As Integer = If(IsFeatureClass, 2, 1)
             For i As Integer = 0 To dbfFields.Count - 1
-                Dim f As FeatureField = m_fields(first + i)
+                Dim f As FeatureField = m_fields(2 + i)
                 Dim v As Object = dbfFields(i).Value
                 If v Is Nothing Then
                     r.m_values(f) = DBNull.Value
@@ -585,23 +547,6 @@ Namespace ESRI.ArcGIS.StandIn
                     writer.Write()
                 Next
             End Using
-        End Sub
-
-        Private Sub WriteDbf()
-            Dim dbfPath As String = FilePath
-            Directory.CreateDirectory(Workspace.Path)
-            Dim attrs As List(Of FeatureField) = AttributeFields()
-            Dim dbfFields As DbfField() = attrs.Select(Function(f) FeatureStore.DbfFieldFor(f)).ToArray()
-            FeatureStore.DeleteDatasetFiles(Workspace.Path, Name)
-            Using writer As New DbfWriter(dbfPath, dbfFields, Encoding.UTF8)
-                For Each r In m_rows
-                    For i As Integer = 0 To attrs.Count - 1
-                        writer.Fields(i).Value = FeatureStore.DbfValue(attrs(i), writer.Fields(i), r.GetValue(attrs(i)))
-                    Next
-                    writer.Write()
-                Next
-            End Using
-            File.WriteAllText(System.IO.Path.ChangeExtension(dbfPath, ".cpg"), "UTF-8")
         End Sub
 
         Private Function EsriShapeTypeFor() As EsriShapeType
@@ -648,8 +593,8 @@ Namespace ESRI.ArcGIS.StandIn
     End Class
 
     ''' <summary>
-    ''' A workspace: a folder of shapefiles (and .dbf tables), a *.gdb folder whose feature classes are
-    ''' shapefiles and whose tables are .dbf files, or an in-memory workspace.
+    ''' A workspace: a folder of shapefiles, a *.gdb folder whose feature classes are shapefiles, or an
+    ''' in-memory workspace.
     ''' </summary>
     Public Class FeatureWorkspace
         Private ReadOnly m_memory As New Dictionary(Of String, FeatureTable)(StringComparer.OrdinalIgnoreCase)
@@ -697,23 +642,11 @@ Namespace ESRI.ArcGIS.StandIn
         ''' <summary>Names of the feature classes (shapefile base names, no extension).</summary>
         Public Function FeatureClassNames() As List(Of String)
             If Kind = FeatureWorkspaceKind.InMemory Then
-                Return m_memory.Values.Where(Function(t) t.IsFeatureClass).Select(Function(t) t.Name).ToList()
+                Return m_memory.Values.Select(Function(t) t.Name).ToList()
             End If
             If Not Directory.Exists(Path) Then Return New List(Of String)
             Return Directory.GetFiles(Path).Where(Function(f) String.Equals(System.IO.Path.GetExtension(f), ".shp", StringComparison.OrdinalIgnoreCase)) _
                 .Select(Function(f) System.IO.Path.GetFileNameWithoutExtension(f)).OrderBy(Function(n) n, StringComparer.OrdinalIgnoreCase).ToList()
-        End Function
-
-        ''' <summary>Names of the plain tables (.dbf files without a .shp).</summary>
-        Public Function TableNames() As List(Of String)
-            If Kind = FeatureWorkspaceKind.InMemory Then
-                Return m_memory.Values.Where(Function(t) Not t.IsFeatureClass).Select(Function(t) t.Name).ToList()
-            End If
-            If Not Directory.Exists(Path) Then Return New List(Of String)
-            Dim shp As New HashSet(Of String)(FeatureClassNames(), StringComparer.OrdinalIgnoreCase)
-            Return Directory.GetFiles(Path).Where(Function(f) String.Equals(System.IO.Path.GetExtension(f), ".dbf", StringComparison.OrdinalIgnoreCase)) _
-                .Select(Function(f) System.IO.Path.GetFileNameWithoutExtension(f)).Where(Function(n) Not shp.Contains(n)) _
-                .OrderBy(Function(n) n, StringComparer.OrdinalIgnoreCase).ToList()
         End Function
 
         Public Function FeatureClassExists(name As String) As Boolean
@@ -721,34 +654,19 @@ Namespace ESRI.ArcGIS.StandIn
             Return FeatureClassNames().Any(Function(x) String.Equals(x, n, StringComparison.OrdinalIgnoreCase))
         End Function
 
-        Public Function TableExists(name As String) As Boolean
-            Dim n As String = FeatureStore.DatasetName(name)
-            Return TableNames().Any(Function(x) String.Equals(x, n, StringComparison.OrdinalIgnoreCase))
-        End Function
-
-        ''' <summary>True when a feature class or a table has that name (case-insensitive, ".shp"/".dbf" ignored).</summary>
-        Public Function NameExists(name As String) As Boolean
-            Return FeatureClassExists(name) OrElse TableExists(name)
-        End Function
-
         ''' <summary>Opens a feature class by name, with or without ".shp". Throws when there is none.</summary>
         Public Function OpenFeatureClass(name As String) As FeatureTable
-            Return OpenDataset(name, True)
-        End Function
-
-        Private Function OpenDataset(name As String, featureClass As Boolean) As FeatureTable
             Dim n As String = FeatureStore.DatasetName(name)
             If Kind = FeatureWorkspaceKind.InMemory Then
                 Dim t As FeatureTable = Nothing
-                If m_memory.TryGetValue(n, t) AndAlso t.IsFeatureClass = featureClass Then Return t
-                Throw New FileNotFoundException("No " & If(featureClass, "feature class", "table") & " '" & n & "' in the in-memory workspace " & Path & ".")
+                If m_memory.TryGetValue(n, t) Then Return t
+                Throw New FileNotFoundException("No feature class '" & n & "' in the in-memory workspace " & Path & ".")
             End If
-            Dim names As List(Of String) = If(featureClass, FeatureClassNames(), TableNames())
-            Dim actual As String = names.FirstOrDefault(Function(x) String.Equals(x, n, StringComparison.OrdinalIgnoreCase))
+            Dim actual As String = FeatureClassNames().FirstOrDefault(Function(x) String.Equals(x, n, StringComparison.OrdinalIgnoreCase))
             If actual Is Nothing Then
-                Throw New FileNotFoundException("No " & If(featureClass, "feature class", "table") & " '" & n & "' in " & Path & ".")
+                Throw New FileNotFoundException("No feature class '" & n & "' in " & Path & ".")
             End If
-            Return FeatureStore.OpenCached(Me, actual, featureClass)
+            Return FeatureStore.OpenCached(Me, actual)
         End Function
 
         ''' <summary>
@@ -757,16 +675,10 @@ Namespace ESRI.ArcGIS.StandIn
         ''' with no attribute field gets an integer field "Id", as ArcGIS does. Throws when the name exists.
         ''' </summary>
         Public Function CreateFeatureClass(name As String, shapeType As FeatureShapeType, hasZ As Boolean, hasM As Boolean,
-                                           spatialReferenceWkt As String, fields As IEnumerable(Of FeatureField)) As FeatureTable
-            If shapeType = FeatureShapeType.Null Then Throw New ArgumentException("A feature class needs a shape type.")
-            Return CreateDataset(name, shapeType, hasZ, hasM, spatialReferenceWkt, fields)
-        End Function
-
-        Private Function CreateDataset(name As String, shapeType As FeatureShapeType, hasZ As Boolean, hasM As Boolean,
-                                       wkt As String, fields As IEnumerable(Of FeatureField)) As FeatureTable
+                                           wkt As String, fields As IEnumerable(Of FeatureField)) As FeatureTable
             Dim n As String = FeatureStore.DatasetName(name)
             If String.IsNullOrWhiteSpace(n) Then Throw New ArgumentException("Empty dataset name.")
-            If NameExists(n) Then Throw New IOException("The dataset '" & n & "' already exists in " & Path & ".")
+            If FeatureClassExists(n) Then Throw New IOException("The dataset '" & n & "' already exists in " & Path & ".")
             If Kind <> FeatureWorkspaceKind.InMemory AndAlso Not Directory.Exists(Path) Then
                 Throw New DirectoryNotFoundException("The workspace folder does not exist: " & Path)
             End If
@@ -787,7 +699,7 @@ Namespace ESRI.ArcGIS.StandIn
             Return t
         End Function
 
-        ''' <summary>Deletes a feature class or table: every sidecar file (.shp .shx .dbf .prj .cpg .sbn ...).
+        ''' <summary>Deletes a feature class: every sidecar file (.shp .shx .dbf .prj .cpg .sbn ...).
         ''' Nothing happens when there is no such dataset.</summary>
         Public Sub DeleteDataset(name As String)
             Dim n As String = FeatureStore.DatasetName(name)
@@ -816,13 +728,11 @@ Namespace ESRI.ArcGIS.StandIn
         Private ReadOnly s_cache As New Dictionary(Of String, FeatureTable)(StringComparer.OrdinalIgnoreCase)
         Private ReadOnly s_lock As New Object()
 
-        ''' <summary>The dataset name: the file name without a ".shp" or ".dbf" extension.</summary>
+        ''' <summary>The dataset name: the file name without a ".shp" extension.</summary>
         Public Function DatasetName(name As String) As String
             If name Is Nothing Then Return Nothing
             Dim n As String = System.IO.Path.GetFileName(name.Trim())
-            If n.EndsWith(".shp", StringComparison.OrdinalIgnoreCase) OrElse n.EndsWith(".dbf", StringComparison.OrdinalIgnoreCase) Then
-                n = n.Substring(0, n.Length - 4)
-            End If
+            If n.EndsWith(".shp", StringComparison.OrdinalIgnoreCase) Then n = n.Substring(0, n.Length - 4)
             Return n
         End Function
 
@@ -863,32 +773,19 @@ Namespace ESRI.ArcGIS.StandIn
             Return sb.ToString()
         End Function
 
-        Friend Function EncodingForDbf(dbfPath As String) As Encoding
-            Dim cpg As String = FindFileIgnoreCase(System.IO.Path.ChangeExtension(dbfPath, ".cpg"))
-            If cpg IsNot Nothing Then
-                Dim name As String = File.ReadAllText(cpg).Trim()
-                Try
-                    If name.Equals("UTF-8", StringComparison.OrdinalIgnoreCase) OrElse name.Equals("UTF8", StringComparison.OrdinalIgnoreCase) Then Return New UTF8Encoding(False)
-                    Return Encoding.GetEncoding(name)
-                Catch ex As ArgumentException
-                End Try
-            End If
-            Return Nothing
-        End Function
-
         ' ---- the open-class cache: one object per file, so every opener sees the same rows ----
 
-        Friend Function OpenCached(ws As FeatureWorkspace, name As String, featureClass As Boolean) As FeatureTable
-            Dim key As String = System.IO.Path.Combine(ws.Path, name & If(featureClass, ".shp", ".dbf"))
+        Friend Function OpenCached(ws As FeatureWorkspace, name As String) As FeatureTable
+            Dim key As String = System.IO.Path.Combine(ws.Path, name & ".shp")
             SyncLock s_lock
                 Dim t As FeatureTable = Nothing
                 If s_cache.TryGetValue(key, t) AndAlso Not t.IsDeleted Then
                     t.RefreshIfChanged()
                     Return t
                 End If
-                Dim shapeType As FeatureShapeType = FeatureShapeType.Null
+                Dim shapeType As FeatureShapeType
                 Dim hasZ As Boolean = False, hasM As Boolean = False
-                If featureClass Then ShapeTypeOfFile(key, shapeType, hasZ, hasM)
+                ShapeTypeOfFile(key, shapeType, hasZ, hasM)
                 t = New FeatureTable(ws, name, shapeType, hasZ, hasM)
                 t.LoadFromDisk()
                 s_cache(key) = t
@@ -904,14 +801,12 @@ Namespace ESRI.ArcGIS.StandIn
 
         Friend Sub ForgetCached(folder As String, name As String)
             SyncLock s_lock
-                For Each ext In {".shp", ".dbf"}
-                    Dim key As String = System.IO.Path.Combine(folder, name & ext)
-                    Dim t As FeatureTable = Nothing
-                    If s_cache.TryGetValue(key, t) Then
-                        t.MarkDeleted()
-                        s_cache.Remove(key)
-                    End If
-                Next
+                Dim key As String = System.IO.Path.Combine(folder, name & ".shp")
+                Dim t As FeatureTable = Nothing
+                If s_cache.TryGetValue(key, t) Then
+                    t.MarkDeleted()
+                    s_cache.Remove(key)
+                End If
             End SyncLock
         End Sub
 
