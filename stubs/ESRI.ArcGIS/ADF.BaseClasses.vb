@@ -37,12 +37,6 @@ Namespace ESRI.ArcGIS.ADF.BaseClasses
             End Get
         End Property
 
-        Public Overridable ReadOnly Property Category As String Implements ICommand.Category
-            Get
-                Return m_category
-            End Get
-        End Property
-
         Public Overridable ReadOnly Property Checked As Boolean Implements ICommand.Checked
             Get
                 Return m_checked

@@ -19,8 +19,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Property Width As Integer
         Property Extent As IEnvelope
         ReadOnly Property SpatialReference As ISpatialReference
-        ''' <summary>The NoData value of each band (an array, as for any raster).</summary>
-        ReadOnly Property NoDataValue As Object
         Function MeanCellSize() As IPnt
     End Interface
 
@@ -46,8 +44,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Sub Recalculate()
         ReadOnly Property Minimum As Double
         ReadOnly Property Maximum As Double
-        ReadOnly Property Mean As Double
-        ReadOnly Property StandardDeviation As Double
     End Interface
 
     Public Interface IRasterSurface

@@ -9,13 +9,10 @@ Imports BitMiracle.LibTiff.Classic
 
 Namespace ESRI.ArcGIS.StandIn
 
-    ''' <summary>Min, Max, Mean and population standard deviation over the data cells of a grid.</summary>
+    ''' <summary>Min and Max over the data cells of a grid (NaN when it has none).</summary>
     Public Class RasterGridStatistics
-        Public Property Count As Long
         Public Property Min As Double = Double.NaN
         Public Property Max As Double = Double.NaN
-        Public Property Mean As Double = Double.NaN
-        Public Property StdDev As Double = Double.NaN
     End Class
 
     ''' <summary>
@@ -156,21 +153,16 @@ Namespace ESRI.ArcGIS.StandIn
 
         Public Function ComputeStatistics() As RasterGridStatistics
             Dim s As New RasterGridStatistics
-            Dim n As Long = 0, sum As Double = 0, mn = Double.MaxValue, mx = Double.MinValue
+            Dim n As Long = 0, mn = Double.MaxValue, mx = Double.MinValue
             For Each v In Values
                 If Not Single.IsNaN(v) Then
-                    n += 1 : sum += v
+                    n += 1
                     If v < mn Then mn = v
                     If v > mx Then mx = v
                 End If
             Next
-            s.Count = n
             If n = 0 Then Return s
-            Dim mean = sum / n, sq As Double = 0
-            For Each v In Values
-                If Not Single.IsNaN(v) Then sq += (v - mean) * (v - mean)
-            Next
-            s.Min = mn : s.Max = mx : s.Mean = mean : s.StdDev = Math.Sqrt(sq / n)
+            s.Min = mn : s.Max = mx
             Return s
         End Function
 

@@ -203,13 +203,6 @@ Namespace ESRI.ArcGIS.Geodatabase
                 Return Dataset.SpatialReference
             End Get
         End Property
-        ''' <summary>One value per band (Nothing when the file has no NoData value).</summary>
-        Public ReadOnly Property NoDataValue As Object Implements IRasterProps.NoDataValue
-            Get
-                If Not Dataset.Grid.HasNoData Then Return Nothing
-                Return New Single() {CSng(Dataset.Grid.NoDataValue)}
-            End Get
-        End Property
         Public Function MeanCellSize() As IPnt Implements IRasterProps.MeanCellSize
             Return New DblPnt With {.X = Dataset.Grid.CellWidth, .Y = Dataset.Grid.CellHeight}
         End Function
@@ -286,7 +279,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Property
     End Class
 
-    ''' <summary>Minimum, maximum, mean and standard deviation over the data cells (NoData left out).</summary>
+    ''' <summary>Minimum and maximum over the data cells (NoData left out).</summary>
     Friend Class RasterStatisticsImpl
         Implements IRasterStatistics
 
@@ -311,16 +304,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public ReadOnly Property Maximum As Double Implements IRasterStatistics.Maximum
             Get
                 Return _s.Max
-            End Get
-        End Property
-        Public ReadOnly Property Mean As Double Implements IRasterStatistics.Mean
-            Get
-                Return _s.Mean
-            End Get
-        End Property
-        Public ReadOnly Property StandardDeviation As Double Implements IRasterStatistics.StandardDeviation
-            Get
-                Return _s.StdDev
             End Get
         End Property
     End Class
