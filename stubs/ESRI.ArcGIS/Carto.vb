@@ -192,10 +192,6 @@ Namespace ESRI.ArcGIS.Carto
         End Sub
     End Class
 
-    Public Class MapClass
-        Inherits Map
-    End Class
-
     ''' <summary>A layer holding other layers.</summary>
     Public Class GroupLayer
         Implements IGroupLayer, ICompositeLayer
@@ -220,10 +216,6 @@ Namespace ESRI.ArcGIS.Carto
         End Property
     End Class
 
-    Public Class GroupLayerClass
-        Inherits GroupLayer
-    End Class
-
     Friend Class FeatureIdentifyObj
         Implements IFeatureIdentifyObj, IRowIdentifyObject
         Private ReadOnly _row As IRow
@@ -233,19 +225,6 @@ Namespace ESRI.ArcGIS.Carto
         Public ReadOnly Property Row As IRow Implements IRowIdentifyObject.Row
             Get
                 Return _row
-            End Get
-        End Property
-    End Class
-
-    Friend Class RasterIdentifyObj
-        Implements IRasterIdentifyObj
-        Private ReadOnly _name As String
-        Public Sub New(name As String)
-            _name = name
-        End Sub
-        Public ReadOnly Property Name As String Implements IRasterIdentifyObj.Name
-            Get
-                Return _name
             End Get
         End Property
     End Class
@@ -435,20 +414,12 @@ Namespace ESRI.ArcGIS.Carto
         End Function
     End Class
 
-    Public Class RasterLayerClass
-        Inherits RasterLayer
-    End Class
-
     Public Class BasicGeoprocessor
         Implements IBasicGeoprocessor
         Public Function Clip(inputTable As ITable, useSelectedInput As Boolean, clipTable As ITable, useSelectedClip As Boolean,
                              tolerance As Double, outputName As IFeatureClassName) As IFeatureClass Implements IBasicGeoprocessor.Clip
             Throw New NotSupportedException("IBasicGeoprocessor.Clip")
         End Function
-    End Class
-
-    Public Class BasicGeoprocessorClass
-        Inherits BasicGeoprocessor
     End Class
 
     Friend Class PageLayout

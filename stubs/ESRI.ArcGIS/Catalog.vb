@@ -97,24 +97,6 @@ Namespace ESRI.ArcGIS.Catalog
         End Sub
     End Class
 
-    Public Class GxFilterPointFeatureClassesClass
-        Inherits GxFilterPointFeatureClasses
-    End Class
-    Public Class GxFilterPolylineFeatureClassesClass
-        Inherits GxFilterPolylineFeatureClasses
-    End Class
-    Public Class GxFilterPolygonFeatureClassesClass
-        Inherits GxFilterPolygonFeatureClasses
-    End Class
-    Public Class GxFilterFeatureClassesClass
-        Inherits GxFilterFeatureClasses
-    End Class
-    Public Class GxFilterRasterDatasetsClass
-        Inherits GxFilterRasterDatasets
-    End Class
-    Public Class GxFilterFileGeodatabasesClass
-        Inherits GxFilterFileGeodatabases
-    End Class
     Public Class GxFilterTINDatasetsClass
         Inherits GxFilterTINDatasets
     End Class
@@ -161,10 +143,6 @@ Namespace ESRI.ArcGIS.Catalog
                 Throw New NotSupportedException("IGxLayer.Layer")
             End Get
         End Property
-    End Class
-
-    Public Class GxLayerClass
-        Inherits GxLayer
     End Class
 
 End Namespace

@@ -40,8 +40,4 @@ Namespace ESRI.ArcGIS.DataSourcesFile
         End Function
     End Class
 
-    Public Class TinWorkspaceFactoryClass
-        Inherits TinWorkspaceFactory
-    End Class
-
 End Namespace

@@ -44,8 +44,4 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
         End Function
     End Class
 
-    Public Class InMemoryWorkspaceFactoryClass
-        Inherits InMemoryWorkspaceFactory
-    End Class
-
 End Namespace

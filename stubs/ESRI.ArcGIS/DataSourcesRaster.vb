@@ -65,10 +65,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         End Function
     End Class
 
-    Public Class RasterWorkspaceFactoryClass
-        Inherits RasterWorkspaceFactory
-    End Class
-
     Public Class RasterSurface
         Implements IRasterSurface, ISurface
         Public WriteOnly Property RasterBand As IRasterBand Implements IRasterSurface.RasterBand
@@ -83,10 +79,6 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Public Function GetSurfaceArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double Implements ISurface.GetSurfaceArea
             Throw New NotSupportedException("ISurface.GetSurfaceArea")
         End Function
-    End Class
-
-    Public Class RasterSurfaceClass
-        Inherits RasterSurface
     End Class
 
 End Namespace

@@ -77,10 +77,6 @@ Namespace ESRI.ArcGIS.GeoAnalyst
         End Sub
     End Class
 
-    Public Class RasterAnalysisClass
-        Inherits RasterAnalysis
-    End Class
-
     Public Class RasterSurfaceOp
         Inherits RasterAnalysis
         Implements ISurfaceOp
@@ -89,20 +85,12 @@ Namespace ESRI.ArcGIS.GeoAnalyst
         End Function
     End Class
 
-    Public Class RasterSurfaceOpClass
-        Inherits RasterSurfaceOp
-    End Class
-
     Public Class RasterReclassOp
         Inherits RasterAnalysis
         Implements IReclassOp
         Public Function ReclassByRemap(geoData As IGeoDataset, remap As IRemap, singleOutput As Boolean) As IGeoDataset Implements IReclassOp.ReclassByRemap
             Throw New NotSupportedException("IReclassOp.ReclassByRemap")
         End Function
-    End Class
-
-    Public Class RasterReclassOpClass
-        Inherits RasterReclassOp
     End Class
 
     Public Class NumberRemap
@@ -115,10 +103,6 @@ Namespace ESRI.ArcGIS.GeoAnalyst
         End Property
     End Class
 
-    Public Class NumberRemapClass
-        Inherits NumberRemap
-    End Class
-
     Public Class RasterConversionOp
         Inherits RasterAnalysis
         Implements IConversionOp
@@ -129,10 +113,6 @@ Namespace ESRI.ArcGIS.GeoAnalyst
                                                     zeroAsBackground As Boolean, doWeed As Boolean, ByRef minDangle As Object) As IGeoDataset Implements IConversionOp.RasterDataToLineFeatureData
             Throw New NotSupportedException("IConversionOp.RasterDataToLineFeatureData")
         End Function
-    End Class
-
-    Public Class RasterConversionOpClass
-        Inherits RasterConversionOp
     End Class
 
 End Namespace

@@ -266,10 +266,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Property GeometryDef As IGeometryDef Implements IField.GeometryDef, IFieldEdit.GeometryDef
     End Class
 
-    Public Class FieldClass
-        Inherits Field
-    End Class
-
     Public Class Fields
         Implements IFields2, IFieldsEdit
         Friend ReadOnly Items As New List(Of IField)
@@ -300,10 +296,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Property SpatialReference As ISpatialReference Implements IGeometryDef.SpatialReference, IGeometryDefEdit.SpatialReference
     End Class
 
-    Public Class GeometryDefClass
-        Inherits GeometryDef
-    End Class
-
     Public Class WorkspaceName
         Implements IWorkspaceName, IName
         Public Property WorkspaceFactoryProgID As String = "" Implements IWorkspaceName.WorkspaceFactoryProgID
@@ -317,10 +309,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Function
     End Class
 
-    Public Class WorkspaceNameClass
-        Inherits WorkspaceName
-    End Class
-
     Public Class FeatureClassName
         Implements IFeatureClassName, IDatasetName
         Public Property FeatureType As esriFeatureType Implements IFeatureClassName.FeatureType
@@ -328,10 +316,6 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Property ShapeType As esriGeometryType Implements IFeatureClassName.ShapeType
         Public Property Name As String = "" Implements IDatasetName.Name
         Public Property WorkspaceName As IWorkspaceName Implements IDatasetName.WorkspaceName
-    End Class
-
-    Public Class FeatureClassNameClass
-        Inherits FeatureClassName
     End Class
 
     ' ---------------------------------------------------------------- implementations

@@ -28,8 +28,4 @@ Namespace ESRI.ArcGIS.Output
         End Sub
     End Class
 
-    Public Class ExportJPEGClass
-        Inherits ExportJPEG
-    End Class
-
 End Namespace

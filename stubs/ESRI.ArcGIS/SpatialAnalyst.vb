@@ -29,10 +29,6 @@ Namespace ESRI.ArcGIS.SpatialAnalyst
         End Function
     End Class
 
-    Public Class RasterExtractionOpClass
-        Inherits RasterExtractionOp
-    End Class
-
     Public Class RasterGeneralizeOp
         Inherits RasterAnalysis
         Implements IGeneralizeOp
@@ -63,10 +59,6 @@ Namespace ESRI.ArcGIS.SpatialAnalyst
         Public Function Execute(expression As String) As IGeoDataset Implements IMapAlgebraOp.Execute
             Return RasterObjects.ExecuteMapAlgebra(Bound, expression, OutWorkspace)
         End Function
-    End Class
-
-    Public Class RasterMapAlgebraOpClass
-        Inherits RasterMapAlgebraOp
     End Class
 
 End Namespace
