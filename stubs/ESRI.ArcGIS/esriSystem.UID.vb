@@ -1,19 +1,13 @@
-' Stand-in for the ArcObjects namespace ESRI.ArcGIS.esriSystem, the part about class identifiers (UID, UIDClass, IUID)
+' Stand-in for the ArcObjects namespace ESRI.ArcGIS.esriSystem, the part about class identifiers (UID, UIDClass)
 ' and extensions (IExtension): only the members this project calls. The rest of the namespace is in esriSystem.vb.
 Namespace ESRI.ArcGIS.esriSystem
 
-    ''' <summary>A class identifier: a braced GUID string such as "{075cc730-...}" or a ProgID.</summary>
-    Public Interface IUID
-        Property Value As Object
-    End Interface
-
-    ''' <summary>A class identifier object. The code creates it both as New UID and as New UIDClass.</summary>
+    ''' <summary>A class identifier object: Value is a braced GUID string such as "{075cc730-...}" or a ProgID.
+    ''' The code creates it both as New UID and as New UIDClass.</summary>
     Public Class UID
-        Implements IUID
-
         Private m_value As Object
 
-        Public Property Value As Object Implements IUID.Value
+        Public Property Value As Object
             Get
                 Return m_value
             End Get

@@ -1,5 +1,5 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.esriSystem: only the members this project calls.
-' (UID, UIDClass and IUID live in esriSystem.UID.vb.)
+' (UID and UIDClass live in esriSystem.UID.vb.)
 
 Namespace ESRI.ArcGIS.esriSystem
 
