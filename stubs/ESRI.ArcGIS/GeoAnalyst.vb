@@ -1,7 +1,6 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.GeoAnalyst: only the members this project calls.
 
 Imports ESRI.ArcGIS.Geodatabase
-Imports ESRI.ArcGIS.Geometry
 
 Namespace ESRI.ArcGIS.GeoAnalyst
 
@@ -53,12 +52,11 @@ Namespace ESRI.ArcGIS.GeoAnalyst
                                              zeroAsBackground As Boolean, doWeed As Boolean, ByRef minDangle As Object) As IGeoDataset
     End Interface
 
-    ''' <summary>The analysis settings every raster operation carries (output workspace, extent).</summary>
+    ''' <summary>The analysis settings every raster operation carries (output workspace).</summary>
     Public Class RasterAnalysis
         Implements IRasterAnalysisEnvironment
         Private Shared s_defaultWorkspace As IWorkspace
         Private _ws As IWorkspace
-        Friend Extent As IEnvelope
         Public Property OutWorkspace As IWorkspace Implements IRasterAnalysisEnvironment.OutWorkspace
             Get
                 Return If(_ws, s_defaultWorkspace)
@@ -68,9 +66,7 @@ Namespace ESRI.ArcGIS.GeoAnalyst
             End Set
         End Property
         Public Sub SetExtent(envType As esriRasterEnvSettingEnum, Optional ByRef extentProvider As Object = Nothing, Optional ByRef snapRasterData As Object = Nothing) Implements IRasterAnalysisEnvironment.SetExtent
-            Dim env = TryCast(extentProvider, IEnvelope)
-            If env Is Nothing AndAlso TypeOf extentProvider Is IGeoDataset Then env = CType(extentProvider, IGeoDataset).Extent
-            Extent = env
+            Throw New NotSupportedException("IRasterAnalysisEnvironment.SetExtent")
         End Sub
         Public Sub SetAsNewDefaultEnvironment() Implements IRasterAnalysisEnvironment.SetAsNewDefaultEnvironment
             s_defaultWorkspace = _ws
@@ -95,10 +91,9 @@ Namespace ESRI.ArcGIS.GeoAnalyst
 
     Public Class NumberRemap
         Implements INumberRemap, IRemap
-        Friend NoDataValue As Integer?
         Public WriteOnly Property NoDataTo As Integer Implements IRemap.NoDataTo
             Set(value As Integer)
-                NoDataValue = value
+                Throw New NotSupportedException("IRemap.NoDataTo")
             End Set
         End Property
     End Class
