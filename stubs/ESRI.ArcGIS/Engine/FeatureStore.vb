@@ -244,7 +244,7 @@ Namespace ESRI.ArcGIS.StandIn
             End Get
         End Property
 
-        ''' <summary>"Shape".</summary>
+        ''' <summary>The geometry field's name, "Shape".</summary>
         Public ReadOnly Property ShapeFieldName As String
             Get
                 Return m_fields(1).Name
