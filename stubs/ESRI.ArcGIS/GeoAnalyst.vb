@@ -1,7 +1,6 @@
 ' Stand-in for the ArcObjects namespace ESRI.ArcGIS.GeoAnalyst: only the members this project calls.
 
 Imports ESRI.ArcGIS.Geodatabase
-Imports ESRI.ArcGIS.Geometry
 
 Namespace ESRI.ArcGIS.GeoAnalyst
 
@@ -53,12 +52,11 @@ Namespace ESRI.ArcGIS.GeoAnalyst
                                              zeroAsBackground As Boolean, doWeed As Boolean, ByRef minDangle As Object) As IGeoDataset
     End Interface
 
-    ''' <summary>The analysis settings every raster operation carries (output workspace, extent).</summary>
+    ''' <summary>The analysis settings every raster operation carries (output workspace).</summary>
     Public Class RasterAnalysis
         Implements IRasterAnalysisEnvironment
         Private Shared s_defaultWorkspace As IWorkspace
         Private _ws As IWorkspace
-        Friend Extent As IEnvelope
         Public Property OutWorkspace As IWorkspace Implements IRasterAnalysisEnvironment.OutWorkspace
             Get
                 Return If(_ws, s_defaultWorkspace)
@@ -68,17 +66,11 @@ Namespace ESRI.ArcGIS.GeoAnalyst
             End Set
         End Property
         Public Sub SetExtent(envType As esriRasterEnvSettingEnum, Optional ByRef extentProvider As Object = Nothing, Optional ByRef snapRasterData As Object = Nothing) Implements IRasterAnalysisEnvironment.SetExtent
-            Dim env = TryCast(extentProvider, IEnvelope)
-            If env Is Nothing AndAlso TypeOf extentProvider Is IGeoDataset Then env = CType(extentProvider, IGeoDataset).Extent
-            Extent = env
+            Throw New NotSupportedException("IRasterAnalysisEnvironment.SetExtent")
         End Sub
         Public Sub SetAsNewDefaultEnvironment() Implements IRasterAnalysisEnvironment.SetAsNewDefaultEnvironment
             s_defaultWorkspace = _ws
         End Sub
-    End Class
-
-    Public Class RasterAnalysisClass
-        Inherits RasterAnalysis
     End Class
 
     Public Class RasterSurfaceOp
@@ -89,10 +81,6 @@ Namespace ESRI.ArcGIS.GeoAnalyst
         End Function
     End Class
 
-    Public Class RasterSurfaceOpClass
-        Inherits RasterSurfaceOp
-    End Class
-
     Public Class RasterReclassOp
         Inherits RasterAnalysis
         Implements IReclassOp
@@ -101,22 +89,13 @@ Namespace ESRI.ArcGIS.GeoAnalyst
         End Function
     End Class
 
-    Public Class RasterReclassOpClass
-        Inherits RasterReclassOp
-    End Class
-
     Public Class NumberRemap
         Implements INumberRemap, IRemap
-        Friend NoDataValue As Integer?
         Public WriteOnly Property NoDataTo As Integer Implements IRemap.NoDataTo
             Set(value As Integer)
-                NoDataValue = value
+                Throw New NotSupportedException("IRemap.NoDataTo")
             End Set
         End Property
-    End Class
-
-    Public Class NumberRemapClass
-        Inherits NumberRemap
     End Class
 
     Public Class RasterConversionOp
@@ -129,10 +108,6 @@ Namespace ESRI.ArcGIS.GeoAnalyst
                                                     zeroAsBackground As Boolean, doWeed As Boolean, ByRef minDangle As Object) As IGeoDataset Implements IConversionOp.RasterDataToLineFeatureData
             Throw New NotSupportedException("IConversionOp.RasterDataToLineFeatureData")
         End Function
-    End Class
-
-    Public Class RasterConversionOpClass
-        Inherits RasterConversionOp
     End Class
 
 End Namespace
