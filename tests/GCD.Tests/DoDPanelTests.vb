@@ -17,37 +17,6 @@ Public Class DoDPanelTests
         Return CType(host.App.DockableWindows.Single().UserData, DoDPanel)
     End Function
 
-    ''' <summary>Clicks a panel button; each form that opens meanwhile goes to answer (one still open after 30 s is closed).</summary>
-    Private Shared Sub Press(button As Button, answer As Action(Of Form))
-        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
-        Dim started As Date = Now
-        Dim failure As Exception = Nothing
-        Using timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If (Now - started).TotalSeconds > 30 AndAlso f.Modal Then
-                            failure = If(failure, New TimeoutException("Left open: " & f.Text))
-                            f.Close()
-                        ElseIf f.Visible AndAlso seen.Add(f) Then
-                            f.BeginInvoke(New Action(Sub()
-                                                         Try
-                                                             answer(f)
-                                                         Catch ex As Exception
-                                                             failure = If(failure, ex)
-                                                             f.Close()
-                                                         End Try
-                                                     End Sub))
-                        End If
-                    Next
-                End Sub
-            timer.Start()
-            button.PerformClick()
-        End Using
-        Application.DoEvents()
-        If failure IsNot Nothing Then Throw New Exception("Dialog answer failed: " & failure.Message, failure)
-    End Sub
-
     Private Shared Function LayerNames(map As ESRI.ArcGIS.Carto.IMap) As String()
         Return Enumerable.Range(0, map.LayerCount).SelectMany(Function(i)
             Dim group = CType(map.Layer(i), ESRI.ArcGIS.Carto.ICompositeLayer)
@@ -80,7 +49,7 @@ Public Class DoDPanelTests
             panel.cboOldSurvey.SelectedItem = "2004"
             panel.nudThreshold.Value = 0.4D
             Dim messages As New List(Of String)
-            Press(panel.btnSave, Sub(f)
+            HostDriver.Answer(AddressOf panel.btnSave.PerformClick, Sub(f)
                                      messages.Add(HostDriver.MessageText(f))
                                      f.Close()
                                  End Sub)
@@ -101,7 +70,7 @@ Public Class DoDPanelTests
             map.DeleteLayer(map.Layer(0))
 
             Dim listed As Integer
-            Press(panel.btnLoad, Sub(f)
+            HostDriver.Answer(AddressOf panel.btnLoad.PerformClick, Sub(f)
                                      Dim grid = HostDriver.Find(Of DataGridView)(f, "UncertaintyPropertiesDataGridView")
                                      listed = grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
                                      HostDriver.Find(Of Button)(f, "btnOK").PerformClick()
@@ -118,7 +87,7 @@ Public Class DoDPanelTests
             panel.cboNewSurvey.SelectedItem = "2006"
             panel.cboOldSurvey.SelectedItem = "2004"
             Dim messages As New List(Of String)
-            Press(panel.btnSave, Sub(f)
+            HostDriver.Answer(AddressOf panel.btnSave.PerformClick, Sub(f)
                                      messages.Add(HostDriver.MessageText(f))
                                      f.Close()
                                  End Sub)

@@ -23,18 +23,25 @@ Public NotInheritable Class HostDriver
     End Sub
 
     ''' <summary>Clicks a command as the user does (only if enabled; returns whether it ran); each form that opens
-    ''' meanwhile goes to answer. A form still open after 30 s is closed and the click fails.</summary>
+    ''' meanwhile goes to answer (see Answer).</summary>
     Public Function Click(command As String, answer As Action(Of Form)) As Boolean
+        Dim clicked As Boolean
+        HostDriver.Answer(Sub() clicked = App.ClickCommand(command), answer)
+        Return clicked
+    End Function
+
+    ''' <summary>Runs action (a click); each form that opens meanwhile goes to answer. A dialog still open after 30 s
+    ''' is closed and the run fails.</summary>
+    Public Shared Sub Answer(action As Action, answer As Action(Of Form))
         Dim before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
         Dim seen As New HashSet(Of Form)(before)
         Dim started As Date = Now
         Dim failure As Exception = Nothing
-        Dim clicked As Boolean
         Using timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick,
                 Sub()
                     For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If (Now - started).TotalSeconds > 30 AndAlso Not seen.Contains(f) Then
+                        If (Now - started).TotalSeconds > 30 AndAlso f.Modal Then
                             failure = If(failure, New TimeoutException("Left open: " & f.Text))
                             f.Close()
                         ElseIf f.Visible AndAlso seen.Add(f) Then
@@ -50,7 +57,7 @@ Public NotInheritable Class HostDriver
                     Next
                 End Sub
             timer.Start()
-            clicked = App.ClickCommand(command)
+            action()
             timer.Stop()
         End Using
         ' A dialog that is closed but not disposed would be disposed by its finalizer, which Mono's forms do not survive.
@@ -59,8 +66,7 @@ Public NotInheritable Class HostDriver
         Next
         Application.DoEvents()
         If failure IsNot Nothing Then Throw New Exception("Dialog answer failed: " & failure.Message, failure)
-        Return clicked
-    End Function
+    End Sub
 
     ''' <summary>The message of a message box form (Mono's MessageBoxForm); Nothing for any other form.</summary>
     Public Shared Function MessageText(form As Form) As String
