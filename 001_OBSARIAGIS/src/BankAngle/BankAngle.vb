@@ -132,6 +132,8 @@ Public Module BankAngle
 
         Dim dMean As Double = CType(dRow.Value(iMeanField), Double)
         Dim dSTD As Double = CType(dRow.Value(iSTDField), Double)
+        System.Runtime.InteropServices.Marshal.ReleaseComObject(dCursor)
+        System.Runtime.InteropServices.Marshal.ReleaseComObject(dTable)
 
         ' Undoes the ×100 scaling, so a MEAN of 2345.0 gives 23.45 degrees.
         fMean = dMean / 100.0
