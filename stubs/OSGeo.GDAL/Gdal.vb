@@ -29,10 +29,15 @@ Namespace OSGeo.GDAL
     End Class
 
     Public Class Dataset
+        Implements IDisposable
         Private ReadOnly _grid As RasterGrid
 
         Friend Sub New(grid As RasterGrid)
             _grid = grid
+        End Sub
+
+        ''' <summary>Nothing to close: the grid was read whole when the dataset was opened.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         Public ReadOnly Property RasterXSize As Integer

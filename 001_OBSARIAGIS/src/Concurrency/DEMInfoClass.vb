@@ -144,9 +144,9 @@ Namespace Concurrency
             _cellHeight = gt(5)
             ds.GetRasterBand(1).GetNoDataValue(noData, hasNoData)
             If hasNoData = 1 Then
-                hasNoData = True
+                Me.hasNoData = True
             Else
-                hasNoData = False
+                Me.hasNoData = False
             End If
 
             ' A missing PROJCS or GEOGCS node leaves the name as "Unknown" instead of Nothing.
@@ -165,11 +165,12 @@ Namespace Concurrency
                 datum = "Unknown"
             End If
 
+            ds.Dispose()
             valid = True
         End Sub
         Private Sub init(ByVal path As String, ByVal precision As Integer)
-            ' Values above 16 switch rounding off.
-            If precision > 16 Then
+            ' Values above 15 switch rounding off.
+            If precision > 15 Then
                 Me.precision = -1
             Else
                 Me.precision = precision
