@@ -145,6 +145,8 @@ Namespace CrossSections
                 End If
                 pSeedPointFeature = pSeedPointCursor.NextFeature
             End While
+            Marshal.ReleaseComObject(pSeedPointCursor)
+            pSeedPointCursor = Nothing
             ' Buffered rows are written only on Flush, and the COM references are released before
             ' the geoprocessing tools open the shapefile.
             pTargetCrossSectionsCursor.Flush()
