@@ -358,6 +358,8 @@ Public Module Features
         pFeatureCursor.InsertFeature(pFeatureBuffer)
 
         'Add end point 
+        pFeatureCursor.Flush()
+        Marshal.ReleaseComObject(pFeatureCursor)
         pFeatureCursor = ConvertLineToFeatureclass.Insert(True)
         pFeature = pFeatureBuffer
         pFeature.Shape = pIntersectLine.ToPoint
@@ -391,13 +393,13 @@ Public Module Features
         Dim pFeature As IFeature = Nothing, pPoint As IPoint = Nothing
 
         Dim inx As Integer
-        ' The insert cursor is opened only inside the loop, so at least one point is required
-        ' before the Flush below.
+        ' The insert cursor is opened once before the loop, and at least one point is required
+        ' before the releases below.
+        pFeatureCursor = ConvertPointsToFeatureclass.Insert(True)
         For inx = 0 To pIntersectLine.PointCount - 1 Step 1
             pPoint = pIntersectLine.Point(inx)
 
             'Add point 
-            pFeatureCursor = ConvertPointsToFeatureclass.Insert(True)
             pFeature = pFeatureBuffer
             pFeature.Shape = pPoint
             pFeatureCursor.InsertFeature(pFeatureBuffer)
@@ -553,7 +555,7 @@ Public Module Features
         Dim pSurfaceOp As ISurfaceOp = New RasterSurfaceOp()
         Dim pGeoDS As IGeoDataset
         ' Levels go in an array wrapped as Object because ContourList takes a variant array.
-        Dim pContourLev(1) As Double 'pContourLev as object as we convert double array to object array below
+        Dim pContourLev(0) As Double 'pContourLev as object as we convert double array to object array below
         pContourLev(0) = dTreshold
         Dim pContourLevObj As Object = pContourLev
 
@@ -651,11 +653,11 @@ Public Module Features
 
         'Geoprocessors rule
         Dim pIntersectTool As New ESRI.ArcGIS.AnalysisTools.Intersect
-        ' Each input is quoted and ranked "#". The first has no folder, so it resolves against the
-        ' geoprocessor workspace set below. Example: 'Stations.shp' #;'D:\xs\Lines.shp' #.
-        pIntersectTool.in_features = "'" & sInputFilename & "' #;'" & sIntersectFolder & "\" & _
+        ' Each input is quoted with its folder and ranked "#". Example:
+        ' 'D:\xs\Stations.shp' #;'D:\xs\Lines.shp' #.
+        pIntersectTool.in_features = "'" & sInputFolder & "\" & sInputFilename & "' #;'" & sIntersectFolder & "\" & _
                      sIntersectFilename & "' #"
-        pIntersectTool.out_feature_class = sOutputFilename
+        pIntersectTool.out_feature_class = System.IO.Path.Combine(sOutputFolder, sOutputFilename)
         ' POINT writes the intersection points rather than the inputs' geometry type.
         pIntersectTool.output_type = "POINT"
 
@@ -1190,7 +1192,7 @@ Public Module Features
 
         'Remove the longest polyline from the feature class so that next
         'time this procedure is called, it finds the second longest polyline.
-        pFClass.GetFeature(lSaveIndex).Delete()
+        If Not GetLongestLine Is Nothing Then pFClass.GetFeature(lSaveIndex).Delete()
 
     End Function
 
@@ -1245,15 +1247,15 @@ Public Module Features
             pFeature = pFeatCursor.NextFeature
         End While
 
-        ' The closest feature is deleted before the 60-unit test below. A line too far away is
-        ' removed from the class even though Nothing is returned.
-        pFClass.GetFeature(lSaveIndex).Delete()
-
         ' If closes between house and polyline is more than 60 metres then we've
         ' not found the polyline that corresponds to the house.
         If dMinDist > 60 Then
             Return Nothing
         End If
+
+        ' The closest feature is deleted only after the 60-unit test above, so a line too far
+        ' away stays in the class.
+        pFClass.GetFeature(lSaveIndex).Delete()
 
     End Function
 
@@ -1367,6 +1369,9 @@ Public Module Features
             ' The change is written back only when the line was reversed.
             pFeature.Store()
         End If
+
+        Marshal.ReleaseComObject(pFeatureCursor)
+        Marshal.ReleaseComObject(pFeatureCursorTemplate)
 
 
     End Sub
@@ -1521,6 +1526,7 @@ Public Module Features
             Dim pFeatureCursor As IFeatureCursor = pFeatureClass.Search(Nothing, False)
             If TypeOf (pFeatureCursor) Is IFeatureCursor Then
                 Dim pFeature As IFeature = pFeatureCursor.NextFeature()
+                If pFeature Is Nothing Then Return 0
                 Dim pPolyLine As IPolyline = pFeature.Shape
                 If TypeOf pPolyLine Is IPolyline Then
                     GetPolylineLength = pPolyLine.Length
@@ -1609,7 +1615,7 @@ Public Module Features
         End If
 
         ' If we don't have a ICSP feature class and a polyline then Return
-        If (Not TypeOf (pFeatureClassPointsInterval) Is IFeatureClass) Then Return 0
+        If (Not TypeOf (pFeatureClassPointsInterval) Is IFeatureClass) OrElse pPolyline Is Nothing Then Return 0
 
         'Add sequence field for points
         lSeqField = OBSARIA.GIS.ShapeFile.ShapeFile.AddField(pFeatureClassPointsInterval, s_SeqFieldName, esriFieldType.esriFieldTypeInteger, 0)
@@ -1634,10 +1640,11 @@ Public Module Features
         ' not taken from the line.
         pTmpPoint.Z = 0
         pFeature.Shape = CType(pTmpPoint, IGeometry)
-        ' The start point and the first interval point both get Seq 1. Example: length 25 and step
-        ' 10 give points at 0 (Seq 1), 10 (Seq 1), 20 (Seq 2) and the end at 25 (Seq 3).
+        ' Each point gets the next Seq. Example: length 25 and step 10 give points at 0 (Seq 1),
+        ' 10 (Seq 2), 20 (Seq 3) and the end at 25 (Seq 4).
         pFeature.Value(lSeqField) = CType(lIndexSeq, Object)
         pCursor.InsertFeature(pFeatureBuffer)
+        lIndexSeq += 1
         fTmpInterval = fStepDistance
         Dim pPoint As IPoint = New ESRI.ArcGIS.Geometry.Point
         ' Strict less-than keeps the end point from being written twice. Example: length 20 and
@@ -1735,7 +1742,7 @@ Public Module Features
         End If
 
         ' If we don't have a ICSP feature class and a polyline then Return
-        If (Not TypeOf (pFeatureClassPoints) Is IFeatureClass) Then Return 0
+        If (Not TypeOf (pFeatureClassPoints) Is IFeatureClass) OrElse pPolyline Is Nothing Then Return 0
 
         'Add sequence field for points
         lSeqField = OBSARIA.GIS.ShapeFile.ShapeFile.AddField(pFeatureClassPoints, s_SeqFieldName, esriFieldType.esriFieldTypeInteger, 0)
