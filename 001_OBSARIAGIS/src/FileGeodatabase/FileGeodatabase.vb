@@ -115,7 +115,7 @@ Public Module FileGeodatabase
         If Not String.IsNullOrEmpty(sParentFolder) Then
 
             ' Ensure the parent folder exists
-            Dim pFolder As DirectoryInfo = New DirectoryInfo(Path.GetDirectoryName(sParentFolder))
+            Dim pFolder As DirectoryInfo = New DirectoryInfo(sParentFolder)
             If pFolder.Exists Then
 
                 ' Remove any bad characters
@@ -138,7 +138,7 @@ Public Module FileGeodatabase
                     End If
 
                     ' .gdb
-                    sResult = Path.ChangeExtension(sResult, "gdb")
+                    sResult = sResult & ".gdb"
 
                     ' Increment suffix
                     iSuffix += 1
