@@ -55,8 +55,7 @@ Public Class GISDataSource
             '      levels into a geodatabase or Spatial Database Engine instance. **
             Dim geodatabaseWorkspace As IWorkspace = Workspace
             ' Workspace branches on m_FactoryType, so it must already be FileGeodatase here. For
-            ' that storage type the workspace is reached by opening the feature class at
-            ' m_sFullPath.
+            ' that storage type the workspace is the geodatabase folder itself.
             Dim pEnumDataset As IEnumDataset = geodatabaseWorkspace.Datasets(esriDatasetType.esriDTAny)
             Dim pDataset As IDataset = pEnumDataset.Next
             ' The loop does not stop at a match, so if several datasets share the name, the last
@@ -69,6 +68,16 @@ Public Class GISDataSource
                     Else
                         m_Type = GIS.ArcMap.BasicGISTypes.Raster
                     End If
+                End If
+                If TypeOf pDataset Is IFeatureDataset Then
+                    Dim pEnumSubset As IEnumDataset = pDataset.Subsets
+                    Dim pSubset As IDataset = pEnumSubset.Next
+                    Do While (Not pSubset Is Nothing)
+                        If pSubset.Name = m_sDatasetName AndAlso TypeOf pSubset Is IFeatureClass Then
+                            m_Type = GetVectorGeometryType(pSubset)
+                        End If
+                        pSubset = pEnumSubset.Next
+                    Loop
                 End If
                 pDataset = pEnumDataset.Next
             Loop
@@ -157,9 +166,11 @@ Public Class GISDataSource
 
             If ArcMap.IsPathAFileGeodatabase(m_sFullPath) Then
                 m_FactoryType = ArcMap.GISDataStorageTypes.FileGeodatase
+            ElseIf pDataset.Workspace.Type = esriWorkspaceType.esriLocalDatabaseWorkspace Then
+                m_FactoryType = ArcMap.GISDataStorageTypes.PersonalGeodatabase
             Else
                 m_FactoryType = ArcMap.GISDataStorageTypes.ShapeFile
-                ' A feature class outside a file geodatabase is taken as a shapefile. For example,
+                ' A feature class outside a geodatabase is taken as a shapefile. For example,
                 ' "c:\data\roads" becomes "c:\data\roads.shp".
                 m_sFullPath = IO.Path.ChangeExtension(m_sFullPath, "shp")
             End If
@@ -284,9 +295,13 @@ Public Class GISDataSource
                             Workspace = pWorkspaceFactory.OpenFromFile(m_sWorkspaceFolder, 0)
                         End If
                     End If
+                Case GIS.ArcMap.GISDataStorageTypes.FileGeodatase
+                    ' The geodatabase is opened from its folder, so a raster in it works as well.
+                    pWorkspaceFactory = New FileGDBWorkspaceFactory
+                    Workspace = pWorkspaceFactory.OpenFromFile(m_sWorkspaceFolder, 0)
                 Case Else
-                    ' For shapefiles and geodatabases, the workspace comes from the feature class,
-                    ' so it fails if FeatureClass cannot open the full path.
+                    ' For shapefiles, the workspace comes from the feature class, so it fails if
+                    ' FeatureClass cannot open the full path.
                     pDataset = FeatureClass
                     Workspace = pDataset.Workspace
             End Select
@@ -326,9 +341,13 @@ Public Class GISDataSource
         Dim pFactory As IWorkspaceFactory2
         Dim pWorkspace2 As IWorkspace2
 
-        If ArcMap.IsPathAFileGeodatabase(m_sWorkspaceFolder) Then
-            pFactory = New FileGDBWorkspaceFactory
-            m_FactoryType = ArcMap.GISDataStorageTypes.FileGeodatase
+        If ArcMap.IsPathAFileGeodatabase(m_sWorkspaceFolder) OrElse m_FactoryType = ArcMap.GISDataStorageTypes.PersonalGeodatabase Then
+            If m_FactoryType = ArcMap.GISDataStorageTypes.PersonalGeodatabase Then
+                pFactory = New AccessWorkspaceFactory
+            Else
+                pFactory = New FileGDBWorkspaceFactory
+                m_FactoryType = ArcMap.GISDataStorageTypes.FileGeodatase
+            End If
             Try
                 pWorkspace2 = pFactory.OpenFromFile(m_sWorkspaceFolder, 0)
                 ' Feature classes are checked before rasters, so if both share the name, the
@@ -414,10 +433,10 @@ Public Class GISDataSource
         If TypeOf pGeodataset Is IGeoDataset Then
             If TypeOf pGeodataset.SpatialReference Is IProjectedCoordinateSystem Then
                 Dim pProjectedCoordinateSystem As IProjectedCoordinateSystem = pGeodataset.SpatialReference
-                If TypeOf pProjectedCoordinateSystem Is ILinearUnit Then
+                If TypeOf pProjectedCoordinateSystem.CoordinateUnit Is ILinearUnit Then
                     Dim pLinear As ILinearUnit = pProjectedCoordinateSystem.CoordinateUnit
-                    ' The unit name is compared case-insensitively.
-                    bIsMetres = String.Compare(pLinear.Name, "In meters.", True) = 0
+                    ' The unit is recognised by its length in metres.
+                    bIsMetres = (pLinear.MetersPerUnit = 1)
                 End If
             End If
         End If

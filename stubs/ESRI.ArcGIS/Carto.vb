@@ -277,6 +277,11 @@ Namespace ESRI.ArcGIS.Carto
         Private Sub DeleteDataset() Implements IDataset.Delete
             Throw New NotSupportedException("IDataset.Delete (layer)")
         End Sub
+        Private ReadOnly Property Subsets As IEnumDataset Implements IDataset.Subsets
+            Get
+                Return Data.Subsets
+            End Get
+        End Property
     End Class
 
     ''' <summary>A layer over a feature class.</summary>

@@ -29,6 +29,20 @@ Namespace ESRI.ArcGIS.DataSourcesGDB
         Inherits FileGDBWorkspaceFactory
     End Class
 
+    ''' <summary>Personal geodatabases are Access (.mdb) files, which this stand-in cannot read.</summary>
+    Public Class AccessWorkspaceFactory
+        Implements IWorkspaceFactory2
+        Public Function OpenFromFile(fileName As String, hWnd As Integer) As IWorkspace Implements IWorkspaceFactory.OpenFromFile
+            Throw New NotSupportedException("AccessWorkspaceFactory.OpenFromFile")
+        End Function
+        Public Function IsWorkspace(fileName As String) As Boolean Implements IWorkspaceFactory.IsWorkspace
+            Return False
+        End Function
+        Public Function Create(parentDirectory As String, name As String, connectionProperties As esriSystem.IPropertySet, hWnd As Integer) As IWorkspaceName Implements IWorkspaceFactory.Create
+            Throw New NotSupportedException("AccessWorkspaceFactory.Create")
+        End Function
+    End Class
+
     ''' <summary>Scratch workspaces held in memory only.</summary>
     Public Class InMemoryWorkspaceFactory
         Implements IWorkspaceFactory2

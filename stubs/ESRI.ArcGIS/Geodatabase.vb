@@ -120,6 +120,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         ReadOnly Property BrowseName As String
         ReadOnly Property Workspace As IWorkspace
         ReadOnly Property FullName As IName
+        ReadOnly Property Subsets As IEnumDataset
         Sub Delete()
     End Interface
 
@@ -479,6 +480,11 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Sub Delete() Implements IDataset.Delete
             Throw New NotSupportedException("IDataset.Delete (workspace)")
         End Sub
+        Public ReadOnly Property Subsets As IEnumDataset Implements IDataset.Subsets
+            Get
+                Return Datasets(esriDatasetType.esriDTAny)
+            End Get
+        End Property
     End Class
 
 End Namespace

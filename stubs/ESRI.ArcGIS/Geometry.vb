@@ -32,6 +32,7 @@ Namespace ESRI.ArcGIS.Geometry
 
     Public Interface ILinearUnit
         ReadOnly Property Name As String
+        ReadOnly Property MetersPerUnit As Double
     End Interface
 
     Public Interface IProjectedCoordinateSystem
@@ -141,7 +142,7 @@ Namespace ESRI.ArcGIS.Geometry
                 Return _name
             End Get
         End Property
-        Public ReadOnly Property MetersPerUnit As Double
+        Public ReadOnly Property MetersPerUnit As Double Implements ILinearUnit.MetersPerUnit
             Get
                 Return _mpu
             End Get

@@ -268,6 +268,12 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Sub Delete() Implements IDataset.Delete
             If m_table IsNot Nothing Then m_table.Delete() Else FeatureBridge.EngineOf(m_ws).DeleteDataset(m_name)
         End Sub
+        ''' <summary>A feature class holds no other datasets.</summary>
+        Public ReadOnly Property Subsets As IEnumDataset Implements IDataset.Subsets
+            Get
+                Return New EnumDataset(New IDataset() {})
+            End Get
+        End Property
     End Class
 
     ''' <summary>

@@ -139,6 +139,12 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Sub Delete() Implements IDataset.Delete
             RasterGrid.Delete(FilePath)
         End Sub
+        ''' <summary>A raster dataset holds no other datasets.</summary>
+        Public ReadOnly Property Subsets As IEnumDataset Implements IDataset.Subsets
+            Get
+                Return New EnumDataset(New IDataset() {})
+            End Get
+        End Property
 
         Public ReadOnly Property Count As Integer Implements IRasterBandCollection.Count
             Get
