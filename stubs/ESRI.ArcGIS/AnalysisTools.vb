@@ -13,6 +13,8 @@ Namespace ESRI.ArcGIS.AnalysisTools
         Public Property target_features As Object
         Public Property join_features As Object
         Public Property out_feature_class As Object
+        Public Property join_operation As Object
+        Public Property join_type As Object
     End Class
 
     Public Class GenerateNearTable
@@ -26,6 +28,8 @@ Namespace ESRI.ArcGIS.AnalysisTools
         Public Property search_radius As Object
         Public Property closest As Object
         Public Property closest_count As Object
+        Public Property location As Object
+        Public Property angle As Object
     End Class
 
     Public Class Statistics

@@ -57,6 +57,8 @@ Public Module Analysis
         sj.target_features = targetFeatures.FullName
         sj.join_features = joinFeatures.FullName
         sj.out_feature_class = outFeatures.FullName
+        sj.join_operation = joinOperation
+        sj.join_type = joinType
 
         ' set environment
         gp.SetEnvironmentValue("workspace", WorkspaceManager.WorkspacePath)
@@ -201,6 +203,8 @@ Public Module Analysis
         st.near_features = nearFeatures.FullName
         st.out_table = outTable
         st.search_radius = searchRadius
+        st.location = CStr(location)
+        st.angle = CStr(angle)
         ' CStr turns the Boolean into the text "True" or "False", which is what the tool receives
         ' as its closest option.
         st.closest = CStr(closest)
@@ -255,7 +259,7 @@ Public Module Analysis
         ' statistics_fields takes "field statistic" pairs separated by semicolons, e.g. "NEAR_DIST
         ' MIN;NEAR_DIST MAX".
         st.statistics_fields = fieldCalcs
-        st.case_field = ""
+        st.case_field = caseField
 
         ' set environment
         gp.SetEnvironmentValue("workspace", WorkspaceManager.WorkspacePath)
@@ -626,7 +630,9 @@ Public Module Analysis
         bt.in_features = inFeatures
         bt.out_feature_class = outFeatures
         bt.buffer_distance_or_field = distance
-        bt.dissolve_option = "ALL"
+        bt.line_side = lineSide
+        bt.line_end_type = lineEndType
+        bt.dissolve_option = dissolve
 
         ' set environment
         gp.SetEnvironmentValue("workspace", WorkspaceManager.WorkspacePath)
