@@ -58,7 +58,7 @@ Namespace GP
                 GP.Execute(fl, Nothing)
                 ProcessGPExceptions(GP)
             Catch ex As Exception
-                ex.Data.Add("out_name", inFeatureClass.FeatureDataset.FullName)
+                ex.Data.Add("out_name", CType(inFeatureClass, IDataset).Name)
                 Throw ex
             End Try
         End Sub
