@@ -79,6 +79,9 @@ Namespace ESRI.ArcGIS.DataSourcesRaster
         Public Function GetSurfaceArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double Implements ISurface.GetSurfaceArea
             Throw New NotSupportedException("ISurface.GetSurfaceArea")
         End Function
+        Public Function GetProjectedArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double Implements ISurface.GetProjectedArea
+            Throw New NotSupportedException("ISurface.GetProjectedArea")
+        End Function
     End Class
 
 End Namespace

@@ -245,6 +245,7 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface ISurface
         Function GetVolume(referenceHeight As Double, type As esriPlaneReferenceType) As Double
         Function GetSurfaceArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double
+        Function GetProjectedArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double
     End Interface
 
     ' ---------------------------------------------------------------- coclasses

@@ -53,9 +53,6 @@ Namespace GP
             If TypeOf pWorkspace IsNot IWorkspace Then
                 Throw New Exception("Invalid workspace")
             End If
-            If String.IsNullOrEmpty(sRootName) Then
-                Throw New Exception("sRootName is null or empty string.")
-            End If
 
             Dim i As Integer
             Dim pWorkspace2 As IWorkspace2
@@ -302,7 +299,6 @@ Namespace GP
 
             Catch ex As Exception
                 Dim environ As IRasterAnalysisEnvironment = iGeneralizeOp
-                Dim rast As IRaster = input
 
                 Dim ht As New Hashtable
 
@@ -399,6 +395,7 @@ Namespace GP
                     End If
                     pRow = pCursor.NextRow
                 Loop
+                Marshal.ReleaseComObject(pCursor)
 
                 GetMaxCount = GroupNumberWithMaxArea
 
@@ -426,7 +423,7 @@ Namespace GP
             ' Both measures must use the same plane and reference side, or the ratio is not a
             ' depth.
             lakeVolume = pSurface.GetVolume(referenceHeight, esriPlaneReferenceType.esriPlaneReferenceBelow)
-            lakeArea = pSurface.GetSurfaceArea(referenceHeight, esriPlaneReferenceType.esriPlaneReferenceBelow)
+            lakeArea = pSurface.GetProjectedArea(referenceHeight, esriPlaneReferenceType.esriPlaneReferenceBelow)
 
             Return lakeVolume / lakeArea
 
