@@ -62,41 +62,44 @@ Namespace GP
                 ' One buffer is reused for every insert. The tool sees the same object through
                 ' pCurrentOutputFeature on each pass, so it must not hold on to it between
                 ' features.
-                pOFC = pOutput.Insert(True) 'Allow inserts with recycling
-                ' The recycling cursor also reuses pFeature, so no feature reference stays valid
-                ' after NextFeature.
-                pFCursor = pInput.Search(Nothing, True)
-                pFeature = pFCursor.NextFeature
-
-                Do Until pFeature Is Nothing
-                    pNewGeometry = pFeature.Shape
-
-                    GPTool.pCurrentOutputFeature = pFBuf
-                    pNewGeometry = GPTool.ProcessFeature(pNewGeometry)
-
-                    pFBuf.Shape = pNewGeometry
-
-                    ' Fields are matched by index, not name, so the output must have the same
-                    ' field order from index 2 onward. Values a tool writes to those fields in
-                    ' ProcessFeature are overwritten here.
-                    For i = 2 To pInput.Fields.FieldCount - 1
-                        pFBuf.Value(i) = pFeature.Value(i)
-                    Next
-
-                    pOFC.InsertFeature(pFBuf)
+                Try
+                    pOFC = pOutput.Insert(True) 'Allow inserts with recycling
+                    ' The recycling cursor also reuses pFeature, so no feature reference stays valid
+                    ' after NextFeature.
+                    pFCursor = pInput.Search(Nothing, True)
                     pFeature = pFCursor.NextFeature
-                Loop
 
-                ' Flush writes buffered inserts; releasing the cursor before this call could lose
-                ' them.
-                pOFC.Flush()
+                    Do Until pFeature Is Nothing
+                        pNewGeometry = pFeature.Shape
 
-                Runtime.InteropServices.Marshal.ReleaseComObject(pOFC)
-                Runtime.InteropServices.Marshal.ReleaseComObject(pFCursor)
+                        GPTool.pCurrentOutputFeature = pFBuf
+                        pNewGeometry = GPTool.ProcessFeature(pNewGeometry)
+
+                        pFBuf.Shape = pNewGeometry
+
+                        ' Fields are matched by index, not name, so the output must have the same
+                        ' field order from index 2 onward. Values a tool writes to those fields in
+                        ' ProcessFeature are overwritten here.
+                        For i = 2 To pInput.Fields.FieldCount - 1
+                            pFBuf.Value(i) = pFeature.Value(i)
+                        Next
+
+                        pOFC.InsertFeature(pFBuf)
+                        pFeature = pFCursor.NextFeature
+                    Loop
+
+                    ' Flush writes buffered inserts; releasing the cursor before this call could lose
+                    ' them.
+                    pOFC.Flush()
+
+                Finally
+                    If pOFC IsNot Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(pOFC)
+                    If pFCursor IsNot Nothing Then Runtime.InteropServices.Marshal.ReleaseComObject(pFCursor)
 
 
-                pOFC = Nothing
-                pFCursor = Nothing
+                    pOFC = Nothing
+                    pFCursor = Nothing
+                End Try
             End Sub
         End Class
 
