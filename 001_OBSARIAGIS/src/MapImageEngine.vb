@@ -36,6 +36,7 @@ Public Class MapImageEngine
     Public Function GenerateMap(dLayers As Dictionary(Of Integer, MapLayer), sOutputImageFile As String, sOutputMXD As String) As Boolean
 
         Dim bRes As Boolean = False
+        Dim m_pMxd As IMapDocument = Nothing
 
         Try
 
@@ -62,7 +63,7 @@ Public Class MapImageEngine
             End If
 
             ' Create new mxd
-            Dim m_pMxd As IMapDocument = New MapDocumentClass()
+            m_pMxd = New MapDocumentClass()
             m_pMxd.New(sOutputMXD)
             Dim pMap As IMap = m_pMxd.Map(0)
             pMap.Name = "testmap"
@@ -108,6 +109,10 @@ Public Class MapImageEngine
             ex2.Data.Add("sOutputImageFile", sOutputImageFile)
             ex2.Data.Add("sOutputMXD", sOutputMXD)
             Throw ex2
+        Finally
+            If m_pMxd IsNot Nothing Then
+                m_pMxd.Close()
+            End If
         End Try
 
         Return bRes
@@ -142,14 +147,16 @@ Public Class MapImageEngine
             'start exporting
             Dim hdc As Integer = exporter.StartExporting()
 
-            'export the whole plotarea (map, scalebar, legend, and other elements)
-            activeView.Output(hdc, 96, prect, Nothing, Nothing)
+            Try
+                'export the whole plotarea (map, scalebar, legend, and other elements)
+                activeView.Output(hdc, 96, prect, Nothing, Nothing)
+            Finally
+                'close the export file
+                exporter.FinishExporting()
 
-            'close the export file
-            exporter.FinishExporting()
-
-            'release the exporter object
-            exporter.Cleanup()
+                'release the exporter object
+                exporter.Cleanup()
+            End Try
         Catch ex As Exception
             ex.Data.Add("pathFileName", pathFileName)
             Throw ex
@@ -191,10 +198,13 @@ Public Class MapImageEngine
 
             Dim hdc As Integer = jpegExporter.StartExporting()
             ' Output takes a Short, and 300 fits.
-            activeView.Output(hdc, CShort(jpegExporter.Resolution), exportArea, Nothing, Nothing)
-            jpegExporter.FinishExporting()
+            Try
+                activeView.Output(hdc, CShort(jpegExporter.Resolution), exportArea, Nothing, Nothing)
+            Finally
+                jpegExporter.FinishExporting()
 
-            jpegExporter.Cleanup()
+                jpegExporter.Cleanup()
+            End Try
         Catch ex As Exception
             ex.Data.Add("pathFileName", pathFileName)
             Throw ex

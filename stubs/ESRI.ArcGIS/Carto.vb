@@ -127,6 +127,7 @@ Namespace ESRI.ArcGIS.Carto
         ReadOnly Property Map(index As Integer) As IMap
         ReadOnly Property PageLayout As IPageLayout
         Sub Save(useRelativePaths As Boolean, createThumbnail As Boolean)
+        Sub Close()
     End Interface
 
     ' ---------------------------------------------------------------- coclasses
@@ -466,6 +467,10 @@ Namespace ESRI.ArcGIS.Carto
         End Property
         Public Sub Save(useRelativePaths As Boolean, createThumbnail As Boolean) Implements IMapDocument.Save
             Throw New NotSupportedException("IMapDocument.Save")
+        End Sub
+        ''' <summary>Lets go of the map and layout; the document holds no file open.</summary>
+        Public Sub Close() Implements IMapDocument.Close
+            _map = Nothing : _layout = Nothing
         End Sub
     End Class
 
