@@ -107,13 +107,13 @@ Public Class MapLayer
             Dim pRL As IRasterLayer
             pRL = Raster.Raster.GetRasterLayer(m_sSource)
 
-            ' The layer file is applied only on the raster branch, and m_sTOCName is not set
-            ' on this branch.
+            ' The layer file is applied only on the raster branch.
             If Not String.IsNullOrEmpty(LayerFile) Then
                 Raster.Raster.ApplySymbology(pRL, LayerFile)
             End If
 
             pLayer = pRL
+            pLayer.Name = m_sTOCName
 
         Else
 
