@@ -130,11 +130,11 @@ Namespace Raster
             End Try
 
             ws2 = ws
-            ' Unlike RasterExists, the lookup here uses the name without its extension. The
+            ' As in RasterExists, the lookup here uses the name with its extension. The
             ' workspace must implement IWorkspace2, or the assignment above fails with a cast
             ' error.
             Exists = ws2.NameExists(esriDatasetType.esriDTRasterDataset, _
-                                    System.IO.Path.GetFileNameWithoutExtension(sFullPath))
+                                    System.IO.Path.GetFileName(sFullPath))
 
         End Function
 
@@ -561,7 +561,7 @@ Namespace Raster
                 Then Throw New ArgumentNullException("sName", _
                     "Invalid or null raster name")
 
-            Return GetRaster(System.IO.Path.Combine(sPath, sName))
+            Return GetRasterDataset(System.IO.Path.Combine(sPath, sName))
 
         End Function
 
@@ -622,33 +622,6 @@ Namespace Raster
                 Throw newEx
             End Try
 
-            ' With bReplace the existing dataset is deleted before the format is chosen or the new
-            ' raster is written. Without bReplace an existing name is an error.
-            If bExists Then
-                If bReplace AndAlso TypeOf pDSName Is IDatasetName Then
-                    pDS = GetRasterDataset(System.IO.Path.Combine(sFolder, sFilename))
-
-                    Try
-                        pDS.Delete()
-
-                    Catch ex As Exception
-                        ex.Data.Add("Folder", sFolder)
-                        ex.Data.Add("FileName", sFilename)
-                        Throw ex
-
-                    End Try
-
-                Else
-                    Dim ex As New Exception("Cannot save raster because a raster already exists with the same name.")
-                    ex.Data.Add("Raster Band", pRaster.GetType.ToString)
-                    ex.Data.Add("Folder", sFolder)
-                    ex.Data.Add("File Name", sFilename)
-                    ex.Data.Add("Replace", bReplace.ToString)
-                    Throw ex
-                End If
-
-            End If
-
             sExt = System.IO.Path.GetExtension(sFilename)
 
             If String.IsNullOrEmpty(sExt) Then
@@ -671,6 +644,33 @@ Namespace Raster
                                         sExt & ")")
 
                 End Select
+
+            End If
+
+            ' With bReplace the existing dataset is deleted after the format is chosen and before
+            ' the new raster is written. Without bReplace an existing name is an error.
+            If bExists Then
+                If bReplace AndAlso TypeOf pDSName Is IDatasetName Then
+                    pDS = GetRasterDataset(System.IO.Path.Combine(sFolder, sFilename))
+
+                    Try
+                        pDS.Delete()
+
+                    Catch ex As Exception
+                        ex.Data.Add("Folder", sFolder)
+                        ex.Data.Add("FileName", sFilename)
+                        Throw ex
+
+                    End Try
+
+                Else
+                    Dim ex As New Exception("Cannot save raster because a raster already exists with the same name.")
+                    ex.Data.Add("Raster Band", pRaster.GetType.ToString)
+                    ex.Data.Add("Folder", sFolder)
+                    ex.Data.Add("File Name", sFilename)
+                    ex.Data.Add("Replace", bReplace.ToString)
+                    Throw ex
+                End If
 
             End If
 
