@@ -37,6 +37,7 @@ Partial Public Module SiteProcesses
                 Dim fCursor As IFeatureCursor = fClass.Search(Nothing, True)
                 Dim feat As IFeature = fCursor.NextFeature
                 Dim env As IEnvelope = feat.Shape.Envelope
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(fCursor)
                 Dim sClipExtent As String = ""
                 ' The extent is XMin YMin XMax YMax separated by spaces, the form the Clip tool
                 ' takes.
@@ -112,6 +113,7 @@ Partial Public Module SiteProcesses
                 Dim fCursor As IFeatureCursor = fClass.Search(Nothing, True)
                 Dim feat As IFeature = fCursor.NextFeature
                 Dim env As IEnvelope = feat.Shape.Envelope
+                System.Runtime.InteropServices.Marshal.ReleaseComObject(fCursor)
                 Dim sClipExtent As String = ""
                 sClipExtent &= env.XMin & " " & env.YMin & " " & env.XMax & " " & env.YMax
 
