@@ -277,6 +277,9 @@ Public Module SiteProcesses
             feature = cursor.NextFeature
         Loop
 
+        Runtime.InteropServices.Marshal.ReleaseComObject(cursor)
+        cursor = Nothing
+
         m_OutputFile.WriteEndElement()
 
     End Sub
@@ -475,8 +478,11 @@ Public Module SiteProcesses
             ' empty table leaves row as Nothing, and the next line throws.
             Dim cursor As ICursor = tbl.Search(Nothing, True)
             Dim row As IRow = cursor.NextRow
+            Dim fPositiveVolume As Double = row.Value(nVolumeFieldIndex) * areaPerPixel
+            Runtime.InteropServices.Marshal.ReleaseComObject(cursor)
+            cursor = Nothing
             ' Return the volume.
-            Return row.Value(nVolumeFieldIndex) * areaPerPixel
+            Return fPositiveVolume
 
 
         End If
