@@ -9,6 +9,7 @@ Namespace ESRI.ArcGIS.Catalog
         ReadOnly Property FullName As String
         ReadOnly Property BaseName As String
         ReadOnly Property Name As String
+        ReadOnly Property Parent As IGxObject
     End Interface
 
     Public Interface IEnumGxObject
@@ -116,6 +117,12 @@ Namespace ESRI.ArcGIS.Catalog
         Public ReadOnly Property Name As String Implements IGxObject.Name
             Get
                 Return IO.Path.GetFileName(FullName.TrimEnd("\"c, "/"c))
+            End Get
+        End Property
+        ''' <summary>The folder (or geodatabase) that holds the dataset.</summary>
+        Public ReadOnly Property Parent As IGxObject Implements IGxObject.Parent
+            Get
+                Return New GxFileObject(IO.Path.GetDirectoryName(FullName.TrimEnd("\"c, "/"c)))
             End Get
         End Property
     End Class

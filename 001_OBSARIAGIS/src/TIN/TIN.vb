@@ -23,6 +23,8 @@ Namespace TIN
                 ' Multi-select is off, so only the first selected object is read.
                 If (pDlg.DoModalOpen(0, tinLoc)) Then
                     pTin = tinLoc.Next
+                    sFolder = pTin.Parent.FullName
+                    sFCName = pTin.BaseName
                     Return pTin.FullName
                 End If
             Catch ex As Exception
