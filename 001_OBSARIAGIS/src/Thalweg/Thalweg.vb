@@ -184,6 +184,7 @@ Public Module Thalweg
         ' written back in this pass (2, 3, ...) therefore still mark a segment as kept for its
         ' neighbours, so the result does not depend on visiting order.
         qf.WhereClause = "Keep = 1"
+        Marshal.ReleaseComObject(pfcur)
         pfcur = pFLines.Update(qf, False)
         pFLine = pfcur.NextFeature()
 
@@ -278,6 +279,9 @@ Public Module Thalweg
             End If
             pF = pfcur.NextFeature
         Loop
+
+        Marshal.ReleaseComObject(pfcur)
+        pfcur = Nothing
 
         Return nFish
 
@@ -473,6 +477,11 @@ Public Module Thalweg
             End If
             pf = pfcur.NextFeature
         Loop
+
+        Marshal.ReleaseComObject(pfcur)
+        Marshal.ReleaseComObject(pFC)
+        pfcur = Nothing
+        pFC = Nothing
 
         Return pPoint
 
