@@ -205,9 +205,10 @@ Public NotInheritable Class CreateNewProjectCmd
     End Sub
 
     Public Overrides Sub OnClick()
-        Dim pCreateProjectForm As New CreateNewProjectForm(m_application)
-        ' Modal; OnClick returns only after the form is closed.
-        pCreateProjectForm.ShowDialog()
+        Using pCreateProjectForm As New CreateNewProjectForm(m_application)
+            ' Modal; OnClick returns only after the form is closed.
+            pCreateProjectForm.ShowDialog()
+        End Using
     End Sub
 
 #End Region
