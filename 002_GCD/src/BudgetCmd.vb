@@ -96,11 +96,10 @@ Public NotInheritable Class BudgetCmd
     Public Overrides Sub OnClick()
 
 
-        Dim pForm As BudgetForm
-
-        pForm = New BudgetForm(m_application)
-        ' The dialog is modal, so this call returns only after it closes.
-        pForm.ShowDialog()
+        Using pForm As New BudgetForm(m_application)
+            ' The dialog is modal, so this call returns only after it closes.
+            pForm.ShowDialog()
+        End Using
 
     End Sub
 
