@@ -176,9 +176,9 @@ Public Class BudgetForm
                 nameField = pFields.Field(lIndex)
                 ' Only string fields are offered as category identifiers.
                 If nameField.Type = ESRI.ArcGIS.Geodatabase.esriFieldType.esriFieldTypeString Then
-                    ' The alias is listed rather than the field name, and
+                    ' The field name is listed, and
                     ' cboIdentify_SelectedIndexChanged passes this text on as _BudgetClass.Field.
-                    strName = nameField.AliasName()
+                    strName = nameField.Name
                     cboIdentify.Items.Add(strName)
 
                 End If

@@ -189,7 +189,6 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface IField
         ReadOnly Property Name As String
-        ReadOnly Property AliasName As String
         ReadOnly Property Type As esriFieldType
         ReadOnly Property Length As Integer
         ReadOnly Property GeometryDef As IGeometryDef
@@ -197,7 +196,6 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface IFieldEdit
         Property Name As String
-        Property AliasName As String
         Property Type As esriFieldType
         Property Length As Integer
         Property GeometryDef As IGeometryDef
@@ -262,7 +260,6 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Class Field
         Implements IField, IFieldEdit
         Public Property Name As String = "" Implements IField.Name, IFieldEdit.Name
-        Public Property AliasName As String = "" Implements IField.AliasName, IFieldEdit.AliasName
         Public Property Type As esriFieldType = esriFieldType.esriFieldTypeString Implements IField.Type, IFieldEdit.Type
         Public Property Length As Integer Implements IField.Length, IFieldEdit.Length
         Public Property GeometryDef As IGeometryDef Implements IField.GeometryDef, IFieldEdit.GeometryDef

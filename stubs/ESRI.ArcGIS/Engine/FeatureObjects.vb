@@ -67,9 +67,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         End Function
 
         Function ToEngineField(f As IField) As FeatureField
-            Dim result As New FeatureField(f.Name, CType(CInt(f.Type), FeatureFieldType), If(f.Type = esriFieldType.esriFieldTypeString, f.Length, 0))
-            If Not String.IsNullOrEmpty(f.AliasName) Then result.AliasName = f.AliasName
-            Return result
+            Return New FeatureField(f.Name, CType(CInt(f.Type), FeatureFieldType), If(f.Type = esriFieldType.esriFieldTypeString, f.Length, 0))
         End Function
 
         Function ShapeTypeOf(t As esriGeometryType) As FeatureShapeType
@@ -167,7 +165,7 @@ Namespace ESRI.ArcGIS.Geodatabase
             Get
                 Dim result As New Fields()
                 For Each f In Table.Fields
-                    result.AddField(New Field With {.Name = f.Name, .AliasName = f.AliasName, .Type = CType(CInt(f.Type), esriFieldType),
+                    result.AddField(New Field With {.Name = f.Name, .Type = CType(CInt(f.Type), esriFieldType),
                                                     .Length = ByteLength(f),
                                                     .GeometryDef = If(f.Type = FeatureFieldType.Geometry, GeometryDefinition(), Nothing)})
                 Next

@@ -57,8 +57,6 @@ Namespace ESRI.ArcGIS.StandIn
 
     ''' <summary>One field of a feature class.</summary>
     Public Class FeatureField
-        Private m_alias As String
-
         Public Sub New(name As String, type As FeatureFieldType, Optional length As Integer = 0, Optional precision As Integer = 0, Optional scale As Integer = 0)
             Me.Name = name
             Me.Type = type
@@ -75,21 +73,9 @@ Namespace ESRI.ArcGIS.StandIn
         Public Property Scale As Integer
         Public Property IsNullable As Boolean = True
 
-        ''' <summary>The alias; the name when none was set.</summary>
-        Public Property AliasName As String
-            Get
-                If String.IsNullOrEmpty(m_alias) Then Return Name
-                Return m_alias
-            End Get
-            Set(value As String)
-                m_alias = value
-            End Set
-        End Property
-
         Public Function Clone() As FeatureField
             Dim f As New FeatureField(Name, Type, Length, Precision, Scale)
             f.IsNullable = IsNullable
-            f.m_alias = m_alias
             Return f
         End Function
 
