@@ -98,9 +98,9 @@ Public NotInheritable Class ConcaveHullCmd
     Public Overrides Sub OnClick()
         ' A fresh dialog is built on every click and shown modally, so OnClick does not return
         ' until it closes.
-        Dim m_WatershedForm As New ConcaveHullForm(m_application)
-
-        m_WatershedForm.ShowDialog()
+        Using m_WatershedForm As New ConcaveHullForm(m_application)
+            m_WatershedForm.ShowDialog()
+        End Using
     End Sub
 
 
