@@ -129,7 +129,7 @@ Partial Public Class ConcaveHullForm
             End If
 
             'Check Placement
-            If String.IsNullOrEmpty(Me.txtOutput.Text) Then
+            If String.IsNullOrEmpty(Me.txtOutput.Text) OrElse String.IsNullOrEmpty(Me.m_sOutputWorkspace) Then
                 MsgBox("Please select a new polygon output file.", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, My.Resources.idsApplicationLong)
                 Me.txtOutput.Focus()
                 Return
