@@ -44,6 +44,7 @@ Public Class CurrentProjectUserControl
     Private Sub txtCurrentProject_DoubleClick(sender As Object, e As System.EventArgs) Handles txtCurrentProject.DoubleClick
 
         'open the folder of the project file in Windows Explorer
+        If String.IsNullOrEmpty(My.Settings.XMLFile) Then Exit Sub
         System.Diagnostics.Process.Start("explorer.exe", System.IO.Path.GetDirectoryName(My.Settings.XMLFile))
 
     End Sub
