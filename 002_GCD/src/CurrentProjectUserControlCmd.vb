@@ -108,9 +108,8 @@ Partial Public NotInheritable Class CurrentProjectUserControlCmd
         Me.m_toolTip = sCurrentProject
         Me.m_message = sCurrentProject
 
-        ' This sets the text directly, so the tooltip set through CurrentProjectName keeps its old
-        ' value.
-        Me.m_projectUC.txtCurrentProject.Text = sCurrentProject
+        ' Set through CurrentProjectName so the text and the tooltip both change.
+        Me.m_projectUC.CurrentProjectName = sCurrentProject
 
         ' Saved to user settings so the name persists across sessions.
         My.Settings.CurrentProjectName = sCurrentProject
