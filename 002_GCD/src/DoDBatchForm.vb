@@ -623,7 +623,7 @@ Public Class DoDBatchForm
 
         BackgroundWorker1.ReportProgress(0, "Validating")
         ' Leaving here still raises RunWorkerCompleted, which restores the cursor and the buttons.
-        If Not ValidateBatchData() Then
+        If Not CBool(Me.Invoke(New System.Func(Of Object)(AddressOf ValidateBatchData))) Then
             MsgBox("Could not validate batch processing data, see error details by moving the mouse cursor over the error icons in the data grid.", vbExclamation, My.Resources.idsApplicationLong)
             Exit Sub
         End If
@@ -690,10 +690,17 @@ Public Class DoDBatchForm
         ' The loop never reports 100, so the bar and label are completed here.
         Me.ProgressBar1.Value = 100
         Me.txtProgress.Text = "100%"
-        Me.txtStatus.Text = "Finished"
+        If e.Error IsNot Nothing Then
+            Me.txtStatus.Text = "Error"
+        Else
+            Me.txtStatus.Text = "Finished"
+        End If
         Me.Cursor = Cursors.Default
         Me.btnRun.Enabled = True
         Me.btnClose.Enabled = True
+        If e.Error IsNot Nothing Then
+            HelperFunctions.HandleExceptionTool(e.Error, "An unexpected error occured while batch processing change detection.")
+        End If
     End Sub
 
     Private Sub BackgroundWorker1_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles BackgroundWorker1.ProgressChanged
