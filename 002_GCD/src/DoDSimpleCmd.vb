@@ -115,8 +115,9 @@ Public NotInheritable Class DoDSimpleCmd
     ''' </summary>
     Public Overrides Sub OnClick()
         ' ShowDialog is modal, so OnClick returns only after the form is closed.
-        Dim dodSimpleForm As New DoDSimpleForm(m_application)
-        dodSimpleForm.ShowDialog()
+        Using dodSimpleForm As New DoDSimpleForm(m_application)
+            dodSimpleForm.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
