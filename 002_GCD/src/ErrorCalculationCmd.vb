@@ -76,9 +76,9 @@ Public NotInheritable Class ErrorCalculationCmd
     End Sub
 
     Public Overrides Sub OnClick()
-        Dim f As ErrorCalculationForm
-        f = New ErrorCalculationForm(m_pArcMap, 0, 0)
-        f.ShowDialog()
+        Using f As New ErrorCalculationForm(m_pArcMap, 0, 0)
+            f.ShowDialog()
+        End Using
 
     End Sub
 
