@@ -188,8 +188,8 @@ Module HelperFunctions
             For i As Integer = map.LayerCount - 1 To 0 Step -1
                 layer = map.Layer(i)
                 If Not TypeOf layer Is IGroupLayer Then
-                    dataset = layer
                     Try
+                        dataset = layer
                         ' No trailing separator is trimmed here, so directory must equal PathName
                         ' exactly apart from case. Layers without a readable workspace are
                         ' skipped.
