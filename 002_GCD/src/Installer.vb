@@ -72,7 +72,7 @@ Imports System.Configuration.Install
         Dim sArguments As String = ""
         Dim sRegAsm As String = ""
         Try
-            sRegAsm = Chr(34) & System.Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles) & "ArcGIS\bin\ESRIRegAsm.exe" & Chr(34)
+            sRegAsm = Chr(34) & System.Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles) & "\ArcGIS\bin\ESRIRegAsm.exe" & Chr(34)
             sArguments = Chr(34) & Me.GetType().Assembly.Location() & Chr(34) & " /p:Desktop /u "
         Catch ex As Exception
             Dim errorMessage As String = sRegAsm & vbCrLf & sArguments & vbCrLf
