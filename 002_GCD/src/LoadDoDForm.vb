@@ -109,7 +109,10 @@ Public Class LoadDoDForm
 
 
             'double check that the directory is in the output directory
-            If Not AnalysisDirectoryName.Contains(My.Settings.OutputDirectory) Then
+            Dim OutputRoot As String = ProjectManager.ds.Project(0).OutputDirectory
+            If String.IsNullOrEmpty(OutputRoot) OrElse Not IO.Path.GetFullPath(AnalysisDirectoryName).StartsWith( _
+                IO.Path.GetFullPath(OutputRoot).TrimEnd(IO.Path.DirectorySeparatorChar, IO.Path.AltDirectorySeparatorChar) & IO.Path.DirectorySeparatorChar, _
+                StringComparison.OrdinalIgnoreCase) Then
                 MsgBox("The GCD can not delete directories not in the output directory for security reasons.", MsgBoxStyle.Information)
                 Return False
             End If

@@ -81,6 +81,40 @@ Public Class DoDPanelTests
     End Sub
 
     <Fact>
+    Public Sub TheLoadDialogDeletesAnAnalysisOnlyInsideTheOutputFolder()
+        Using t As New TempFolder, host As New HostDriver
+            Dim panel = PanelOnProject(host, t)
+            panel.txtName.Text = "Simple"
+            panel.cboNewSurvey.SelectedItem = "2006"
+            panel.cboOldSurvey.SelectedItem = "2004"
+            HostDriver.Answer(AddressOf panel.btnSave.PerformClick, Sub(f) f.Close())
+            Dim row = ProjectManager.ds.UncertaintyProperties.Single()
+            Dim messages As New List(Of String)
+            ' Delete Survey in the Load dialog, answering Yes (or OK) to each message.
+            Dim deleteSurvey As Action = Sub() HostDriver.Answer(AddressOf panel.btnLoad.PerformClick, Sub(f)
+                                     If TypeOf f Is LoadDoDForm Then
+                                         HostDriver.Find(Of Button)(f, "btnDeleteSurvey").PerformClick()
+                                         f.Close()
+                                     Else
+                                         messages.Add(HostDriver.MessageText(f))
+                                         f.Controls.OfType(Of Button)().First(Function(b) b.Text.Contains("Yes") OrElse b.Text = "OK").PerformClick()
+                                     End If
+                                 End Sub)
+            Dim inside = row.LayerSource
+            row.LayerSource = WriteGrid(Directory.CreateDirectory(t.Child("elsewhere")).FullName & "/dod.tif", 1, 1, 0, 1, 1)
+            deleteSurvey()
+            Assert.Equal("The GCD can not delete directories not in the output directory for security reasons.", messages.Last())
+            Assert.True(File.Exists(row.LayerSource))
+            Assert.Single(ProjectManager.ds.UncertaintyProperties)
+
+            row.LayerSource = inside
+            deleteSurvey()
+            Assert.False(Directory.Exists(Path.GetDirectoryName(inside)))
+            Assert.Empty(ProjectManager.ds.UncertaintyProperties)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveWithoutANameShowsErrDoDName()
         Using t As New TempFolder, host As New HostDriver
             Dim panel = PanelOnProject(host, t)
