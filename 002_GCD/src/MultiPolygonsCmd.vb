@@ -100,9 +100,10 @@ Public NotInheritable Class MultiPolygonsCmd
 
     Public Overrides Sub OnClick()
 
-        Dim f As New MultiPolygonsForm(m_application)
-        ' Shown modally, so OnClick returns only after the dialog closes.
-        f.ShowDialog()
+        Using f As New MultiPolygonsForm(m_application)
+            ' Shown modally, so OnClick returns only after the dialog closes.
+            f.ShowDialog()
+        End Using
     End Sub
 
 End Class
