@@ -93,9 +93,10 @@ Public NotInheritable Class SurveyLibraryCmd
 
     Public Overrides Sub OnClick()
         'code to load library of surveys
-        Dim surveyLibraryForm As SurveyLibraryForm = New SurveyLibraryForm(m_application)
-        ' The dialog is modal and blocks ArcMap until it closes.
-        surveyLibraryForm.ShowDialog()
+        Using surveyLibraryForm As SurveyLibraryForm = New SurveyLibraryForm(m_application)
+            ' The dialog is modal and blocks ArcMap until it closes.
+            surveyLibraryForm.ShowDialog()
+        End Using
     End Sub
 
     Public Overrides ReadOnly Property Enabled() As Boolean
