@@ -81,6 +81,7 @@ Public Class UncertaintyPropertiesForm
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
         Dim Save As Boolean = False
+        Dim bSaved As Boolean = False
         Try
             'dont proceed if name is empty
             If String.IsNullOrEmpty(txtName.Text) Then
@@ -103,6 +104,7 @@ Public Class UncertaintyPropertiesForm
             Me.UncertaintyPropertiesBindingSource.RaiseListChangedEvents = True
             Me.UncertaintyPropertiesBindingSource.EndEdit()
             ProjectManager.save()
+            bSaved = True
 
             ' Process the uncertainty analysis
             Dim pUncertainty As New UncertaintyAnalysisClass
@@ -110,9 +112,9 @@ Public Class UncertaintyPropertiesForm
             Save = True
 
         Catch ex As Exception
-            ' Any exception whose message contains "name", in any case, gets the uniqueness
-            ' warning, whether it came from the save or from Process.
-            If ex.Message.ToString.ToLower.Contains("name") Then
+            ' An exception from the save whose message contains "name", in any case, gets the
+            ' uniqueness warning; errors from Process are shown as they are.
+            If Not bSaved AndAlso ex.Message.ToString.ToLower.Contains("name") Then
                 MsgBox("The name must be unique.")
             Else
                 MsgBox("An error occured while trying to save the information, " & vbNewLine & ex.Message)
