@@ -171,8 +171,10 @@ Public Class DoDSimpleForm
         newView.EndEdit()
         ProjectManager.save()
 
-        Dim pUncertaintyPropertiesForm As New UncertaintyPropertiesForm(m_pApp, UncertaintyID)
-        Dim Response As DialogResult = pUncertaintyPropertiesForm.ShowDialog
+        Dim Response As DialogResult
+        Using pUncertaintyPropertiesForm As New UncertaintyPropertiesForm(m_pApp, UncertaintyID)
+            Response = pUncertaintyPropertiesForm.ShowDialog
+        End Using
         ' Any result other than OK, not only Cancel, removes the new row and saves again.
         If Response <> DialogResult.OK Then
             'Delete the just added row if the user clicks cancel
@@ -202,8 +204,9 @@ Public Class DoDSimpleForm
             ' Edits the selected row in place. The dialog result is ignored and nothing is saved
             ' here.
             Dim UncertaintyID As Integer = currentView.Item("UncertaintyID")
-            Dim pUncertaintyPropertiesForm As New UncertaintyPropertiesForm(m_pApp, UncertaintyID)
-            pUncertaintyPropertiesForm.ShowDialog()
+            Using pUncertaintyPropertiesForm As New UncertaintyPropertiesForm(m_pApp, UncertaintyID)
+                pUncertaintyPropertiesForm.ShowDialog()
+            End Using
         End If
     End Sub
 End Class

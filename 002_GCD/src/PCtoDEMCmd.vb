@@ -96,9 +96,10 @@ Public NotInheritable Class PCtoDEMCmd
     End Sub
 
     Public Overrides Sub OnClick()
-        Dim f As New PCtoDEMForm(m_application)
-        ' ShowDialog blocks until the dialog closes.
-        f.ShowDialog()
+        Using f As New PCtoDEMForm(m_application)
+            ' ShowDialog blocks until the dialog closes.
+            f.ShowDialog()
+        End Using
     End Sub
 
 End Class
