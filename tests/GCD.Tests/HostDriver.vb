@@ -74,8 +74,15 @@ Public NotInheritable Class HostDriver
         Return If(field Is Nothing, Nothing, CStr(field.GetValue(form)))
     End Function
 
-    ''' <summary>Answers Mono's open/save file dialog form with a file name.</summary>
+    ''' <summary>Answers Mono's open/save file dialog form with a file name. The dialog first gets half a second to
+    ''' finish the thumbnails of the image files it lists: their thread calls back into it, and a dialog closed
+    ''' meanwhile waits for that thread for ever.</summary>
     Public Shared Sub ChooseFile(form As Form, fileName As String)
+        Dim thumbnailsDone As Date = Now.AddMilliseconds(500)
+        Do While Now < thumbnailsDone
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
         form.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName
         form.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
     End Sub
