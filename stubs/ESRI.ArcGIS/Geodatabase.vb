@@ -120,6 +120,7 @@ Namespace ESRI.ArcGIS.Geodatabase
         ReadOnly Property BrowseName As String
         ReadOnly Property Workspace As IWorkspace
         ReadOnly Property FullName As IName
+        ReadOnly Property Subsets As IEnumDataset
         Sub Delete()
     End Interface
 
@@ -188,7 +189,6 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface IField
         ReadOnly Property Name As String
-        ReadOnly Property AliasName As String
         ReadOnly Property Type As esriFieldType
         ReadOnly Property Length As Integer
         ReadOnly Property GeometryDef As IGeometryDef
@@ -196,7 +196,6 @@ Namespace ESRI.ArcGIS.Geodatabase
 
     Public Interface IFieldEdit
         Property Name As String
-        Property AliasName As String
         Property Type As esriFieldType
         Property Length As Integer
         Property GeometryDef As IGeometryDef
@@ -244,6 +243,7 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Interface ISurface
         Function GetVolume(referenceHeight As Double, type As esriPlaneReferenceType) As Double
         Function GetSurfaceArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double
+        Function GetProjectedArea(referenceHeight As Double, type As esriPlaneReferenceType) As Double
     End Interface
 
     ' ---------------------------------------------------------------- coclasses
@@ -260,7 +260,6 @@ Namespace ESRI.ArcGIS.Geodatabase
     Public Class Field
         Implements IField, IFieldEdit
         Public Property Name As String = "" Implements IField.Name, IFieldEdit.Name
-        Public Property AliasName As String = "" Implements IField.AliasName, IFieldEdit.AliasName
         Public Property Type As esriFieldType = esriFieldType.esriFieldTypeString Implements IField.Type, IFieldEdit.Type
         Public Property Length As Integer Implements IField.Length, IFieldEdit.Length
         Public Property GeometryDef As IGeometryDef Implements IField.GeometryDef, IFieldEdit.GeometryDef
@@ -479,6 +478,11 @@ Namespace ESRI.ArcGIS.Geodatabase
         Public Sub Delete() Implements IDataset.Delete
             Throw New NotSupportedException("IDataset.Delete (workspace)")
         End Sub
+        Public ReadOnly Property Subsets As IEnumDataset Implements IDataset.Subsets
+            Get
+                Return Datasets(esriDatasetType.esriDTAny)
+            End Get
+        End Property
     End Class
 
 End Namespace
