@@ -93,10 +93,11 @@ Public Class MapImageEngine
             Dim pAV As IActiveView = m_pMxd.PageLayout
             ' The export draws the layout as it stands, so the zoom and refresh come first.
             pAV.Refresh()
-            ' An image is written only when sOutputImageFile ends in lowercase ".jpg". The
-            ' Boolean result is not checked, so the MXD is still saved otherwise. An export
-            ' exception skips the save.
-            CreateHighResJPEGFromActiveView(pAV, sOutputImageFile)
+            ' An image is written only when sOutputImageFile ends in lowercase ".jpg". Any other
+            ' name, like an export exception, throws before the MXD is saved.
+            If Not CreateHighResJPEGFromActiveView(pAV, sOutputImageFile) Then
+                Throw New Exception("Output image file name must end in "".jpg""")
+            End If
 
             ' Save current mxd doc
             m_pMxd.Save(True, True)
