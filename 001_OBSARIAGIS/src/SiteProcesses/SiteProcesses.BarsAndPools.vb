@@ -9,8 +9,9 @@ Partial Public Module SiteProcesses
     ''' <param name="strSiteDEMPath">Path to DEM of the site.</param>
     ''' <param name="strWaterDEMPath">Path to DEM of the water.</param>
     ''' <param name="strPolygonPath">Path to polygon feature class defining the extent.</param>
+    ''' <param name="strOutputPath">Path to the bar raster output.</param>
     ''' <remarks></remarks>
-    Public Sub CalculateBars(ByVal strSiteDEMPath As String, ByVal strWaterDEMPath As String, ByVal strPolygonPath As String)
+    Public Sub CalculateBars(ByVal strSiteDEMPath As String, ByVal strWaterDEMPath As String, ByVal strPolygonPath As String, ByVal strOutputPath As String)
 
         If String.IsNullOrEmpty(strSiteDEMPath) Then
             Throw New Exception("strSiteDEMPath is null or empty string.")
@@ -69,7 +70,7 @@ Partial Public Module SiteProcesses
                 Dim sZonal As String = WorkspaceManager.GetTempRaster("conreg")
                 OBSARIA.GIS.GP.SpatialAnalyst.ZonalGeometry(sRegion, "VALUE", sZonal, "AREA")
 
-                Dim sOutput As String = WorkspaceManager.GetTempRaster("out")
+                Dim sOutput As String = strOutputPath
                 Dim sOutCon As New IO.FileInfo(sOutput)
                 ' Regions of one square map unit or less are dropped. The remaining cells keep
                 ' their height above water.
@@ -87,8 +88,9 @@ Partial Public Module SiteProcesses
     ''' <param name="strSiteDEMPath">Path to DEM of the site.</param>
     ''' <param name="strWaterDEMPath">Path to DEM of the water.</param>
     ''' <param name="strPolygonPath">Path to pool polygon feature class.</param>
+    ''' <param name="strOutputPath">Path to the pool raster output.</param>
     ''' <remarks></remarks>
-    Public Sub CalculatePools(ByVal strSiteDEMPath As String, ByVal strWaterDEMPath As String, ByVal strPolygonPath As String)
+    Public Sub CalculatePools(ByVal strSiteDEMPath As String, ByVal strWaterDEMPath As String, ByVal strPolygonPath As String, ByVal strOutputPath As String)
 
         If String.IsNullOrEmpty(strSiteDEMPath) Then
             Throw New Exception("strSiteDEMPath is null or empty string.")
@@ -129,7 +131,7 @@ Partial Public Module SiteProcesses
                 OBSARIA.GIS.GP.SpatialAnalyst.Minus(sBarJctExtent, sZonalMean, sRasMinPool)
                 Dim sMinPoolSource As String = sRasMinPool.FullName
 
-                Dim sPlPoolCon As String = WorkspaceManager.GetTempRaster("poolcon")
+                Dim sPlPoolCon As String = strOutputPath
                 Dim sRasPlPoolCon As New IO.FileInfo(sPlPoolCon)
                 ' Cells below their zone's mean are kept with their negative offset. For example,
                 ' a 99.2 cell in a zone averaging 99.6 keeps -0.4.
